@@ -1,0 +1,385 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class FRMzpxg
+    Inherits System.Windows.Forms.Form
+
+    'Form 重写 Dispose，以清理组件列表。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows 窗体设计器所必需的
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下过程是 Windows 窗体设计器所必需的
+    '可以使用 Windows 窗体设计器修改它。  
+    '不要使用代码编辑器修改它。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.btnsave = New System.Windows.Forms.Button
+        Me.Button2 = New System.Windows.Forms.Button
+        Me.GroupBox1 = New System.Windows.Forms.GroupBox
+        Me.txtnote = New System.Windows.Forms.TextBox
+        Me.Label13 = New System.Windows.Forms.Label
+        Me.numje = New System.Windows.Forms.NumericUpDown
+        Me.Label12 = New System.Windows.Forms.Label
+        Me.combohxr = New System.Windows.Forms.ComboBox
+        Me.Label11 = New System.Windows.Forms.Label
+        Me.txtpw = New System.Windows.Forms.TextBox
+        Me.Label10 = New System.Windows.Forms.Label
+        Me.date1 = New System.Windows.Forms.DateTimePicker
+        Me.Label3 = New System.Windows.Forms.Label
+        Me.combodw = New System.Windows.Forms.ComboBox
+        Me.Label9 = New System.Windows.Forms.Label
+        Me.comboyt = New System.Windows.Forms.ComboBox
+        Me.Label8 = New System.Windows.Forms.Label
+        Me.combotx = New System.Windows.Forms.ComboBox
+        Me.Label7 = New System.Windows.Forms.Label
+        Me.combospr = New System.Windows.Forms.ComboBox
+        Me.Label6 = New System.Windows.Forms.Label
+        Me.comboxe = New System.Windows.Forms.ComboBox
+        Me.Label1 = New System.Windows.Forms.Label
+        Me.combolyr = New System.Windows.Forms.ComboBox
+        Me.Label5 = New System.Windows.Forms.Label
+        Me.combozphm = New System.Windows.Forms.ComboBox
+        Me.daterq = New System.Windows.Forms.DateTimePicker
+        Me.Label4 = New System.Windows.Forms.Label
+        Me.Label2 = New System.Windows.Forms.Label
+        Me.GroupBox1.SuspendLayout()
+        CType(Me.numje, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'btnsave
+        '
+        Me.btnsave.Location = New System.Drawing.Point(287, 271)
+        Me.btnsave.Name = "btnsave"
+        Me.btnsave.Size = New System.Drawing.Size(75, 23)
+        Me.btnsave.TabIndex = 12
+        Me.btnsave.Text = "确定"
+        Me.btnsave.UseVisualStyleBackColor = True
+        '
+        'Button2
+        '
+        Me.Button2.DialogResult = System.Windows.Forms.DialogResult.Cancel
+        Me.Button2.Location = New System.Drawing.Point(368, 271)
+        Me.Button2.Name = "Button2"
+        Me.Button2.Size = New System.Drawing.Size(75, 23)
+        Me.Button2.TabIndex = 13
+        Me.Button2.Text = "取消"
+        Me.Button2.UseVisualStyleBackColor = True
+        '
+        'GroupBox1
+        '
+        Me.GroupBox1.Controls.Add(Me.txtnote)
+        Me.GroupBox1.Controls.Add(Me.Label13)
+        Me.GroupBox1.Controls.Add(Me.numje)
+        Me.GroupBox1.Controls.Add(Me.Label12)
+        Me.GroupBox1.Controls.Add(Me.combohxr)
+        Me.GroupBox1.Controls.Add(Me.Label11)
+        Me.GroupBox1.Controls.Add(Me.txtpw)
+        Me.GroupBox1.Controls.Add(Me.Label10)
+        Me.GroupBox1.Controls.Add(Me.date1)
+        Me.GroupBox1.Controls.Add(Me.Label3)
+        Me.GroupBox1.Controls.Add(Me.combodw)
+        Me.GroupBox1.Controls.Add(Me.Label9)
+        Me.GroupBox1.Controls.Add(Me.comboyt)
+        Me.GroupBox1.Controls.Add(Me.Label8)
+        Me.GroupBox1.Controls.Add(Me.combotx)
+        Me.GroupBox1.Controls.Add(Me.Label7)
+        Me.GroupBox1.Controls.Add(Me.combospr)
+        Me.GroupBox1.Controls.Add(Me.Label6)
+        Me.GroupBox1.Controls.Add(Me.comboxe)
+        Me.GroupBox1.Controls.Add(Me.Label1)
+        Me.GroupBox1.Controls.Add(Me.combolyr)
+        Me.GroupBox1.Controls.Add(Me.Label5)
+        Me.GroupBox1.Controls.Add(Me.combozphm)
+        Me.GroupBox1.Controls.Add(Me.daterq)
+        Me.GroupBox1.Controls.Add(Me.Label4)
+        Me.GroupBox1.Controls.Add(Me.Label2)
+        Me.GroupBox1.Location = New System.Drawing.Point(12, 12)
+        Me.GroupBox1.Name = "GroupBox1"
+        Me.GroupBox1.Size = New System.Drawing.Size(438, 242)
+        Me.GroupBox1.TabIndex = 46
+        Me.GroupBox1.TabStop = False
+        '
+        'txtnote
+        '
+        Me.txtnote.Location = New System.Drawing.Point(285, 180)
+        Me.txtnote.Name = "txtnote"
+        Me.txtnote.Size = New System.Drawing.Size(142, 21)
+        Me.txtnote.TabIndex = 79
+        '
+        'Label13
+        '
+        Me.Label13.AutoSize = True
+        Me.Label13.Location = New System.Drawing.Point(221, 183)
+        Me.Label13.Name = "Label13"
+        Me.Label13.Size = New System.Drawing.Size(41, 12)
+        Me.Label13.TabIndex = 78
+        Me.Label13.Text = "备注："
+        '
+        'numje
+        '
+        Me.numje.DecimalPlaces = 2
+        Me.numje.Location = New System.Drawing.Point(80, 149)
+        Me.numje.Maximum = New Decimal(New Integer() {100000000, 0, 0, 0})
+        Me.numje.Name = "numje"
+        Me.numje.Size = New System.Drawing.Size(129, 21)
+        Me.numje.TabIndex = 77
+        '
+        'Label12
+        '
+        Me.Label12.AutoSize = True
+        Me.Label12.Location = New System.Drawing.Point(14, 152)
+        Me.Label12.Name = "Label12"
+        Me.Label12.Size = New System.Drawing.Size(65, 12)
+        Me.Label12.TabIndex = 76
+        Me.Label12.Text = "支票金额："
+        '
+        'combohxr
+        '
+        Me.combohxr.FormattingEnabled = True
+        Me.combohxr.Location = New System.Drawing.Point(285, 150)
+        Me.combohxr.Name = "combohxr"
+        Me.combohxr.Size = New System.Drawing.Size(141, 20)
+        Me.combohxr.TabIndex = 75
+        '
+        'Label11
+        '
+        Me.Label11.AutoSize = True
+        Me.Label11.Location = New System.Drawing.Point(221, 152)
+        Me.Label11.Name = "Label11"
+        Me.Label11.Size = New System.Drawing.Size(53, 12)
+        Me.Label11.TabIndex = 74
+        Me.Label11.Text = "核销人："
+        '
+        'txtpw
+        '
+        Me.txtpw.Location = New System.Drawing.Point(286, 56)
+        Me.txtpw.Name = "txtpw"
+        Me.txtpw.Size = New System.Drawing.Size(142, 21)
+        Me.txtpw.TabIndex = 73
+        '
+        'Label10
+        '
+        Me.Label10.AutoSize = True
+        Me.Label10.Location = New System.Drawing.Point(221, 59)
+        Me.Label10.Name = "Label10"
+        Me.Label10.Size = New System.Drawing.Size(65, 12)
+        Me.Label10.TabIndex = 72
+        Me.Label10.Text = "支票密码："
+        '
+        'date1
+        '
+        Me.date1.Location = New System.Drawing.Point(80, 24)
+        Me.date1.Name = "date1"
+        Me.date1.Size = New System.Drawing.Size(129, 21)
+        Me.date1.TabIndex = 71
+        '
+        'Label3
+        '
+        Me.Label3.AutoSize = True
+        Me.Label3.Location = New System.Drawing.Point(14, 28)
+        Me.Label3.Name = "Label3"
+        Me.Label3.Size = New System.Drawing.Size(65, 12)
+        Me.Label3.TabIndex = 70
+        Me.Label3.Text = "使用日期："
+        '
+        'combodw
+        '
+        Me.combodw.FormattingEnabled = True
+        Me.combodw.Location = New System.Drawing.Point(80, 211)
+        Me.combodw.Name = "combodw"
+        Me.combodw.Size = New System.Drawing.Size(347, 20)
+        Me.combodw.TabIndex = 69
+        '
+        'Label9
+        '
+        Me.Label9.AutoSize = True
+        Me.Label9.Location = New System.Drawing.Point(14, 214)
+        Me.Label9.Name = "Label9"
+        Me.Label9.Size = New System.Drawing.Size(65, 12)
+        Me.Label9.TabIndex = 68
+        Me.Label9.Text = "收款单位："
+        '
+        'comboyt
+        '
+        Me.comboyt.FormattingEnabled = True
+        Me.comboyt.Location = New System.Drawing.Point(80, 118)
+        Me.comboyt.Name = "comboyt"
+        Me.comboyt.Size = New System.Drawing.Size(129, 20)
+        Me.comboyt.TabIndex = 67
+        '
+        'Label8
+        '
+        Me.Label8.AutoSize = True
+        Me.Label8.Location = New System.Drawing.Point(14, 121)
+        Me.Label8.Name = "Label8"
+        Me.Label8.Size = New System.Drawing.Size(41, 12)
+        Me.Label8.TabIndex = 66
+        Me.Label8.Text = "用途："
+        '
+        'combotx
+        '
+        Me.combotx.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.combotx.FormattingEnabled = True
+        Me.combotx.Items.AddRange(New Object() {"不提醒", "一天", "两天", "三天", "四天", "五天", "六天", "一周", "二周", "三周", "一月(30天)"})
+        Me.combotx.Location = New System.Drawing.Point(80, 181)
+        Me.combotx.Name = "combotx"
+        Me.combotx.Size = New System.Drawing.Size(129, 20)
+        Me.combotx.TabIndex = 65
+        '
+        'Label7
+        '
+        Me.Label7.AutoSize = True
+        Me.Label7.Location = New System.Drawing.Point(14, 183)
+        Me.Label7.Name = "Label7"
+        Me.Label7.Size = New System.Drawing.Size(65, 12)
+        Me.Label7.TabIndex = 64
+        Me.Label7.Text = "核销提醒："
+        '
+        'combospr
+        '
+        Me.combospr.FormattingEnabled = True
+        Me.combospr.Location = New System.Drawing.Point(285, 118)
+        Me.combospr.Name = "combospr"
+        Me.combospr.Size = New System.Drawing.Size(141, 20)
+        Me.combospr.TabIndex = 63
+        '
+        'Label6
+        '
+        Me.Label6.AutoSize = True
+        Me.Label6.Location = New System.Drawing.Point(221, 121)
+        Me.Label6.Name = "Label6"
+        Me.Label6.Size = New System.Drawing.Size(53, 12)
+        Me.Label6.TabIndex = 62
+        Me.Label6.Text = "审批人："
+        '
+        'comboxe
+        '
+        Me.comboxe.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.comboxe.FormattingEnabled = True
+        Me.comboxe.Items.AddRange(New Object() {"无"c, "十"c, "百"c, "千"c, "万"c, "十万", "百万", "千万"})
+        Me.comboxe.Location = New System.Drawing.Point(286, 87)
+        Me.comboxe.Name = "comboxe"
+        Me.comboxe.Size = New System.Drawing.Size(142, 20)
+        Me.comboxe.TabIndex = 61
+        '
+        'Label1
+        '
+        Me.Label1.AutoSize = True
+        Me.Label1.Location = New System.Drawing.Point(221, 90)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(65, 12)
+        Me.Label1.TabIndex = 60
+        Me.Label1.Text = "支票限额："
+        '
+        'combolyr
+        '
+        Me.combolyr.FormattingEnabled = True
+        Me.combolyr.Location = New System.Drawing.Point(80, 87)
+        Me.combolyr.Name = "combolyr"
+        Me.combolyr.Size = New System.Drawing.Size(129, 20)
+        Me.combolyr.TabIndex = 59
+        '
+        'Label5
+        '
+        Me.Label5.AutoSize = True
+        Me.Label5.Location = New System.Drawing.Point(14, 90)
+        Me.Label5.Name = "Label5"
+        Me.Label5.Size = New System.Drawing.Size(53, 12)
+        Me.Label5.TabIndex = 58
+        Me.Label5.Text = "领用人："
+        '
+        'combozphm
+        '
+        Me.combozphm.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.combozphm.FormattingEnabled = True
+        Me.combozphm.Location = New System.Drawing.Point(80, 56)
+        Me.combozphm.Name = "combozphm"
+        Me.combozphm.Size = New System.Drawing.Size(129, 20)
+        Me.combozphm.TabIndex = 57
+        '
+        'daterq
+        '
+        Me.daterq.Location = New System.Drawing.Point(286, 24)
+        Me.daterq.Name = "daterq"
+        Me.daterq.Size = New System.Drawing.Size(142, 21)
+        Me.daterq.TabIndex = 56
+        '
+        'Label4
+        '
+        Me.Label4.AutoSize = True
+        Me.Label4.Location = New System.Drawing.Point(221, 28)
+        Me.Label4.Name = "Label4"
+        Me.Label4.Size = New System.Drawing.Size(65, 12)
+        Me.Label4.TabIndex = 55
+        Me.Label4.Text = "核销日期："
+        '
+        'Label2
+        '
+        Me.Label2.AutoSize = True
+        Me.Label2.Location = New System.Drawing.Point(14, 59)
+        Me.Label2.Name = "Label2"
+        Me.Label2.Size = New System.Drawing.Size(65, 12)
+        Me.Label2.TabIndex = 49
+        Me.Label2.Text = "支票号码："
+        '
+        'FRMzpxg
+        '
+        Me.AcceptButton = Me.btnsave
+        Me.BackColor = System.Drawing.Color.FromArgb(CType(CType(242, Byte), Integer), CType(CType(250, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.CancelButton = Me.Button2
+        Me.ClientSize = New System.Drawing.Size(462, 306)
+        Me.Controls.Add(Me.GroupBox1)
+        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.btnsave)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "FRMzpxg"
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
+        Me.Text = "修改支票"
+        Me.GroupBox1.ResumeLayout(False)
+        Me.GroupBox1.PerformLayout()
+        CType(Me.numje, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents btnsave As System.Windows.Forms.Button
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents combodw As System.Windows.Forms.ComboBox
+    Friend WithEvents combohxr As System.Windows.Forms.ComboBox
+    Friend WithEvents combolyr As System.Windows.Forms.ComboBox
+    Friend WithEvents combospr As System.Windows.Forms.ComboBox
+    Friend WithEvents combotx As System.Windows.Forms.ComboBox
+    Friend WithEvents comboxe As System.Windows.Forms.ComboBox
+    Friend WithEvents comboyt As System.Windows.Forms.ComboBox
+    Friend WithEvents combozphm As System.Windows.Forms.ComboBox
+    Friend WithEvents date1 As System.Windows.Forms.DateTimePicker
+    Friend WithEvents daterq As System.Windows.Forms.DateTimePicker
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents Label13 As System.Windows.Forms.Label
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents numje As System.Windows.Forms.NumericUpDown
+    Friend WithEvents txtnote As System.Windows.Forms.TextBox
+    Friend WithEvents txtpw As System.Windows.Forms.TextBox
+End Class

@@ -1,0 +1,4 @@
+Partial Class Formmain
+    Inherits System.Windows.Forms.Form
+
+End Class
