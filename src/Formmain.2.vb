@@ -172,7 +172,7 @@ Partial Public Class Formmain
     ''' test-opens a SQL Server connection built from them. On success flaglinksuccess is True and
     ''' strsysserver holds the connection string.
     ''' </summary>
-    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
         ' Disabled first so each enabling of the timer runs this check exactly once, rather than
         ' repeating it on every interval.
         Timer1.Enabled = False
@@ -362,7 +362,7 @@ Partial Public Class Formmain
     ''' and calls updatesoft again.
     ''' </summary>
     Private Sub ToolStripMenuItem30_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim sfrm As New FRMREG
+        Dim sfrm As New Dialog1
         sfrm.ShowDialog()
         Timer2.Enabled = True
     End Sub
@@ -377,7 +377,7 @@ Partial Public Class Formmain
     ''' switch keeps the old status bar.
     ''' </summary>
     Private Sub ToolStripMenuItem8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-        Dim sfrm As New frmchangeuser
+        Dim sfrm As New LoginForm2
         sfrm.ShowDialog()
         If bolsysLOGINSUCCESS Then
             initstatusbar()
@@ -484,9 +484,9 @@ Partial Public Class Formmain
         TabControl1.SelectedIndex = 3
         btnxj.ForeColor = Color.Blue
         If checkright(6) Then
-            panzp.Enabled = False
+            TabPage4.Enabled = False
         Else
-            panzp.Enabled = True
+            TabPage4.Enabled = True
         End If
 
     End Sub
@@ -495,9 +495,9 @@ Partial Public Class Formmain
         TabControl1.SelectedIndex = 4
         btnhp.ForeColor = Color.Blue
         If checkright(8) Then
-            panzp.Enabled = False
+            TabPage5.Enabled = False
         Else
-            panzp.Enabled = True
+            TabPage5.Enabled = True
         End If
 
     End Sub
@@ -506,9 +506,9 @@ Partial Public Class Formmain
         TabControl1.SelectedIndex = 5
         btnjk.ForeColor = Color.Blue
         If checkright(7) Then
-            panzp.Enabled = False
+            TabPage8.Enabled = False
         Else
-            panzp.Enabled = True
+            TabPage8.Enabled = True
         End If
 
     End Sub

@@ -3,7 +3,7 @@ Partial Public Class Formmain
 
     Private WithEvents ToolStripMenuItem16 As System.Windows.Forms.ToolStripMenuItem
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' Builds the date as year-month-day from nowdate. Month and day below 10 get a leading
         ' zero, so month 3 and day 7 append "-03-07" after the year.
@@ -27,19 +27,20 @@ Partial Public Class Formmain
 
     End Sub
 
-    Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         ' The status label widths are fixed numbers and do not follow the form, so every resize
         ' recomputes them along with the texts.
         initstatusbar()
     End Sub
 
-    Private Sub frmmain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
+    Private Sub frmmain_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         ' OK ends the whole application, not just this form. Cancel sets e.Cancel so the main
         ' window stays open.
         If MsgBox("确认要退出安易出纳通吗？", MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "安易资金出纳通") = MsgBoxResult.Ok Then
 
             ' Application.Exit closes every open form, including the modeless windows opened from
-            ' the tiles, and ends the message loop.
+            ' the tiles, and ends the message loop. It closes this form too: the question is not asked again.
+            RemoveHandler MyBase.Closing, AddressOf frmmain_Closing
             Application.Exit()
         Else
 

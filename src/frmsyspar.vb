@@ -209,9 +209,9 @@ Public Class FRMSYSPAR
             cmd.CommandText = "select fid from sysparam where fname ='SH'"
             Dim readsh As OleDbDataReader = cmd.ExecuteReader
             If Not readsh.Read Then
-                cmd.CommandText = "insert into sysparam(fname,fvalue,FDescription) values('SH','" & IIf(chkxm.Checked, 1, 0) & "','是否审核')"
+                cmd.CommandText = "insert into sysparam(fname,fvalue,FDescription) values('SH','" & IIf(chksh.Checked, 1, 0) & "','是否审核')"
             Else
-                cmd.CommandText = "update sysparam set fvalue ='" & IIf(chkxm.Checked, 1, 0) & "' where fname ='SH'"
+                cmd.CommandText = "update sysparam set fvalue ='" & IIf(chksh.Checked, 1, 0) & "' where fname ='SH'"
             End If
             readsh.Close()
             cmd.ExecuteNonQuery()

@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class main
 
-    Public Shared nowdate As Date
+    Public Shared nowdate As Date = Date.Today
 	Public shared bolsysLOGINSUCCESS as boolean = false
 	Public shared curuserid as string = "" '' //当前登录用户
 	Public shared curusername as string = ""
