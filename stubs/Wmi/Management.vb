@@ -3,7 +3,7 @@
 ' serial number Linux reports ("" where it reports none). Any other class gives no objects.
 Imports System.IO
 
-Namespace System.Management
+Namespace Global.System.Management
 
     Public Class ManagementObject
         Private ReadOnly props As New Dictionary(Of String, Object)(StringComparer.OrdinalIgnoreCase)
