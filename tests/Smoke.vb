@@ -1,6 +1,0 @@
-Public Class Smoke
-    <Fact>
-    Public Sub Runs()
-        Assert.Equal("velvotix", FENRELOR.main.strsyssoftname)
-    End Sub
-End Class

@@ -1,0 +1,101 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' Helpers for the tests: a fresh account set made from the shipped template, answers for the modal windows the code
+''' opens (message boxes and dialogs), and access to the forms' private handlers and controls.
+''' </summary>
+Public Module TestSupport
+    Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+
+    ''' <summary>Copies data.dll into data\&lt;name&gt;\data.mdb of a new folder and logs admin into it.</summary>
+    Public Function NewSet(Optional ByVal name As String = "001_测试_2024") As String
+        Dim root = Path.Combine(Path.GetTempPath(), "fenrelor-" & Guid.NewGuid().ToString("N"))
+        Dim dir = Path.Combine(root, "data", name)
+        Directory.CreateDirectory(dir)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data.dll"), Path.Combine(dir, "data.mdb"))
+        FENRELOR.main.strsyszddir = Path.Combine(dir, "data.mdb")
+        FENRELOR.main.strsyszdname = name
+        FENRELOR.main.strsysdata = "Provider=Microsoft.jet.oledb.4.0;Data Source=""" & FENRELOR.main.strsyszddir & """"
+        FENRELOR.main.curuserid = "1"
+        FENRELOR.main.curusername = "admin"
+        FENRELOR.main.nowdate = #3/7/2024#
+        FENRELOR.main.xinsysdata = False
+        Return root
+    End Function
+
+    ''' <summary>
+    ''' Runs the action while a timer answers every modal window: a message box gets Yes/OK (or No/Cancel when
+    ''' yes is False); another dialog goes to answer, and is cancelled when answer is absent or returns False.
+    ''' Returns the texts of the message boxes shown.
+    ''' </summary>
+    Public Function Dialogs(ByVal action As Action, Optional ByVal answer As Func(Of Form, Boolean) = Nothing,
+                            Optional ByVal yes As Boolean = True) As List(Of String)
+        Dim seen As New List(Of String)
+        Dim busy As Boolean = False
+        Dim t As New Timer With {.Interval = 30}
+        AddHandler t.Tick,
+            Sub()
+                If busy Then Return
+                busy = True
+                Try
+                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                        If Not f.Modal OrElse Not f.Visible OrElse f.DialogResult <> DialogResult.None Then Continue For
+                        If f.GetType().Name = "MessageBoxForm" Then
+                            seen.Add(CStr(f.GetType().GetField("msgbox_text", Hidden).GetValue(f)))
+                            Dim buttons = CType(f.GetType().GetField("msgbox_buttons", Hidden).GetValue(f), MessageBoxButtons)
+                            Dim yesNo = buttons = MessageBoxButtons.YesNo OrElse buttons = MessageBoxButtons.YesNoCancel
+                            f.DialogResult = If(yesNo, If(yes, DialogResult.Yes, DialogResult.No), If(yes, DialogResult.OK, DialogResult.Cancel))
+                        ElseIf answer Is Nothing OrElse Not answer(f) Then
+                            f.DialogResult = DialogResult.Cancel
+                        End If
+                    Next
+                Finally
+                    busy = False
+                End Try
+            End Sub
+        t.Start()
+        Try
+            action()
+        Finally
+            t.Stop()
+            t.Dispose()
+        End Try
+        Return seen
+    End Function
+
+    ''' <summary>Calls a private method of the form with these arguments.</summary>
+    Public Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
+        Dim m = target.GetType().GetMethods(Hidden).First(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
+        Try
+            Return m.Invoke(target, args)
+        Catch ex As TargetInvocationException
+            Throw ex.InnerException
+        End Try
+    End Function
+
+    ''' <summary>Calls a private event handler as a click would.</summary>
+    Public Sub Click(ByVal target As Object, ByVal name As String)
+        Invoke(target, name, Nothing, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>A control or field of a form by its name.</summary>
+    Public Function Ctl(Of T)(ByVal target As Object, ByVal name As String) As T
+        Dim p = target.GetType().GetProperty(name, Hidden)
+        If p IsNot Nothing Then Return CType(p.GetValue(target), T)
+        Return CType(target.GetType().GetField(name, Hidden).GetValue(target), T)
+    End Function
+
+    ''' <summary>Rows of a query on the current account set's file, read directly with SQLite.</summary>
+    Public Function Query(ByVal sql As String) As DataTable
+        Dim dt As New DataTable
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & FENRELOR.main.strsyszddir.Replace("\", "/"))
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                cmd.CommandText = sql
+                dt.Load(cmd.ExecuteReader())
+            End Using
+        End Using
+        Return dt
+    End Function
+End Module
