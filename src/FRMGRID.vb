@@ -120,6 +120,46 @@ Public Class FRMGRID
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Loads the template of this report, gives tmpdt one text column per grid column after column
+    ''' 0 (F1, F2, …, the field names the templates use), and shows the report in the viewer, or
+    ''' prints it and closes when the form was opened for printing.
+    ''' </summary>
+    Private Sub writedata2()
+        Dim mb As String = ""
+        Select Case intmk
+            Case 7
+                mb = Application.StartupPath & "\Print\CDHP.grf"
+            Case 8
+                mb = Application.StartupPath & "\Print\XJLL.grf"
+            Case 9
+                mb = Application.StartupPath & "\Print\ZP.grf"
+            Case Else
+                mb = Application.StartupPath & "\Print\XJRJZ.grf"
+        End Select
+        Dim strfields As String = ""
+        For j As Integer = 1 To c1fg2.Cols.Count - 1
+            tmpdt.Columns.Add("F" & j, GetType(String))
+            strfields = strfields & IIf(j = 1, "", ",") & "'' as F" & j
+        Next
+        Try
+            printdata(mb, "select " & strfields & " from sysparam where 1=0")
+        Catch ex As Exception
+            MsgBox("无法打开报表模板：" & ex.Message, MsgBoxStyle.Information, Me.Text)
+            Me.Close()
+            Exit Sub
+        End Try
+        AddHandler rptMain.FetchRecord, AddressOf ReportFetchRecord
+        If Flagisprint = False Then
+            Me.Visible = False
+            rptMain.Print(True)
+            Me.Close()
+        Else
+            grp1.Report = rptMain
+            grp1.Start()
+        End If
+    End Sub
+
     Private Sub FRMGRID_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         setprintpar()
         writedata2()
