@@ -149,7 +149,7 @@ Partial Class FRMdysz
         Me.GroupBox1.Size = New System.Drawing.Size(256, 152)
         Me.GroupBox1.TabIndex = 3
         Me.GroupBox1.TabStop = False
-        Me.GroupBox1.Text = "页边距(毫米)"
+        Me.GroupBox1.Text = "页边距(厘米)"
         '
         'numright
         '

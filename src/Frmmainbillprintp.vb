@@ -78,6 +78,7 @@ Public Class Frmmainbillprintp
             c1fg.Cols(iNti).TextAlignFixed = c1fg2.Cols(iNti).TextAlignFixed
             c1fg.Cols(iNti).TextAlign = c1fg2.Cols(iNti).TextAlign
             c1fg.Cols(iNti).Format = c1fg2.Cols(iNti).Format
+            c1fg.Cols(iNti).Visible = c1fg2.Cols(iNti).Visible
         Next
         For iNti = 0 To c1fg2.Rows.Count - 1
             For iNtJ = 0 To c1fg2.Cols.Count - 1
@@ -191,15 +192,16 @@ Public Class Frmmainbillprintp
         table.Columns.AddSome(c1fg.Cols.Count)
 
         For iNti = 0 To ncols
-            ' Column widths take the grid's display widths as twip values. Row heights are
+            ' Column widths take the grid's display widths (pixels, 15 twips each) as twips. Row heights are
             ' converted from twips to inches below.
             table.Columns(iNti).WidthUnit.Type = UnitTypeEnum.Twip
-            table.Columns(iNti).WidthUnit.UnitValue = c1fg.Cols(iNti).WidthDisplay
+            table.Columns(iNti).WidthUnit.UnitValue = c1fg.Cols(iNti).WidthDisplay * 15
+            table.Columns(iNti).Visible = c1fg.Cols(iNti).Visible
 
         Next
         nrows = c1fg.Rows.Count - 1
         For iNti = 0 To nrows
-            table.Body.Rows(iNti).HeightStr = C1.C1PrintDocument.C1PrintDocument.ConvertUnit(c1fg.Rows(iNti).HeightDisplay, UnitTypeEnum.Twip, UnitTypeEnum.Inch)
+            table.Body.Rows(iNti).HeightStr = C1.C1PrintDocument.C1PrintDocument.ConvertUnit(c1fg.Rows(iNti).HeightDisplay * 15, UnitTypeEnum.Twip, UnitTypeEnum.Inch)
         Next
 
         For iNti = 0 To nrows
@@ -243,12 +245,12 @@ Public Class Frmmainbillprintp
 
         For iNti = 0 To ncols
             table.Columns(iNti).WidthUnit.Type = UnitTypeEnum.Twip
-            table.Columns(iNti).WidthUnit.UnitValue = c1fg.Cols(iNti).WidthDisplay
+            table.Columns(iNti).WidthUnit.UnitValue = c1fg.Cols(iNti).WidthDisplay * 15
 
         Next
         nrows = c1fg.Rows.Count - 1
         For iNti = 0 To nrows
-            table.Body.Rows(iNti).HeightStr = C1.C1PrintDocument.C1PrintDocument.ConvertUnit(c1fg.Rows(iNti).HeightDisplay, UnitTypeEnum.Twip, UnitTypeEnum.Inch)
+            table.Body.Rows(iNti).HeightStr = C1.C1PrintDocument.C1PrintDocument.ConvertUnit(c1fg.Rows(iNti).HeightDisplay * 15, UnitTypeEnum.Twip, UnitTypeEnum.Inch)
         Next
 
         For iNti = 0 To nrows
@@ -328,12 +330,12 @@ Public Class Frmmainbillprintp
 
         For iNti = 0 To ncols
             table.Columns(iNti).WidthUnit.Type = UnitTypeEnum.Twip
-            table.Columns(iNti).WidthUnit.UnitValue = c1fg.Cols(iNti).WidthDisplay
+            table.Columns(iNti).WidthUnit.UnitValue = c1fg.Cols(iNti).WidthDisplay * 15
 
         Next
         nrows = c1fg.Rows.Count - 1
         For iNti = 0 To nrows
-            table.Body.Rows(iNti).HeightStr = C1.C1PrintDocument.C1PrintDocument.ConvertUnit(c1fg.Rows(iNti).HeightDisplay, UnitTypeEnum.Twip, UnitTypeEnum.Inch)
+            table.Body.Rows(iNti).HeightStr = C1.C1PrintDocument.C1PrintDocument.ConvertUnit(c1fg.Rows(iNti).HeightDisplay * 15, UnitTypeEnum.Twip, UnitTypeEnum.Inch)
         Next
 
         For iNti = 0 To nrows
@@ -401,12 +403,12 @@ Public Class Frmmainbillprintp
 
         For iNti = 0 To ncols
             table.Columns(iNti).WidthUnit.Type = UnitTypeEnum.Twip
-            table.Columns(iNti).WidthUnit.UnitValue = c1fg.Cols(iNti).WidthDisplay
+            table.Columns(iNti).WidthUnit.UnitValue = c1fg.Cols(iNti).WidthDisplay * 15
 
         Next
         nrows = c1fg.Rows.Count - 1
         For iNti = 0 To nrows
-            table.Body.Rows(iNti).HeightStr = C1.C1PrintDocument.C1PrintDocument.ConvertUnit(c1fg.Rows(iNti).HeightDisplay, UnitTypeEnum.Twip, UnitTypeEnum.Inch)
+            table.Body.Rows(iNti).HeightStr = C1.C1PrintDocument.C1PrintDocument.ConvertUnit(c1fg.Rows(iNti).HeightDisplay * 15, UnitTypeEnum.Twip, UnitTypeEnum.Inch)
         Next
 
         For iNti = 0 To nrows
@@ -517,12 +519,12 @@ Public Class Frmmainbillprintp
 
         For iNti = 0 To ncols
             table.Columns(iNti).WidthUnit.Type = UnitTypeEnum.Twip
-            table.Columns(iNti).WidthUnit.UnitValue = c1fg.Cols(iNti).WidthDisplay
+            table.Columns(iNti).WidthUnit.UnitValue = c1fg.Cols(iNti).WidthDisplay * 15
 
         Next
         nrows = c1fg.Rows.Count - 1
         For iNti = 0 To nrows
-            table.Body.Rows(iNti).HeightStr = C1.C1PrintDocument.C1PrintDocument.ConvertUnit(c1fg.Rows(iNti).HeightDisplay, UnitTypeEnum.Twip, UnitTypeEnum.Inch)
+            table.Body.Rows(iNti).HeightStr = C1.C1PrintDocument.C1PrintDocument.ConvertUnit(c1fg.Rows(iNti).HeightDisplay * 15, UnitTypeEnum.Twip, UnitTypeEnum.Inch)
         Next
 
         For iNti = 0 To nrows
@@ -703,6 +705,7 @@ Public Class Frmmainbillprintp
             Dim r As RenderText = C1PrintDocument1.PageHeader.RenderText
             r.Style.TextAlignHorz = AlignHorzEnum.Near
             r.Style.Font = New Font("宋体", 8, FontStyle.Regular)
+            r.Text = htr
 
             FTR = dt(0)("Fj1") & vbTab & vbTab & vbTab & dt(0)("Fj2") & vbTab & vbTab & vbTab & dt(0)("Fj3")
             FTR = FTR.Replace("[单位名称]", main.strsysreguser)
