@@ -15,7 +15,7 @@ Public Class FormsTests
             End Try
         Next
         Assert.Empty(failed)
-        Assert.True(forms.Count > 40)
+        Assert.True(forms.Count > 90)
     End Sub
 
     Private Shared Function Sample(ByVal t As Type) As Object
