@@ -141,7 +141,7 @@ Public Class FRMzjYbb
 
             Dim introw As Int16 = 0
             Dim r1 As Int16 = 1
-            Dim booktypetmp As Int16 = 0
+            Dim booktypetmp As Int16 = dt.Rows(0)("booktype")
             Dim dr3 As CellRange
             ' Accounts are ordered by booktype, so cash (0) comes first; with no cash accounts a
             ' labelled cash subtotal row is still written. dt needs at least one row here, or the

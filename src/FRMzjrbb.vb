@@ -98,7 +98,7 @@ Public Class FRMzjrbb
             Dim tl As Int16 = mydt.Rows.Count - 1
             barow = 0
             fromrow = 1
-            Dim lastbooktype As Int16 = 0
+            Dim lastbooktype As Int16 = mydt.Rows(barow).Item("booktype")
             ' This reads the first account, so when the currency has no active accounts it throws
             ' and the catch shows the error. When no cash account comes first, a cash subtotal
             ' label row is written ahead of the accounts.

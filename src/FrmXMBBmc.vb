@@ -88,7 +88,7 @@ Public Class FrmXMBBmc
     ''' department/counterparty/item filters, and field 7 the direction.
     ''' </summary>
     Private Sub initdata2()
-        Dim ryb1 As Date
+        Dim ryb1 As Date = nowdate
         Dim astrsel As String() = strsel.Split(",") '账户id（0为全部),0为发生额汇总表 1为收支明细 2 为余额表,0:月份;1自定义日,2开始时间,3截止时间
 
         Dim CN As New OleDb.OleDbConnection(strsysdata)
@@ -102,7 +102,8 @@ Public Class FrmXMBBmc
             ocomm.CommandText = "select fid,prebalance,closeoffdate from accountbookinfo where fid = ?"
             ocomm.Parameters.AddWithValue("@fid", CInt(astrsel(0)))
             Dim mydatareader As OleDb.OleDbDataReader = ocomm.ExecuteReader()
-            ' Only the year of closeoffdate is used below, as the year for month-based periods.
+            ' Only the year of closeoffdate is used below, as the year for month-based periods; with
+            ' account 全部 (fid 0) no row is read and the business date gives the year.
             If mydatareader.Read() Then
                 intzh = mydatareader.Item(0)
                 xjhj = mydatareader.Item(1) '期初余额

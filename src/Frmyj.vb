@@ -6,10 +6,9 @@ Imports System
 Public Class Frmyj
 
     ''' <summary>
-    ''' Holds the close-off date of the last row loaded, which is the highest fid. Its year is used
-    ''' as the year for whichever row is selected.
+    ''' Holds the close-off date of each book by fid; the selected book's year dates its period.
     ''' </summary>
-    Dim datenow As Date
+    Dim datenow As New Dictionary(Of String, Date)
 
     Private Sub Frmyj_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         c1fgcust.Rows(0).HeightDisplay = 30
@@ -48,7 +47,7 @@ Public Class Frmyj
             For a = 0 To datatab1.Rows.Count - 1
                 c1fgcust.SetData(a + 1, 1, datatab1.Rows(a).Item("bookname"), False)
                 Dim str As Date = datatab1.Rows(a).Item("closeoffdate")
-                datenow = str
+                datenow(CStr(datatab1.Rows(a).Item("fid"))) = str
                 c1fgcust.SetData(a + 1, 2, "第" & str.Month & "期", False)
                 c1fgcust.SetData(a + 1, 3, str.Month, False)
                 str = datatab1.Rows(a).Item("createdate")
@@ -90,7 +89,7 @@ Public Class Frmyj
                 accid = c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)
                 comm1.Connection = conn
                 Dim ckbool As Boolean = False
-                Dim cktime As Date = datenow
+                Dim cktime As Date = datenow(accid)
                 Dim sfday As Short
                 Dim sfnextb As Short  '是否要跳到下一个月
                 Dim dateb As Date
@@ -151,7 +150,7 @@ Public Class Frmyj
                     Else
                         ' Closing moves CloseOffDate to day 1 of the following month. For example,
                         ' period 3 becomes day 1 of month 4.
-                        cktime = CDate(datenow.Year & "-" & lasmonth & "-01")
+                        cktime = CDate(datenow(accid).Year & "-" & lasmonth & "-01")
                         ' OleDb parameters bind by position, so the three date-check parameters
                         ' must be removed before the update's two are added.
                         comm1.Parameters.Clear()
@@ -187,7 +186,7 @@ Public Class Frmyj
                 accid = c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)
                 comm1.Connection = conn
                 Dim lasmonth As Short = c1fgcust.Item(c1fgcust.Row, 3)
-                Dim cktime As Date = CDate(datenow.Year & "-" & lasmonth & "-01")
+                Dim cktime As Date = CDate(datenow(accid).Year & "-" & lasmonth & "-01")
                 Try
                     conn.Open()
                     comm1.CommandText = "update accountbookinfo set CloseOffDate =? where fid =?"

@@ -205,11 +205,13 @@ Public Class FRMxmbbsel
                 Dim dvzh As DataView
                 '科目过滤
                 dvzh = dtzh.DefaultView
-                ' Restores a string previously built by Button1_Click. If the fid matches no book,
-                ' the book combo is left unchanged.
+                ' Restores a string previously built by Button1_Click. If the fid matches no book
+                ' (0 is 全部), 全部 is selected.
                 dvzh.RowFilter = "fid =" & arr(0)
                 If dvzh.Count > 0 Then
                     combolx.Text = dvzh(0).Item("bookname")
+                Else
+                    combolx.SelectedIndex = 0
                 End If
                 If arr(1) = 0 Then
                     radioperiod.Checked = True
