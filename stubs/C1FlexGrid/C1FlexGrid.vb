@@ -34,6 +34,7 @@ Namespace Global.C1.Win.C1FlexGrid
         Private ReadOnly hs As New HScrollBar With {.Dock = DockStyle.Bottom, .Visible = False}
         Private editor As TextBox
         Private editR, editC As Integer
+        Private sizing As Integer = -1, sizeX As Integer
 
         Public Sub New()
             SetStyle(ControlStyles.UserPaint Or ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or
@@ -446,6 +447,8 @@ Namespace Global.C1.Win.C1FlexGrid
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             MyBase.OnMouseDown(e)
             Focus()
+            sizing = If(e.Button = MouseButtons.Left, SizingCol(e.Location), -1)
+            If sizing >= 0 Then sizeX = e.X - Cols(sizing).WidthDisplay : Return
             Dim r, c As Integer
             If e.Button <> MouseButtons.Left OrElse Not HitTest(e.Location, r, c) OrElse r < Rows.Fixed Then Return
             If c < Cols.Fixed Then MoveTo(r, curCol) : Return
@@ -458,6 +461,25 @@ Namespace Global.C1.Win.C1FlexGrid
                 BeginEdit(Nothing)
             End If
         End Sub
+
+        ' Dragging the right edge of a column in the header rows sets its width.
+        Protected Overrides Sub OnMouseMove(e As MouseEventArgs)
+            MyBase.OnMouseMove(e)
+            If sizing >= 0 AndAlso e.Button = MouseButtons.Left Then
+                Cols(sizing).WidthDisplay = Math.Max(1, e.X - sizeX)
+            Else
+                sizing = -1
+                Cursor = If(SizingCol(e.Location) >= 0, Cursors.VSplit, Cursors.Default)
+            End If
+        End Sub
+
+        Private Function SizingCol(p As Point) As Integer
+            If p.Y >= FixedH() Then Return -1
+            For c = Cols.Count - 1 To 0 Step -1
+                If ColW(c) > 0 AndAlso Math.Abs(p.X - ColX(c) - ColW(c)) <= 3 Then Return c
+            Next
+            Return -1
+        End Function
 
         Protected Overrides Sub OnMouseWheel(e As MouseEventArgs)
             MyBase.OnMouseWheel(e)

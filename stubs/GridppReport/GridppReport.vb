@@ -106,11 +106,16 @@ Namespace gregn6Lib
                 Dim pages As List(Of GRPage) = Nothing
                 Dim n As Integer
                 AddHandler pd.BeginPrint, Sub(s, e)
-                                              pages = Paginate(pd.DefaultPageSettings.Bounds.Size)
+                                              pages = Paginate(PageSize)
                                               n = 0
                                           End Sub
                 AddHandler pd.PrintPage, Sub(s, e)
-                                             DrawPage(e.Graphics, pages(n), Point.Empty)
+                                             ' Mono misplaces text drawn straight on a printer's graphics: each page goes as a 200 dpi picture.
+                                             Using bmp As New Bitmap(pages(n).Size.Width * 2, pages(n).Size.Height * 2), g As Graphics = Graphics.FromImage(bmp)
+                                                 g.ScaleTransform(2, 2)
+                                                 DrawPage(g, pages(n), Point.Empty)
+                                                 e.Graphics.DrawImage(bmp, 0, 0, pages(n).Size.Width, pages(n).Size.Height)
+                                             End Using
                                              n += 1
                                              e.HasMorePages = n < pages.Count
                                          End Sub
