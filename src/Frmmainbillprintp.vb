@@ -705,7 +705,7 @@ Public Class Frmmainbillprintp
             Dim r As RenderText = C1PrintDocument1.PageHeader.RenderText
             r.Style.TextAlignHorz = AlignHorzEnum.Near
             r.Style.Font = New Font("宋体", 8, FontStyle.Regular)
-            r.Text = htr
+            If intmk <= 3 Then r.Text = htr ' the other reports print the header in the body, at the top of each page (NewPageStarted)
 
             FTR = dt(0)("Fj1") & vbTab & vbTab & vbTab & dt(0)("Fj2") & vbTab & vbTab & vbTab & dt(0)("Fj3")
             FTR = FTR.Replace("[单位名称]", main.strsysreguser)
