@@ -84,8 +84,7 @@ Public Class OutputTests
             Assert.Equal(g.Rows.Count - 1, sh.LastRowNum)
             For r = 0 To g.Rows.Count - 1
                 For i = 0 To visible.Count - 1
-                    Dim want = If(g(r, visible(i)) Is Nothing, "", g.GetDataDisplay(r, visible(i)))
-                    Assert.Equal(want.Replace("/", "-"), fmt.FormatCellValue(sh.GetRow(r).GetCell(i)))
+                    Assert.Equal(g.GetDataDisplay(r, visible(i)), fmt.FormatCellValue(sh.GetRow(r).GetCell(i)))
                 Next
                 Assert.Null(sh.GetRow(r).GetCell(visible.Count))
             Next
