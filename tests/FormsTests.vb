@@ -9,7 +9,10 @@ Public Class FormsTests
             Dim ctor = t.GetConstructors().OrderBy(Function(c) c.GetParameters().Length).First()
             Dim args = ctor.GetParameters().Select(Function(p) Sample(p.ParameterType)).ToArray()
             Try
-                CType(ctor.Invoke(args), Form).Dispose()
+                Dim f = CType(ctor.Invoke(args), Form)
+                f.Dispose()
+                ' Formmain keeps no Dispose of its own: stop its timers with their container.
+                CType(t.GetField("components", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(f), IDisposable)?.Dispose()
             Catch ex As Exception
                 failed.Add(t.Name & ": " & If(ex.InnerException, ex).Message)
             End Try
