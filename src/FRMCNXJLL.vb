@@ -148,7 +148,7 @@ Public Class FRMCNXJLL
                                 ' this item; below 3 means no other child shares the parent
                                 ' prefix.
                                 cmd.CommandText = "select count(fid) from  XJLLKM where fcode like ?"
-                                cmd.Parameters.AddWithValue("@fcode", strtmp1 & "*")
+                                cmd.Parameters.AddWithValue("@fcode", strtmp1 & "%")
                                 Dim dr As OleDbDataReader = cmd.ExecuteReader
                                 If dr.Read Then ii = CShort(dr.Item(0))
                                 dr.Close()
@@ -190,7 +190,7 @@ Public Class FRMCNXJLL
                                 strtmp1 = strtmp1.Substring(0, KMJB1 + KMJB2)
                                 Dim ii As Short
                                 cmd.CommandText = "select count(fid) from  XJLLKM where fcode like ?"
-                                cmd.Parameters.AddWithValue("@fcode", strtmp1 & "*")
+                                cmd.Parameters.AddWithValue("@fcode", strtmp1 & "%")
                                 Dim dr As OleDbDataReader = cmd.ExecuteReader
                                 If dr.Read Then ii = CShort(dr.Item(0))
                                 dr.Close()

@@ -55,4 +55,22 @@ Public Class FRMxjllsel
         daterq.Visible = Not radioperiod.Checked
         daterq2.Visible = Not radioperiod.Checked
     End Sub
+
+    ''' <summary>
+    ''' Fires once after Load, so the passed selection ("0,from,to," or "1,date,date,") overrides the defaults.
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Timer1.Enabled = False
+        If strsel = "" Then Exit Sub
+        Dim vararr As String() = strsel.Split(",")
+        If vararr(0) = 0 Then
+            radioperiod.Checked = True
+            comboperiod.SelectedIndex = vararr(1) - 1
+            comboperiod2.SelectedIndex = vararr(2) - 1
+        Else
+            radiorq.Checked = True
+            daterq.Value = CDate(vararr(1))
+            daterq2.Value = CDate(vararr(2))
+        End If
+    End Sub
 End Class
