@@ -31,19 +31,22 @@ Public Class CashTests
 
     ''' <summary>Runs the action; the first modal T that opens gets fill, any other modal window is cancelled
     ''' (T too once fill is done). The names of the modal forms go to opened; returns the message boxes.</summary>
-    Private Shared Function Run(Of T As Form)(ByVal action As Action, ByVal fill As Action(Of T), Optional ByVal yes As Boolean = True) As List(Of String)
-        Dim done As New HashSet(Of Form)
+    Private Shared Function Run(Of T As Form)(ByVal action As Action, ByVal fill As Action(Of T)) As List(Of String)
+        Dim done As New HashSet(Of Form), filling As Form = Nothing
         opened.Clear()
         Return Dialogs(action, Function(f)
                                    If done.Add(f) Then opened.Add(f.GetType().Name)
                                    If TypeOf f Is T AndAlso fill IsNot Nothing Then
                                        Dim go = fill
                                        fill = Nothing
-                                       f.BeginInvoke(Sub() go(CType(f, T)))
-                                       Return True
+                                       filling = f
+                                       f.BeginInvoke(Sub()
+                                                         go(CType(f, T))
+                                                         filling = Nothing
+                                                     End Sub)
                                    End If
-                                   Return False
-                               End Function, yes)
+                                   Return f Is filling
+                               End Function)
     End Function
 
     Private Shared Function Grid(ByVal f As Form, Optional ByVal name As String = "c1fgcust") As C1FlexGrid
