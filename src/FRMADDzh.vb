@@ -25,7 +25,7 @@ Public Class FRMADDzh
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnsave.Click
         If txtcode.Text = "" Then
-            MsgBox("请输入编号。", MsgBoxStyle.Information, "账户管理")
+            MsgBox("请输入账户名称。", MsgBoxStyle.Information, "账户管理")
             Exit Sub
         End If
         Dim SysData As OleDbConnection = New OleDbConnection(strsysdata)
@@ -192,7 +192,7 @@ Public Class FRMADDzh
     ''' </summary>
     Private Sub FRMADDDEPT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         initdata()
-        If intdeptid <> 0 Then initdate()
+        If intdeptid <> 0 Then initdate() Else combozb.SelectedIndex = 0
     End Sub
     Private Sub initdata()
         Dim SysData As OleDbConnection = New OleDbConnection(strsysdata)

@@ -3,6 +3,10 @@ Imports System.IO
 
 Public Class FRMCUST
 
+    Private Sub FRMCUST_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        initdata("")
+    End Sub
+
     Private Sub btnadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnadd.Click
         ' Passes 0 where editing passes the row's fid.
         Dim frm As New FRMADDcust(0)
@@ -87,6 +91,7 @@ Public Class FRMCUST
     Private Sub btnyr_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnyr.Click
         Dim frm As New FRMYRWLDW
         frm.ShowDialog()
+        txtcode_TextChanged(Nothing, Nothing)
 
     End Sub
 

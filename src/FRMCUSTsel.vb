@@ -13,6 +13,10 @@ Public Class FRMCUSTsel
         InitializeComponent()
     End Sub
 
+    Private Sub FRMCUSTsel_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        initdata("")
+    End Sub
+
     Private Sub btnadd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnadd.Click
         Dim c As New FRMADDcust(0)
         c.ShowDialog()

@@ -98,7 +98,7 @@ Public Class FRMzy
                 cmdwarehouse.CommandText = "update XIN_USER set  fdeleted =-1 where fid =" & iwarehouse
                 cmdwarehouse.ExecuteNonQuery()
                 covwarehouse.Close()
-                MsgBox("产品 " & c1fgcust.Item(c1fgcust.Row, 2) & " 已被删除。", MsgBoxStyle.Information, "职员管理")
+                MsgBox("职员 " & c1fgcust.Item(c1fgcust.Row, 2) & " 已被删除。", MsgBoxStyle.Information, "职员管理")
                 ' The row is removed from the grid without a reload, so other rows keep their
                 ' numbers.
                 c1fgcust.Rows.Remove(c1fgcust.Row)

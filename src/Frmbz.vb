@@ -81,6 +81,7 @@ Public Class Frmbz
                 Dim frmaddtype As FRMADDbz
                 frmaddtype = New FRMADDbz(0)
                 frmaddtype.ShowDialog()
+                initdata("")
             Case "修改"
                 ' Row 0 is the header, and the numeric check skips rows with no FID in the last
                 ' column.
@@ -88,6 +89,7 @@ Public Class Frmbz
                     Dim frmaddtype As FRMADDbz
                     frmaddtype = New FRMADDbz(CInt(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)))
                     frmaddtype.ShowDialog()
+                    initdata("")
 
                 End If
             Case "删除"
@@ -130,7 +132,7 @@ Public Class Frmbz
                             cmd.CommandText = "delete from CurrencyType where fid = ?"
                             cmd.ExecuteNonQuery()
                             con.Close()
-                            MsgBox("币种 " & c1fgcust(c1fgcust.Row, 2) & " " & "已被删除。", _
+                            MsgBox("币种 " & c1fgcust(c1fgcust.Row, 1) & " " & "已被删除。", _
                                    MsgBoxStyle.Information, _
                                    "币种设置")
                             c1fgcust.Rows.Remove(c1fgcust.Row)
@@ -162,6 +164,7 @@ Public Class Frmbz
             Dim frmaddtype As FRMADDbz
             frmaddtype = New FRMADDbz(CInt(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)))
             frmaddtype.ShowDialog()
+            initdata("")
 
         End If
     End Sub
