@@ -44,7 +44,7 @@ Public Class FRMADDhsxm
             cmd.Parameters.Clear()
             If isExists Then
                 cn.Close()
-                MsgBox("已经存在名称为 " & txtcode.Text & " 的摘要，请输入一个新的摘要。", MsgBoxStyle.Information, "核算项目")
+                MsgBox("已经存在名称为 " & txtcode.Text & " 的核算项目，请输入一个新的核算项目。", MsgBoxStyle.Information, "核算项目")
                 Exit Sub
             Else
                 If intdeptid = 0 Then
