@@ -43,7 +43,7 @@ Public Class FRMADDYHdzd
             conn.Open()
 
             ' The rate stays 0 when the account book has no matching currency row.
-            cmd.CommandText = "SELECT CurrencyType.ExchangeRate FROM AccountBookInfo INNER JOIN CurrencyType ON AccountBookInfo.FCurrency = CurrencyType.FID WHERE (((AccountBookInfo.FID)=" & intzh & ")))"
+            cmd.CommandText = "SELECT CurrencyType.ExchangeRate FROM AccountBookInfo INNER JOIN CurrencyType ON AccountBookInfo.FCurrency = CurrencyType.FID WHERE (((AccountBookInfo.FID)=" & intzh & "))"
             Dim hl As Single
             hl = 0
             Dim dr_a As OleDbDataReader

@@ -632,8 +632,8 @@ Public Class FRMZYDZ
 
                 End If
 
-            ' Clears the match state of every journal and statement row that fits the current
-            ' filter, then deletes their cbrelate rows.
+            ' Deletes the cbrelate rows of every journal and statement row that fits the current
+            ' filter, then clears their match state (the deletes select by that state).
             Case "取消全部"
                 If MsgBox("确定要取消全部对账状态吗？", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "提示") = MsgBoxResult.Yes Then
                     Dim dbconn As New OleDbConnection(strsysdata)
@@ -659,11 +659,11 @@ Public Class FRMZYDZ
                             dbcom.Transaction = mystran
                             ' Each statement contains strselstring exactly once, so the same
                             ' positional parameters serve all three commands in the same order.
-                            dbcom.CommandText = "update bookofaccount set fCheckOffFlag =0 where (fbooktype =1 OR fbooktype =2) AND   " & strselstring
-                            dbcom.ExecuteNonQuery()
                             dbcom.CommandText = "delete from cbrelate where CashID in (select fid from bookofaccount  where fbooktype =1  AND   " & strselstring & ")"
                             dbcom.ExecuteNonQuery()
                             dbcom.CommandText = ("delete from cbrelate where BankID in (select fid from bookofaccount  where fbooktype =2  AND   " & strselstring & ")")
+                            dbcom.ExecuteNonQuery()
+                            dbcom.CommandText = "update bookofaccount set fCheckOffFlag =0 where (fbooktype =1 OR fbooktype =2) AND   " & strselstring
                             dbcom.ExecuteNonQuery()
                             mystran.Commit()
                             dbconn.Close()

@@ -19,7 +19,7 @@ Public Class Frmyhrjz
         ' Column 14 holds the entry's FID. Opening and total rows have it emptied, so only entry
         ' rows open the editor.
         If c1fgcust.Row >= 1 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, 14)) AndAlso Not c1fgcust(c1fgcust.Row, 14) = 0 Then
-            Dim newfrm As New FRMADDxjz(CInt(c1fgcust(c1fgcust.Row, 14)), intzh, 1, datebegin, dateend)
+            Dim newfrm As New FRMADDYHRJZ(CInt(c1fgcust(c1fgcust.Row, 14)), intzh, 1, datebegin, dateend)
             newfrm.ShowDialog()
         End If
     End Sub

@@ -171,10 +171,10 @@ Public Class frmyhdzd
         Dim srccmd As New OleDbCommand
         srccmd.Connection = srccon
         Dim dblMoney As Double = 0
-        Dim CloseOffDate As Date
+        Dim CloseOffDate, datebook As Date
         Try
             srccon.Open()
-            srccmd.CommandText = "select fid,prebalance,closeoffdate from accountbookinfo where  bookname =?"
+            srccmd.CommandText = "select fid,bankprebalance,closeoffdate,CreateDate from accountbookinfo where  bookname =?"
             srccmd.Parameters.AddWithValue("@bookname", combolx.Text)
 
             Dim srcdr As OleDbDataReader = srccmd.ExecuteReader()
@@ -184,6 +184,7 @@ Public Class frmyhdzd
                 intzh = srcdr(0)
                 dblMoney = srcdr(1)
                 CloseOffDate = srcdr(2)
+                datebook = srcdr(3)
             End If
 
             srcdr.Close()
@@ -235,13 +236,13 @@ Public Class frmyhdzd
                   "BookOfAccount.FSummary, BookOfAccount.FOppCo, BookOfAccount.FMoney, BookOfAccount.FExchangeRate, " & _
                   "BookOfAccount.FMoneyDirect, BookOfAccount.FDept, BookOfAccount.FPayee, BookOfAccount.FItem, BookOfAccount.FID, " & _
                   "BookOfAccount.FAudited,FCheckOffFlag FROM BookOfAccount " & _
-                  "where  fbooktype =2 and fdate >=#" & Me.datebegin & "# and fdate <=#" & Me.dateend & "# and faccountbookid=" & Me.intzh & " order by fdate,fid"
+                  "where  fbooktype =2 and fdate >=#" & datebook & "# and fdate >=#" & Me.datebegin & "# and fdate <=#" & Me.dateend & "# and faccountbookid=" & Me.intzh & " order by fdate,fid"
             dsmx.SelectCommand = srccmd
             dsmx.Fill(dateswz)
 
 
             Dim rowscount As Short = 0
-            srccmd.CommandText = "select distinct fdate from bookofaccount where fbooktype =2 and   fdate >=#" & Me.datebegin & "# and fdate <=#" & Me.dateend & "#  and faccountbookid=" & Me.intzh & " order by fdate"
+            srccmd.CommandText = "select distinct fdate from bookofaccount where fbooktype =2 and fdate >=#" & datebook & "# and   fdate >=#" & Me.datebegin & "# and fdate <=#" & Me.dateend & "#  and faccountbookid=" & Me.intzh & " order by fdate"
             Dim dateswz2 As New System.Data.DataTable
 
             dsmx.SelectCommand = srccmd
@@ -255,9 +256,9 @@ Public Class frmyhdzd
 
             Me.c1fgcust.Rows.Count = rowscount
 
-            ' Opening balance is the account's prebalance plus every entry dated before the period
-            ' start.
-            srccmd.CommandText = "select sum(fmoney) from bookofaccount where fbooktype =2  and  faccountbookid=" & Me.intzh & " and fdate < #" & Me.datebegin & "#"
+            ' Opening balance is the bank's opening balance (bankprebalance) plus every entry from
+            ' CreateDate up to the period start.
+            srccmd.CommandText = "select sum(fmoney) from bookofaccount where fbooktype =2 and fdate >=#" & datebook & "#  and  faccountbookid=" & Me.intzh & " and fdate < #" & Me.datebegin & "#"
             srcdr = srccmd.ExecuteReader
             srcdr.Read()
             If Not IsDBNull(srcdr(0)) Then
