@@ -267,10 +267,13 @@ Public Class FRMZYDZ
                 End If
                 c1fg2.SetData(n, 8, dt2.Rows(m)("fid"))
             Next
+            Dim hj(3) As Double
             ' Matched rows become read-only and their selection column is set to False, so only
             ' unmatched rows can be ticked for a manual match.
             For m = 1 To c1fgysk.Rows.Count - 1
+                hj(0) += c1fgysk(m, 4) - c1fgysk(m, 5)
                 If c1fgysk(m, 6) Then
+                    hj(1) += c1fgysk(m, 4) - c1fgysk(m, 5)
                     c1fgysk.Rows(m).AllowEditing = False
                     c1fgysk.SetData(m, 9, False)
 
@@ -281,7 +284,9 @@ Public Class FRMZYDZ
 
             Next
             For m = 1 To c1fg2.Rows.Count - 1
+                hj(2) += c1fg2(m, 4) - c1fg2(m, 5)
                 If c1fg2(m, 6) Then
+                    hj(3) += c1fg2(m, 4) - c1fg2(m, 5)
                     c1fg2.Rows(m).AllowEditing = False
                     c1fg2.SetData(m, 9, False)
                 Else
@@ -290,6 +295,9 @@ Public Class FRMZYDZ
                 End If
 
             Next
+            ' Totals (debit - credit) of each grid and of its reconciled rows.
+            label4.Text = "      金额合计：" & Format(hj(0), "###,##0.00") & "                                            对账合计：" & Format(hj(1), "###,##0.00")
+            label5.Text = "金额合计：" & Format(hj(2), "###,##0.00") & "                                            对账合计：" & Format(hj(3), "###,##0.00")
 
         Catch ex As Exception
             If dbconn.State = ConnectionState.Open Then

@@ -119,6 +119,8 @@ Namespace Global.C1.Win.C1FlexGrid
 
         Public Function SetData(row As Integer, col As Integer, value As Object, Optional coerce As Boolean = True) As Boolean
             CheckCell(row, col)
+            ' A boolean column holds Boolean values: numbers are coerced, as a Boolean DataType column does.
+            If coerce AndAlso Cols(col).IsBoolean AndAlso row >= Rows.Fixed AndAlso IsNumber(value) Then value = CBool(value)
             Rows(row).Cell(col).Value = value
             Invalidate()
             Return True
