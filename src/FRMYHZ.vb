@@ -17,7 +17,7 @@ Public Class FRMYHZ
         If c1fgcust.Row >= 1 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, 14)) AndAlso (Not c1fgcust(c1fgcust.Row, 14) = 0) Then
             ' Unposted entries without a check-off flag open in mode 0 and reload afterwards; any
             ' other entry opens in mode 1 with no reload.
-            If c1fgcust(c1fgcust.Row, 15) = 0 And Not c1fgcust(c1fgcust.Row, 16) Then
+            If c1fgcust(c1fgcust.Row, 15) = 0 And Not CBool(c1fgcust(c1fgcust.Row, 16)) Then
                 Dim frm As New FRMADDYHRJZ(c1fgcust(c1fgcust.Row, 14), intzh, 0, datebegin, dateend)
                 frm.ShowDialog()
                 Dim i As Integer = c1fgcust.Row

@@ -151,7 +151,7 @@ Public Class BankTests
     End Sub
 
     <Fact>
-    Public Sub B2_PostsAndUnpostsOneEntryAndAllOfThePeriod()
+    Public Sub B2_PostsAndUnpostsOneEntryAndAllOfThePeriodAndAReconciledEntryOpensReadOnly()
         Dim book = NewBank(1000, 1000)
         Entry(book, 1, "2024-03-05", 100, "", "a")
         Entry(book, 1, "2024-03-05", -40, "", "b")
@@ -169,6 +169,13 @@ Public Class BankTests
         Assert.Equal("0 -1admin 0", audited())
         Click(f, "ToolStripButton8_Click")
         Assert.Equal("0 0 0", audited())
+
+        Query("update BookOfAccount set FCheckOffFlag = 1 where fsummary = 'a'")
+        Invoke(f, "initdata2")
+        g.Row = 2
+        Dim editable As Boolean = True
+        Modal(Sub() Click(f, "c1fgcust_DoubleClick"), Fill(Of FRMADDYHRJZ)(Sub(d) editable = Ctl(Of Button)(d, "btnok").Enabled))
+        Assert.False(editable)
         f.Close()
     End Sub
 
