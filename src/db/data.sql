@@ -68,7 +68,7 @@ CREATE TABLE XIN_PRINTSYS2(fid INTEGER, frow INTEGER, fwidth FLOAT);
 -- administrator is empty; acl AccCtrl 1 grants a module (checkright).
 INSERT INTO sysparam(FID, FName, FValue, FDescription) VALUES
   (12, '公司全称', '', NULL), (13, '地址', '', NULL), (14, '年度', '2024', NULL), (15, '建账日期', '', NULL),
-  (16, '账套名称', '', NULL), (17, 'XJLL', '0', '222'), (18, 'UpLinkSys', '1', NULL), (19, 'UpLinkDBServer', '', NULL),
+  (16, '账套名称', '', NULL), (17, 'XJLL', '0', '222'), (18, 'UpLinkSys', '', NULL), (19, 'UpLinkDBServer', '', NULL),
   (20, 'UpLinkDBname', '', NULL), (21, 'UpLinkDBUser', '', NULL), (22, 'UpLinkDBPW', '', NULL),
   (23, 'BankBillConverse', '0', NULL), (24, 'ChequeBookOpt1', '0', NULL), (25, 'Period1', '0', NULL),
   (26, 'Period2', '0', NULL), (27, 'XM', '0', '项目'), (28, 'SH', '0', '是否审核');
