@@ -200,6 +200,8 @@ Partial Public Class Formmain
 
                 ' With linking off, none of the UpLink connection settings are read.
                 flaglinksuccess = False
+                ' A numeric value is kept as the server type (2 turns FRMZzDZ's downloads off).
+                If IsNumeric(mdatar.Item(0)) Then strsysservertype = mdatar.Item(0)
 
             Else
                 ' The reader must be closed before the same command runs its next query on this
