@@ -283,6 +283,7 @@ Public Class FRMZzDZ
             ") AND (ccode = '" & Replace(subandname(0), "'", "''") & "')"
             da.Fill(dt)
         Catch ex As Exception
+            Return ' nothing downloaded: the period's local lines and matches stay
         Finally
             cn.Dispose()
         End Try
@@ -300,11 +301,11 @@ Public Class FRMZzDZ
                 Dim strsql As String
                 Dim strdata As String = ""
                 cmt.Transaction = tran
-                cmt.CommandText = "update bookofaccount set FCheckOffAccFlag =0 where fid in (select fcashid from zzdz where faccountid in (select fid from  accvouch where fperiod =" & arrselstr(2) & " ))"
+                cmt.CommandText = "update bookofaccount set FCheckOffAccFlag =0 where fid in (select fcashid from zzdz where faccountid in (select fid from  accvouch where fperiod =" & arrselstr(2) & " and fbookid =" & arrselstr(0) & "))"
                 cmt.ExecuteNonQuery()
-                cmt.CommandText = "delete  from zzdz where faccountid in (select fid from  accvouch where fperiod =" & arrselstr(2) & " )"
+                cmt.CommandText = "delete  from zzdz where faccountid in (select fid from  accvouch where fperiod =" & arrselstr(2) & " and fbookid =" & arrselstr(0) & ")"
                 cmt.ExecuteNonQuery()
-                cmt.CommandText = "delete from accvouch where fperiod =" & arrselstr(2)
+                cmt.CommandText = "delete from accvouch where fperiod =" & arrselstr(2) & " and fbookid =" & arrselstr(0)
                 cmt.ExecuteNonQuery()
                 For i = 0 To CShort(dt.Rows.Count - 1)
                     strdata = " values(" & arrselstr(0) & "," & dt.Rows(i).Item("i_id") & "," & _
@@ -755,7 +756,7 @@ Public Class FRMZzDZ
                 If frmsel.ShowDialog() = Windows.Forms.DialogResult.OK Then
                     strsel = frmsel.strreturn
                     Call initdatagx()
-                    Timer1.Enabled = False
+                    Timer1.Enabled = True
                 End If
 
             Case "刷新"
