@@ -20,6 +20,17 @@ Public Class UplinkTests
         Private count As Integer
 
         Public Sub New()
+            ' A Formmain made by another test class keeps its timers (it has no Dispose of its components): let their
+            ' one tick each run here rather than inside a test of this class.
+            Dialogs(Sub()
+                        Dim until = Date.Now.AddMilliseconds(300)
+                        Do While Date.Now < until
+                            Try
+                                Application.DoEvents()
+                            Catch
+                            End Try
+                        Loop
+                    End Sub)
             Root = AppDomain.CurrentDomain.BaseDirectory
             Do Until Directory.Exists(Path.Combine(Root, "stubs", "SqlServer"))
                 Root = Path.GetDirectoryName(Root.TrimEnd(Path.DirectorySeparatorChar))
@@ -225,6 +236,7 @@ Public Class UplinkTests
             Assert.Equal(expected(mode), Pairs())
         Next
         Assert.Equal("自动对账完成，没有找到匹配账目。", Auto(f, 3))
+        f.Dispose()
     End Sub
 
     <Fact>
@@ -248,6 +260,7 @@ Public Class UplinkTests
         top.Row = 2
         Bar(f, "取消对账")
         Assert.Empty(Pairs())
+        f.Dispose()
     End Sub
 
     <Fact>
@@ -271,6 +284,8 @@ Public Class UplinkTests
         Bar(cash, "全部下载")
         Assert.Equal("101,102", Lines(1))
         Assert.Equal({"101-1"}, Pairs())
+        cash.Dispose()
+        bank.Dispose()
     End Sub
 
     ''' <summary>Sets the link as the settings dialog saves it, then runs the main window's check after login.</summary>
