@@ -76,6 +76,7 @@ Public Class UplinkTests
         Public Sub Dispose() Implements IDisposable.Dispose
             server.Kill()
             server.WaitForExit()
+            Directory.Delete(Folder, True)
         End Sub
     End Class
 
