@@ -601,7 +601,11 @@ Partial Public Class Formmain
     End Sub
 
     Private Sub LinkLabel10_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel10.LinkClicked
-        System.Diagnostics.Process.Start("http://www.cashier-forum.example/")
+        Try
+            System.Diagnostics.Process.Start("http://www.cashier-forum.example/")
+        Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information, "提示")
+        End Try
     End Sub
 
     Private Sub Panel43_click(ByVal sender As Object, ByVal e As EventArgs) Handles Panel43.Click, LinkLabel43.Click, PictureBox43.Click
