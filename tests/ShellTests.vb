@@ -35,18 +35,9 @@ Public Class ShellTests
         End If
     End Sub
 
-    ''' <summary>The template FRMxzt copies, beside the program.</summary>
-    Private Shared ReadOnly Property Template As String
-        Get
-            Return Path.Combine(Application.StartupPath, "data.dll")
-        End Get
-    End Property
-
-    Private Shared ReadOnly Property DataDir As String
-        Get
-            Return Path.Combine(Application.StartupPath, "data")
-        End Get
-    End Property
+    ' The template FRMxzt copies, beside the program, and the folder the login forms list.
+    Private Shared ReadOnly Template As String = Path.Combine(Application.StartupPath, "data.dll")
+    Private Shared ReadOnly DataDir As String = Path.Combine(Application.StartupPath, "data")
 
     ''' <summary>A set made from the template in StartupPath\data, with admin logged into it.</summary>
     Private Shared Sub StartupSet(ByVal name As String)
