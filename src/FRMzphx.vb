@@ -79,7 +79,7 @@ Public Class FRMzphx
                     Return
                 End If
             Case "千万"
-                If numje.Value > 100000000 Then
+                If numje.Value > 10000000 Then
                     MsgBox("超出限额（千万）。", MsgBoxStyle.OkOnly, "提示")
                     Return
                 End If

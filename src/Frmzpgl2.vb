@@ -354,8 +354,8 @@ Public Class Frmzpgl2
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         If c1fgcust.Row >= 1 Then
             If IsNumeric(c1fgcust(c1fgcust.Row, 16)) Then
-                ' The prompt shows the column-0 running number, not the cheque number in column 1.
-                If MsgBox("确定要删除号码为 " & c1fgcust(c1fgcust.Row, 0) & " " + "的支票吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "提示") = MsgBoxResult.Yes Then
+                ' The prompt names the cheque number in column 1.
+                If MsgBox("确定要删除号码为 " & c1fgcust(c1fgcust.Row, 1) & " " + "的支票吗？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "提示") = MsgBoxResult.Yes Then
                     Dim cn As New OleDbConnection(strsysdata)
                     Dim cmd As New OleDbCommand
                     cmd.Connection = cn
