@@ -123,19 +123,13 @@ Public Class FRMADDcdhp
                 combozt.Text = myReader("zt")
 
 
-                ' Only the date belonging to the current status is loaded. The other status
-                ' pickers keep their present values.
-                Select Case combozt.Text
-                    Case "转让"
-                        txtzrr.Text = IIf(IsDBNull(myReader("Fzrr")), "", myReader("Fzrr"))
-                        datezrrq.Value = IIf(IsDBNull(myReader("zrr")), Now.Date, myReader("zrr"))
-                    Case "托收"
-                        datewt.Value = IIf(IsDBNull(myReader("tsrq")), Now.Date, myReader("tsrq"))
-                    Case "贴现"
-                        datetxrq.Value = IIf(IsDBNull(myReader("txrq")), Now.Date, myReader("txrq"))
-                    Case "到账"
-                        datedz.Value = IIf(IsDBNull(myReader("dzrq")), Now.Date, myReader("dzrq"))
-                End Select
+                ' Every status's date and the transferor are loaded, because the update writes
+                ' them all back.
+                txtzrr.Text = IIf(IsDBNull(myReader("Fzrr")), "", myReader("Fzrr"))
+                datezrrq.Value = IIf(IsDBNull(myReader("zrr")), Now.Date, myReader("zrr"))
+                datewt.Value = IIf(IsDBNull(myReader("tsrq")), Now.Date, myReader("tsrq"))
+                datetxrq.Value = IIf(IsDBNull(myReader("txrq")), Now.Date, myReader("txrq"))
+                datedz.Value = IIf(IsDBNull(myReader("dzrq")), Now.Date, myReader("dzrq"))
 
                 ' Setting the rate fires txttxl_TextChanged and recomputes numtxje. Ftxje must be
                 ' read after it so the stored discount amount wins.
@@ -163,6 +157,8 @@ Public Class FRMADDcdhp
             mycn.Close()
             ' Applied after the record is read, so it overrides the stored status.
             If Not strcz = "" Then combozt.Text = strcz
+            ' A new bill starts as 可用.
+            If combozt.SelectedIndex < 0 Then combozt.SelectedIndex = 0
 
         Catch myex As Exception
             If mycn.State = ConnectionState.Open Then mycn.Close()

@@ -38,6 +38,7 @@ Public Class frmcdhp
                     End If
                     Dim frm2 As New FRMADDcdhp(c1fgcust(c1fgcust.Row, 9), "")
                     frm2.ShowDialog()
+                    initdata2()
                 End If
             End If
 
@@ -279,6 +280,8 @@ Public Class frmcdhp
             c1fgcust.SetData(xh, 5, dcount)
             c1fgcust.SetData(xh, 6, "")
             c1fgcust.SetData(xh, 7, "")
+            c1fgcust.SetData(xh, 0, "")
+            c1fgcust.SetData(xh, 8, "")
             c1fgcust.SetData(xh, 9, "")
         Catch ex As Exception
             If con.State = ConnectionState.Open Then
@@ -414,10 +417,11 @@ Public Class frmcdhp
         If c1fgcust.Row >= 1 Then
             If IsNumeric(c1fgcust(c1fgcust.Row, 9)) Then
                 ' A positive id is required, which excludes the header, the total row and rows
-                ' without an id. The grid is not reloaded after these dialogs close.
+                ' without an id. The grid is reloaded after these dialogs close.
                 If c1fgcust(c1fgcust.Row, 9) > 0 Then
                     Dim frm As New FRMADDcdhp(c1fgcust(c1fgcust.Row, 9), "转让")
                     frm.ShowDialog()
+                    initdata2()
                 End If
             End If
         End If
@@ -429,6 +433,7 @@ Public Class frmcdhp
                 If c1fgcust(c1fgcust.Row, 9) > 0 Then
                     Dim frm As New FRMADDcdhp(c1fgcust(c1fgcust.Row, 9), "托收")
                     frm.ShowDialog()
+                    initdata2()
                 End If
             End If
         End If
@@ -440,6 +445,7 @@ Public Class frmcdhp
                 If c1fgcust(c1fgcust.Row, 9) > 0 Then
                     Dim frm As New FRMADDcdhp(c1fgcust(c1fgcust.Row, 9), "到账")
                     frm.ShowDialog()
+                    initdata2()
                 End If
             End If
         End If
@@ -451,6 +457,7 @@ Public Class frmcdhp
                 If c1fgcust(c1fgcust.Row, 9) > 0 Then
                     Dim frm As New FRMADDcdhp(c1fgcust(c1fgcust.Row, 9), "贴现")
                     frm.ShowDialog()
+                    initdata2()
                 End If
             End If
         End If
