@@ -126,13 +126,13 @@ Public Class Frmjk
                     ' to month 5 day 25. A start in month 1 reaches back to December of the
                     ' previous year.
                     If values(2) = 1 Then
-                        datebegin = CStr(CInt(currentdateorg.Year) - 1) & "-12-" & CStr(period2) '新月月初
+                        datebegin = New Date(currentdateorg.Year - 1, 12, Math.Min(period, 31)).AddDays(1) '新月月初
 
                     Else
-                        datebegin = CStr(currentdateorg.Year) & "-" & CStr(values(2) - 1) & "-" & CStr(period2) '新月月初
+                        datebegin = New Date(currentdateorg.Year, values(2) - 1, Math.Min(period, Date.DaysInMonth(currentdateorg.Year, values(2) - 1))).AddDays(1) '新月月初
                     End If
 
-                    dateend = CStr(currentdateorg.Year) & "-" & values(3) & "-" & CStr(period)  '月末
+                    dateend = New Date(currentdateorg.Year, values(3), Math.Min(period, Date.DaysInMonth(currentdateorg.Year, values(3))))  '月末
                 End If
                 '取期初数--------当前日------
             Else

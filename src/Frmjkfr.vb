@@ -125,11 +125,11 @@ Public Class Frmjkfr
                 Else
 
                     If strs(2) = 1 Then
-                        datebegin = CDate(fregisterdate.Year - 1 & "-12-" & speryear2)
+                        datebegin = New Date(fregisterdate.Year - 1, 12, Math.Min(speryear, 31)).AddDays(1)
                     Else
-                        datebegin = CDate(fregisterdate.Year & "-" & strs(2) - 1 & "-" & speryear2)
+                        datebegin = New Date(fregisterdate.Year, strs(2) - 1, Math.Min(speryear, Date.DaysInMonth(fregisterdate.Year, strs(2) - 1))).AddDays(1)
                     End If
-                    dateend = CDate(fregisterdate.Year & "-" & strs(3) & "-" & speryear)
+                    dateend = New Date(fregisterdate.Year, strs(3), Math.Min(speryear, Date.DaysInMonth(fregisterdate.Year, strs(3))))
                 End If
 
 
