@@ -23,15 +23,6 @@ Public Class BankTests
         Return CLng(Query("select max(fid) from BookOfAccount").Rows(0)(0))
     End Function
 
-    ''' <summary>Shows the form as the program does and runs the first tick of its load timer.</summary>
-    Private Shared Function Open(Of T As Form)(ByVal f As T) As T
-        f.Show()
-        If f.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) IsNot Nothing Then
-            Invoke(f, "Timer1_Tick", Nothing, EventArgs.Empty)
-        End If
-        Return f
-    End Function
-
     Private Shared Function Fill(Of T As Form)(ByVal a As Action(Of T)) As KeyValuePair(Of Type, Action(Of Form))
         Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) a(CType(f, T)))
     End Function
@@ -60,18 +51,6 @@ Public Class BankTests
                                    End If
                                    Return busy.Contains(f)
                                End Function)
-    End Function
-
-    Private Shared Sub Press(ByVal f As Form, ByVal button As String)
-        Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(Ctl(Of ToolBarButton)(f, button)))
-    End Sub
-
-    Private Shared Function Grid(ByVal f As Form, Optional ByVal name As String = "c1fgcust") As C1FlexGrid
-        Return Ctl(Of C1FlexGrid)(f, name)
-    End Function
-
-    Private Shared Function Line(ByVal g As C1FlexGrid, ByVal r As Integer, ParamArray cols() As Integer) As String
-        Return String.Join("|", cols.Select(Function(c) Convert.ToString(g(r, c))))
     End Function
 
     Private Shared Function Num(ByVal f As Form, ByVal name As String) As NumericUpDown

@@ -20,15 +20,6 @@ Public Class CashTests
                             " values({0},'{1} 00:00:00','{2}','{2}',{3},{4},1,0,{5},{6},'{7}',0)", book, d, text, If(money < 0, 1, 0), money, booktype, audited, xjll))
     End Sub
 
-    ''' <summary>Opens a form as the program does and runs its first Timer1 tick (the load).</summary>
-    Private Shared Function Open(Of T As Form)(ByVal f As T) As T
-        f.Show()
-        If f.GetType().GetMethod("Timer1_Tick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) IsNot Nothing Then
-            Invoke(f, "Timer1_Tick", Nothing, EventArgs.Empty)
-        End If
-        Return f
-    End Function
-
     ''' <summary>Runs the action; the first modal T that opens gets fill, any other modal window is cancelled
     ''' (T too once fill is done). The names of the modal forms go to opened; returns the message boxes.</summary>
     Private Shared Function Run(Of T As Form)(ByVal action As Action, ByVal fill As Action(Of T)) As List(Of String)
@@ -49,21 +40,9 @@ Public Class CashTests
                                End Function)
     End Function
 
-    Private Shared Function Grid(ByVal f As Form, Optional ByVal name As String = "c1fgcust") As C1FlexGrid
-        Return Ctl(Of C1FlexGrid)(f, name)
-    End Function
-
-    Private Shared Function Line(ByVal g As C1FlexGrid, ByVal r As Integer, ParamArray cols() As Integer) As String
-        Return String.Join("|", cols.Select(Function(c) Convert.ToString(g(r, c))))
-    End Function
-
     Private Shared Function Tool(ByVal f As Form, ByVal name As String) As ToolStripButton
         Return Ctl(Of ToolStripButton)(f, name)
     End Function
-
-    Private Shared Sub Press(ByVal f As Form, ByVal button As String)
-        Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(Ctl(Of ToolBarButton)(f, button)))
-    End Sub
 
     <Fact>
     Public Sub C1_CashBookListsThePeriodWithDailyAndPeriodTotals()

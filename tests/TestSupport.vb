@@ -86,6 +86,28 @@ Public Module TestSupport
         Return CType(target.GetType().GetField(name, Hidden).GetValue(target), T)
     End Function
 
+    ''' <summary>Shows the form and runs its Timer1 tick at once (the lists load from it).</summary>
+    Public Function Open(Of T As Form)(ByVal f As T) As T
+        f.Show()
+        If f.GetType().GetMethod("Timer1_Tick", Hidden) IsNot Nothing Then Invoke(f, "Timer1_Tick", Nothing, EventArgs.Empty)
+        Return f
+    End Function
+
+    ''' <summary>Clicks a button of the form's ToolBar1.</summary>
+    Public Sub Press(ByVal f As Form, ByVal button As String)
+        Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(Ctl(Of ToolBarButton)(f, button)))
+    End Sub
+
+    ''' <summary>A grid of the form.</summary>
+    Public Function Grid(ByVal f As Form, Optional ByVal name As String = "c1fgcust") As C1.Win.C1FlexGrid.C1FlexGrid
+        Return Ctl(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, name)
+    End Function
+
+    ''' <summary>Cells of a grid row joined with "|".</summary>
+    Public Function Line(ByVal g As C1.Win.C1FlexGrid.C1FlexGrid, ByVal r As Integer, ParamArray cols() As Integer) As String
+        Return String.Join("|", cols.Select(Function(c) Convert.ToString(g(r, c))))
+    End Function
+
     ''' <summary>Rows of a query on the current account set's file, read directly with SQLite.</summary>
     Public Function Query(ByVal sql As String) As DataTable
         Dim dt As New DataTable
