@@ -1,6 +1,8 @@
 ' Stand-in for the C1FlexGrid grid control (namespace C1.Win.C1FlexGrid), written from the program's callers:
 ' cells with fixed header rows/columns, styles and formats, row selection and its events, in-cell editing,
-' the ColumnInfo layout text (format in the team's contract) and SaveExcel writing an .xls file through NPOI.
+' the ColumnInfo layout text and SaveExcel writing an .xls file through NPOI.
+' ColumnInfo (this stand-in's own plain format, held in the forms' .resx files): "<cols>,<fixed cols>|<col 0>|<col 1>|..."
+' with each column "Caption;Width[;Flags[;Format]]"; flags H hidden, E editable, B check box, R right, C centred.
 Imports System.ComponentModel
 Imports NPOI.HSSF.UserModel
 Imports NPOI.SS.UserModel
