@@ -63,13 +63,13 @@ Public Class FRMADDzh
                 ' value, and each later AddWithValue must follow the order of its ? in the text.
                 odcmd.Parameters.Clear()
                 If intdeptid = 0 Then
-                    odcmd.CommandText = "insert into AccountBookInfo(BookName, Description, BookType, CreateDate, PreBalance, PreDebit, PreCredit, BankPreBalance, CloseOffDate, UsedFlag, BankName, BankAccount, CompanyName, FCurrency, SubjectCode) values(?,?," & CInt(combozb.SelectedIndex) & ",#" & daterq.Value & "#," & numbegin.Value & "," & numjf.Value & "," & numdf.Value
+                    odcmd.CommandText = "insert into AccountBookInfo(BookName, Description, BookType, CreateDate, PreBalance, PreDebit, PreCredit, BankPreBalance, CloseOffDate, UsedFlag, BankName, BankAccount, CompanyName, FCurrency, SubjectCode) values(?,?," & CInt(combozb.SelectedIndex) & ",#" & daterq.Value.Date & "#," & numbegin.Value & "," & numjf.Value & "," & numdf.Value
                     odcmd.Parameters.AddWithValue("@BookName", txtcode.Text)
                     odcmd.Parameters.AddWithValue("@Description", txtname.Text)
                     If combozb.SelectedIndex = 0 Then
                         ' The cash branch adds no parameters, so the statement keeps exactly three
                         ' ?: name, description and subject code.
-                        odcmd.CommandText &= ",0,#" & daterq.Value & "#,0,'','','',"
+                        odcmd.CommandText &= ",0,#" & daterq.Value.Date & "#,0,'','','',"
                     Else
                         odcmd.CommandText &= "," & numdz.Value & ",#" & Format(daterq.Value, "yyyy-MM-dd") & "#,0,?,?,?,"
                         odcmd.Parameters.AddWithValue("@BankName", txtkhh.Text)

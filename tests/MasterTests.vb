@@ -47,10 +47,13 @@ Public Class MasterTests
     <Fact>
     Public Sub M1AccountsAddCashAndBankEnableWhenReconciledDisableAndDelete()
         NewSet()
+        Query("update sysparam set fvalue ='" & Date.Today.Year & "' where fid =14")
         Dim list = Shown(New FRMzh)
         Dim cash = Save(Of FRMADDzh)("Button1_Click", Sub(d) Ctl(Of TextBox)(d, "txtcode").Text = "现金")
         Assert.Contains("保存成功。", Dialogs(Sub() Tool(list, "新建账户"), cash))
         Assert.Equal(0, Count("select BookType from AccountBookInfo where BookName='现金'"))
+        ' The opening date is a day: entries of that day count in the reports (createdate <= fdate).
+        Assert.Equal(0, Count("select count(*) from AccountBookInfo where time(CreateDate) <> '00:00:00' or time(CloseOffDate) <> '00:00:00'"))
         Assert.Contains("已经存在名称为 现金 的账户，请输入一个新的账户。", Dialogs(Sub() Tool(list, "新建账户"), cash))
         Dim bank = Function(acct As String) Save(Of FRMADDzh)("Button1_Click",
             Sub(d)
