@@ -33,22 +33,24 @@ Public Module TestSupport
                             Optional ByVal yes As Boolean = True) As List(Of String)
         Dim seen As New List(Of String)
         Dim busy As Boolean = False
+        ' Mono's file dialogs open on the Desktop folder and keep warning where it is missing (a fresh machine).
+        IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         Dim t As New Timer With {.Interval = 30}
         AddHandler t.Tick,
             Sub()
+                Dim open = Application.OpenForms.Cast(Of Form)().Where(Function(f) f.Modal AndAlso f.Visible AndAlso f.DialogResult = DialogResult.None).ToList()
+                ' Message boxes first, also while a dialog is being answered: one may stand over that dialog.
+                For Each f In open.Where(Function(x) x.GetType().Name = "MessageBoxForm")
+                    seen.Add(CStr(f.GetType().GetField("msgbox_text", Hidden).GetValue(f)))
+                    Dim buttons = CType(f.GetType().GetField("msgbox_buttons", Hidden).GetValue(f), MessageBoxButtons)
+                    Dim yesNo = buttons = MessageBoxButtons.YesNo OrElse buttons = MessageBoxButtons.YesNoCancel
+                    f.DialogResult = If(yesNo, If(yes, DialogResult.Yes, DialogResult.No), If(yes, DialogResult.OK, DialogResult.Cancel))
+                Next
                 If busy Then Return
                 busy = True
                 Try
-                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                        If Not f.Modal OrElse Not f.Visible OrElse f.DialogResult <> DialogResult.None Then Continue For
-                        If f.GetType().Name = "MessageBoxForm" Then
-                            seen.Add(CStr(f.GetType().GetField("msgbox_text", Hidden).GetValue(f)))
-                            Dim buttons = CType(f.GetType().GetField("msgbox_buttons", Hidden).GetValue(f), MessageBoxButtons)
-                            Dim yesNo = buttons = MessageBoxButtons.YesNo OrElse buttons = MessageBoxButtons.YesNoCancel
-                            f.DialogResult = If(yesNo, If(yes, DialogResult.Yes, DialogResult.No), If(yes, DialogResult.OK, DialogResult.Cancel))
-                        ElseIf answer Is Nothing OrElse Not answer(f) Then
-                            f.DialogResult = DialogResult.Cancel
-                        End If
+                    For Each f In open.Where(Function(x) x.GetType().Name <> "MessageBoxForm" AndAlso x.DialogResult = DialogResult.None)
+                        If answer Is Nothing OrElse Not answer(f) Then f.DialogResult = DialogResult.Cancel
                     Next
                 Finally
                     busy = False
