@@ -24,8 +24,8 @@ Namespace Global.C1.Win.C1FlexGrid
         Public Property AllowSorting As AllowSortingEnum
         Public Property AutoResize As Boolean = True
         Public Event RowColChange As EventHandler
-        Public Event AfterRowColChange As RangeEventHandler
-        Public Event AfterEdit As RowColEventHandler
+        Public Event AfterRowColChange As EventHandler(Of RangeEventArgs)
+        Public Event AfterEdit As EventHandler(Of RowColEventArgs)
 
         Private mStyles As CellStyleCollection
         Private mColumnInfo As String = ""
@@ -152,8 +152,8 @@ Namespace Global.C1.Win.C1FlexGrid
 
         Private Function EffectiveFormat(r As Integer, c As Integer) As String
             Dim cs = OwnStyle(r, c), rs = Rows(r).Style
-            If cs IsNot Nothing AndAlso cs.mFormat IsNot Nothing Then Return cs.mFormat
-            If rs IsNot Nothing AndAlso rs.mFormat IsNot Nothing Then Return rs.mFormat
+            If cs IsNot Nothing AndAlso cs.Format IsNot Nothing Then Return cs.Format
+            If rs IsNot Nothing AndAlso rs.Format IsNot Nothing Then Return rs.Format
             Return Cols(c).Format
         End Function
 
@@ -402,7 +402,7 @@ Namespace Global.C1.Win.C1FlexGrid
             Dim fore = Pick(cs?.mFore, rs?.mFore, baseSt.ForeColor)
             Dim selected = Not isFixed AndAlso r = curRow AndAlso
                 (SelectionMode <> SelectionModeEnum.Default OrElse c = curCol)
-            If selected Then back = Styles.Highlight.BackColor : fore = Styles.Highlight.ForeColor
+            If selected Then back = SystemColors.Highlight : fore = SystemColors.HighlightText
             Using b As New SolidBrush(back) : g.FillRectangle(b, rc) : End Using
             Dim inner = Rectangle.Inflate(rc, -2, 0)
             Dim v = Item(r, c)
@@ -429,7 +429,7 @@ Namespace Global.C1.Win.C1FlexGrid
                     If(align = TextAlignEnum.RightCenter, TextFormatFlags.Right,
                     If(align = TextAlignEnum.CenterCenter, TextFormatFlags.HorizontalCenter, TextFormatFlags.Left))
                 If rc.Height < 2 * Font.Height Then fl = fl Or TextFormatFlags.SingleLine Else fl = fl Or TextFormatFlags.WordBreak
-                TextRenderer.DrawText(g, text, If(st.mFont, baseSt.Font), inner, fore, fl)
+                TextRenderer.DrawText(g, text, baseSt.Font, inner, fore, fl)
             End If
             Dim bw = st.Border.Width
             If bw > 0 Then

@@ -24,7 +24,6 @@ Namespace Global.C1.Win.C1FlexGrid
     End Enum
     Public Enum AllowSortingEnum
         None
-        Free
     End Enum
     ' GeneralCenter (the default) puts numbers right and text left.
     Public Enum TextAlignEnum
@@ -34,7 +33,6 @@ Namespace Global.C1.Win.C1FlexGrid
         RightCenter
     End Enum
     <Flags> Public Enum FileFlags
-        None = 0
         IncludeFixedCells = 1
         ExportMergedRanges = 2
         VisibleOnly = 8
@@ -62,31 +60,24 @@ Namespace Global.C1.Win.C1FlexGrid
                 mWidth = value
             End Set
         End Property
-        Friend ReadOnly Property IsSet As Boolean
-            Get
-                Return Not mColor.IsEmpty OrElse mWidth >= 0
-            End Get
-        End Property
     End Class
 
     ' A named style. Attributes left unset come from its base (Normal, or Fixed for fixed cells).
     Public Class CellStyle
         Friend Base As CellStyle
-        Friend Grid As C1FlexGrid
-        Friend Name As String
+        Friend Grid As C1FlexGrid ' set on Normal only
         Friend mBack, mFore As Color
-        Friend mFont As Font
-        Friend mFormat As String
         Friend mAlign As TextAlignEnum?
+        Public Property Format As String
         Public ReadOnly Property Border As New CellBorder
-        Friend Sub New(name As String, base As CellStyle)
-            Me.Name = name : Me.Base = base : Border.Owner = Me
+        Friend Sub New(base As CellStyle)
+            Me.Base = base : Border.Owner = Me
         End Sub
         Public Property BackColor As Color
             Get
                 If mBack.IsEmpty Then
                     If Base IsNot Nothing Then Return Base.BackColor
-                    If Name = "Normal" AndAlso Grid IsNot Nothing Then Return Grid.BackColor
+                    If Grid IsNot Nothing Then Return Grid.BackColor
                 End If
                 Return mBack
             End Get
@@ -98,7 +89,7 @@ Namespace Global.C1.Win.C1FlexGrid
             Get
                 If mFore.IsEmpty Then
                     If Base IsNot Nothing Then Return Base.ForeColor
-                    If Name = "Normal" AndAlso Grid IsNot Nothing Then Return Grid.ForeColor
+                    If Grid IsNot Nothing Then Return Grid.ForeColor
                 End If
                 Return mFore
             End Get
@@ -106,32 +97,13 @@ Namespace Global.C1.Win.C1FlexGrid
                 mFore = value
             End Set
         End Property
-        Public Property Font As Font
+        Public ReadOnly Property Font As Font
             Get
-                If mFont Is Nothing Then
-                    If Base IsNot Nothing Then Return Base.Font
-                    Return If(Grid Is Nothing, Control.DefaultFont, Grid.Font)
-                End If
-                Return mFont
+                If Base IsNot Nothing Then Return Base.Font
+                Return If(Grid Is Nothing, Control.DefaultFont, Grid.Font)
             End Get
-            Set(value As Font)
-                mFont = value
-            End Set
         End Property
-        Public Property Format As String
-            Get
-                If mFormat Is Nothing AndAlso Base IsNot Nothing Then Return Base.Format
-                Return mFormat
-            End Get
-            Set(value As String)
-                mFormat = value
-            End Set
-        End Property
-        Public Property TextAlign As TextAlignEnum
-            Get
-                If mAlign.HasValue Then Return mAlign.Value
-                Return If(Base Is Nothing, TextAlignEnum.GeneralCenter, Base.TextAlign)
-            End Get
+        Public WriteOnly Property TextAlign As TextAlignEnum
             Set(value As TextAlignEnum)
                 mAlign = value
             End Set
@@ -140,16 +112,14 @@ Namespace Global.C1.Win.C1FlexGrid
 
     Public Class CellStyleCollection
         Private ReadOnly named As New Dictionary(Of String, CellStyle)(StringComparer.OrdinalIgnoreCase)
-        Public ReadOnly Property Normal As New CellStyle("Normal", Nothing)
+        Public ReadOnly Property Normal As New CellStyle(Nothing)
         Public ReadOnly Property Fixed As CellStyle
-        Public ReadOnly Property Highlight As CellStyle
         Public ReadOnly Property EmptyArea As CellStyle
         ' The designer passes the saved style text; an empty one (or Nothing) gives the default styles.
         Public Sub New(styleText As String)
-            Fixed = New CellStyle("Fixed", Normal) With {.mBack = SystemColors.Control, .mFore = SystemColors.ControlText}
+            Fixed = New CellStyle(Normal) With {.mBack = SystemColors.Control, .mFore = SystemColors.ControlText}
             Fixed.Border.Color = SystemColors.ControlDark
-            Highlight = New CellStyle("Highlight", Normal) With {.mBack = SystemColors.Highlight, .mFore = SystemColors.HighlightText}
-            EmptyArea = New CellStyle("EmptyArea", Normal) With {.mBack = SystemColors.AppWorkspace}
+            EmptyArea = New CellStyle(Normal) With {.mBack = SystemColors.AppWorkspace}
             Normal.Border.Color = Color.FromArgb(208, 208, 208)
             Normal.Border.Width = 1
         End Sub
@@ -159,7 +129,7 @@ Namespace Global.C1.Win.C1FlexGrid
             End Set
         End Property
         Public Function Add(name As String) As CellStyle
-            Dim s As New CellStyle(name, Normal)
+            Dim s As New CellStyle(Normal)
             named(name) = s
             Return s
         End Function
@@ -196,7 +166,6 @@ Namespace Global.C1.Win.C1FlexGrid
             Me.OldRange = oldRange : Me.NewRange = newRange
         End Sub
     End Class
-    Public Delegate Sub RangeEventHandler(sender As Object, e As RangeEventArgs)
 
     Public Class RowColEventArgs
         Inherits EventArgs
@@ -205,7 +174,6 @@ Namespace Global.C1.Win.C1FlexGrid
             Me.Row = row : Me.Col = col
         End Sub
     End Class
-    Public Delegate Sub RowColEventHandler(sender As Object, e As RowColEventArgs)
 
     ' One cell's own value, style and picture.
     Friend Class Cell
@@ -214,8 +182,55 @@ Namespace Global.C1.Win.C1FlexGrid
         Public Image As Image
     End Class
 
-    Public Class Row
+    ' What a row and a column share: the grid they belong to.
+    Public MustInherit Class RowCol
         Friend Grid As C1FlexGrid
+    End Class
+
+    ' The rows or the columns of a grid. Shrinking drops items at the end with their data; growing appends new ones.
+    Public MustInherit Class RowColCollection(Of T As {RowCol, New})
+        Protected ReadOnly grid As C1FlexGrid
+        Friend ReadOnly List As New List(Of T)
+        Private mFixed As Integer = 1
+        Friend Sub New(g As C1FlexGrid)
+            grid = g
+        End Sub
+        Default Public ReadOnly Property Item(index As Integer) As T
+            Get
+                Return List(index)
+            End Get
+        End Property
+        Public Property Count As Integer
+            Get
+                Return List.Count
+            End Get
+            Set(value As Integer)
+                If value < 0 Then value = 0
+                If value < List.Count Then
+                    List.RemoveRange(value, List.Count - value)
+                    Shrunk(value)
+                End If
+                While List.Count < value
+                    List.Add(New T With {.Grid = grid})
+                End While
+                grid.LayoutChanged()
+            End Set
+        End Property
+        Protected Overridable Sub Shrunk(count As Integer)
+        End Sub
+        Public Property Fixed As Integer
+            Get
+                Return mFixed
+            End Get
+            Set(value As Integer)
+                mFixed = value
+                If Count < value Then Count = value Else grid.LayoutChanged()
+            End Set
+        End Property
+    End Class
+
+    Public Class Row
+        Inherits RowCol
         Friend Cells As New List(Of Cell)
         Private mHeight As Integer = -1
         Public Property Style As CellStyle
@@ -240,42 +255,12 @@ Namespace Global.C1.Win.C1FlexGrid
     End Class
 
     Public Class RowCollection
-        Private ReadOnly grid As C1FlexGrid
-        Friend ReadOnly List As New List(Of Row)
-        Private mFixed As Integer = 1
+        Inherits RowColCollection(Of Row)
         Private mDefault As Integer = 20
         Public Property MinSize As Integer
         Friend Sub New(g As C1FlexGrid)
-            grid = g
+            MyBase.New(g)
         End Sub
-        Default Public ReadOnly Property Item(index As Integer) As Row
-            Get
-                Return List(index)
-            End Get
-        End Property
-        ' Shrinking drops the rows at the end with their data; growing appends empty rows.
-        Public Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-            Set(value As Integer)
-                If value < 0 Then value = 0
-                If value < List.Count Then List.RemoveRange(value, List.Count - value)
-                While List.Count < value
-                    List.Add(New Row With {.Grid = grid})
-                End While
-                grid.LayoutChanged()
-            End Set
-        End Property
-        Public Property Fixed As Integer
-            Get
-                Return mFixed
-            End Get
-            Set(value As Integer)
-                mFixed = value
-                If Count < value Then Count = value Else grid.LayoutChanged()
-            End Set
-        End Property
         Public Property DefaultSize As Integer
             Get
                 Return mDefault
@@ -292,13 +277,13 @@ Namespace Global.C1.Win.C1FlexGrid
     End Class
 
     Public Class Column
-        Friend Grid As C1FlexGrid
+        Inherits RowCol
         Friend IsBoolean As Boolean
         Private mVisible As Boolean = True
         Private mWidth As Integer = 80
         Private mFormat As String
         Private mAlign, mAlignFixed As TextAlignEnum
-        Public Property AllowEditing As Boolean = True
+        Friend AllowEditing As Boolean = True
         Public Property AllowMerging As Boolean
         Public Property Visible As Boolean
             Get
@@ -348,45 +333,16 @@ Namespace Global.C1.Win.C1FlexGrid
     End Class
 
     Public Class ColumnCollection
-        Private ReadOnly grid As C1FlexGrid
-        Friend ReadOnly List As New List(Of Column)
-        Private mFixed As Integer = 1
+        Inherits RowColCollection(Of Column)
         Public Property Frozen As Integer
         Friend Sub New(g As C1FlexGrid)
-            grid = g
+            MyBase.New(g)
         End Sub
-        Default Public ReadOnly Property Item(index As Integer) As Column
-            Get
-                Return List(index)
-            End Get
-        End Property
-        ' Shrinking also drops the cells of the removed columns.
-        Public Property Count As Integer
-            Get
-                Return List.Count
-            End Get
-            Set(value As Integer)
-                If value < 0 Then value = 0
-                If value < List.Count Then
-                    List.RemoveRange(value, List.Count - value)
-                    For Each r As Row In grid.Rows.List
-                        If r.Cells.Count > value Then r.Cells.RemoveRange(value, r.Cells.Count - value)
-                    Next
-                End If
-                While List.Count < value
-                    List.Add(New Column With {.Grid = grid})
-                End While
-                grid.LayoutChanged()
-            End Set
-        End Property
-        Public Property Fixed As Integer
-            Get
-                Return mFixed
-            End Get
-            Set(value As Integer)
-                mFixed = value
-                If Count < value Then Count = value Else grid.LayoutChanged()
-            End Set
-        End Property
+        ' The cells of the removed columns go too.
+        Protected Overrides Sub Shrunk(count As Integer)
+            For Each r As Row In grid.Rows.List
+                If r.Cells.Count > count Then r.Cells.RemoveRange(count, r.Cells.Count - count)
+            Next
+        End Sub
     End Class
 End Namespace
