@@ -79,8 +79,7 @@ Namespace Global.C1.Win.C1FlexGrid
             End Set
         End Property
 
-        ' "<colCount>,<fixedCols>|Caption;Width[;Flags[;Format]]|..." (flags: H hidden, E editable, B boolean,
-        ' R right, C centred). Captions go into row 0.
+        ' In the format given at the top of this file. Captions go into row 0.
         Public Property ColumnInfo As String
             Get
                 Return mColumnInfo

@@ -162,7 +162,7 @@ Namespace Global.C1.Win.C1FlexGrid
     Public Class RangeEventArgs
         Inherits EventArgs
         Public ReadOnly OldRange, NewRange As CellRange
-        Public Sub New(oldRange As CellRange, newRange As CellRange)
+        Friend Sub New(oldRange As CellRange, newRange As CellRange)
             Me.OldRange = oldRange : Me.NewRange = newRange
         End Sub
     End Class
@@ -170,7 +170,7 @@ Namespace Global.C1.Win.C1FlexGrid
     Public Class RowColEventArgs
         Inherits EventArgs
         Public ReadOnly Row, Col As Integer
-        Public Sub New(row As Integer, col As Integer)
+        Friend Sub New(row As Integer, col As Integer)
             Me.Row = row : Me.Col = col
         End Sub
     End Class

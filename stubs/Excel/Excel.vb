@@ -204,25 +204,14 @@ Namespace Global.Microsoft.Office.Interop.Excel
             Return If(row.GetCell(c), row.CreateCell(c))
         End Function
 
-        ' Writes a 2-D array (as the interop gets it) from the top-left cell.
+        ' Writes a 2-D array of the range's size (the grid's texts, as the program passes them) from the top-left cell.
         Public WriteOnly Property Value As Object
             Set(v As Object)
-                Dim a = TryCast(v, Array)
+                Dim a As Array = v
                 For i = 0 To R2 - R1
                     For j = 0 To C2 - C1
-                        Dim x = If(a Is Nothing, v, If(i <= a.GetUpperBound(0) AndAlso j <= a.GetUpperBound(1), a.GetValue(i, j), Nothing))
-                        Dim c = Cell(R1 + i, C1 + j)
-                        If x Is Nothing OrElse IsDBNull(x) Then
-                            c.SetCellType(CellType.Blank)
-                        ElseIf TypeOf x Is Boolean Then
-                            c.SetCellValue(CBool(x))
-                        ElseIf TypeOf x Is Date Then
-                            c.SetCellValue(CDate(x))
-                        ElseIf TypeOf x IsNot String AndAlso IsNumeric(x) Then
-                            c.SetCellValue(CDbl(x))
-                        Else
-                            c.SetCellValue(CStr(x))
-                        End If
+                        Dim x = a.GetValue(i, j), c = Cell(R1 + i, C1 + j)
+                        If x Is Nothing Then c.SetCellType(CellType.Blank) Else c.SetCellValue(CStr(x))
                     Next
                 Next
             End Set
@@ -285,26 +274,17 @@ Namespace Global.Microsoft.Office.Interop.Excel
         Friend Owner As Range
         Friend Index As XlBordersIndex
         Private mLine As Object = XlLineStyle.xlContinuous, mWeight As Object = XlBorderWeight.xlThin, mColor As Object = Constants.xlAutomatic
-        Public Property LineStyle As Object
-            Get
-                Return mLine
-            End Get
+        Public WriteOnly Property LineStyle As Object
             Set(value As Object)
                 mLine = value : Apply()
             End Set
         End Property
-        Public Property Weight As Object
-            Get
-                Return mWeight
-            End Get
+        Public WriteOnly Property Weight As Object
             Set(value As Object)
                 mWeight = value : Apply()
             End Set
         End Property
-        Public Property ColorIndex As Object
-            Get
-                Return mColor
-            End Get
+        Public WriteOnly Property ColorIndex As Object
             Set(value As Object)
                 mColor = value : Apply()
             End Set
