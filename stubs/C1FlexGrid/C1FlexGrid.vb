@@ -200,7 +200,7 @@ Namespace Global.C1.Win.C1FlexGrid
             End If
             If Cols.Count <= Cols.Fixed Then
                 c = -1
-            ElseIf c < Cols.Fixed OrElse c >= Cols.Count Then
+            Else
                 c = Math.Max(Cols.Fixed, Math.Min(c, Cols.Count - 1))
             End If
             If r = curRow AndAlso c = curCol Then Return

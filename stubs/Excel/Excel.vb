@@ -152,17 +152,12 @@ Namespace Global.Microsoft.Office.Interop.Excel
     Public Class PageSetup
         Friend Owner As Worksheet
         ' Whether row numbers and column letters are printed (the sheet's PrintHeaders record, sid 42).
-        Public Property PrintHeadings As Boolean
-            Get
-                Return Record().PrintHeaders
-            End Get
+        Public WriteOnly Property PrintHeadings As Boolean
             Set(value As Boolean)
-                Record().PrintHeaders = value
+                Dim rec As NPOI.HSSF.Record.PrintHeadersRecord = CType(Owner.Sheet, HSSFSheet).Sheet.FindFirstRecordBySid(42)
+                rec.PrintHeaders = value
             End Set
         End Property
-        Private Function Record() As NPOI.HSSF.Record.PrintHeadersRecord
-            Return CType(Owner.Sheet, HSSFSheet).Sheet.FindFirstRecordBySid(42)
-        End Function
     End Class
 
     Public Class Range
