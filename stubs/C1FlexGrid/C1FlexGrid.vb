@@ -28,7 +28,6 @@ Namespace Global.C1.Win.C1FlexGrid
         Public Event AfterEdit As EventHandler(Of RowColEventArgs)
 
         Private mStyles As CellStyleCollection
-        Private mColumnInfo As String = ""
         Private curRow As Integer = -1, curCol As Integer = -1
         Private topRow As Integer = 1, leftPx As Integer
         Private initCount As Integer, quiet As Boolean
@@ -80,13 +79,9 @@ Namespace Global.C1.Win.C1FlexGrid
         End Property
 
         ' In the format given at the top of this file. Captions go into row 0.
-        Public Property ColumnInfo As String
-            Get
-                Return mColumnInfo
-            End Get
+        Public WriteOnly Property ColumnInfo As String
             Set(value As String)
-                mColumnInfo = If(value, "")
-                Dim parts = mColumnInfo.Split("|"c)
+                Dim parts = If(value, "").Split("|"c)
                 Dim head = parts(0).Split(","c)
                 If head(0).Trim() = "" Then Return
                 Cols.Count = CInt(head(0))
