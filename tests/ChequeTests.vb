@@ -15,14 +15,6 @@ Public Class ChequeTests
               "(3,'BOC',1,'2024-01-01 00:00:00','2024-03-01 00:00:00',-1,1,0)")
     End Sub
 
-    ''' <summary>Shows a list window and runs its first timer tick, which loads it.</summary>
-    Private Shared Function Open(Of T As Form)(ByVal f As T) As T
-        Ctl(Of Timer)(f, "Timer1").Enabled = False
-        f.Show()
-        Click(f, "Timer1_Tick")
-        Return f
-    End Function
-
     ''' <summary>Answers each modal window once, after the tick that found it, so its own message boxes get answered.</summary>
     Private Shared Function Answer(ByVal act As Action(Of Form)) As Func(Of Form, Boolean)
         Dim seen As New HashSet(Of Form)

@@ -31,10 +31,6 @@ Public Class MasterTests
         Invoke(frm, "ToolBar1_ButtonClick", bar, New ToolBarButtonClickEventArgs(b))
     End Sub
 
-    Private Shared Function Grid(ByVal frm As Form) As C1FlexGrid
-        Return Ctl(Of C1FlexGrid)(frm, "c1fgcust")
-    End Function
-
     Private Shared Function Shown(Of T As Form)(ByVal frm As T) As T
         frm.Show()
         Return frm

@@ -16,10 +16,7 @@ Public Class OutputTests
         Query("insert into BookOfAccount(FAccountBookID,FDate,FVoucherID,FSummary,FOppCo,FMoneyDirect,FMoney,FBookType) values" &
               "(1,'2024-03-05 00:00:00','V001','Sales receipt','Alpha',0,500,0),(1,'2024-03-05 00:00:00','V002','Office supplies','Beta',1,-120.5,0)," &
               "(1,'2024-03-06 00:00:00','V003','Customer payment','',0,2345.67,0)")
-        Dim f As New frmxjz
-        f.Show()
-        Click(f, "Timer1_Tick")
-        Return f
+        Return Open(New frmxjz)
     End Function
 
     Private Shared Function Grid(ByVal f As Form) As C1FlexGrid

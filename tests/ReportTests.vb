@@ -39,10 +39,6 @@ Public Class ReportTests
         If Ctl(Of Timer)(f, "Timer1").Enabled Then Invoke(f, "Timer1_Tick", Nothing, EventArgs.Empty)
     End Sub
 
-    Private Shared Sub Press(ByVal f As Form, ByVal tag As String)
-        Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(New ToolBarButton With {.Tag = tag}))
-    End Sub
-
     ''' <summary>Grid rows 1.. as "col|col|…" of the displayed texts.</summary>
     Private Shared Function Lines(ByVal f As Form, ByVal grid As String, ParamArray cols() As Integer) As String()
         Dim g = Ctl(Of C1FlexGrid)(f, grid)
@@ -85,7 +81,7 @@ Public Class ReportTests
                       "银行合计|6,000.00|250.00|400.00|5,850.00", "合计|7,300.00|550.00|450.00|7,400.00"}, Lines(f, "c1fgysk", 0, 4, 5, 6, 7))
         ' 选择 shows the current date and currency; another date rebuilds the report.
         Dim shown = ""
-        Answer(Of FRMrbsel)(Sub() Press(f, "选择"), Sub(d)
+        Answer(Of FRMrbsel)(Sub() PressTag(f, "选择"), Sub(d)
                                                      shown = Ctl(Of ComboBox)(d, "combolx").Text & " " & Format(Ctl(Of DateTimePicker)(d, "daterq").Value, "yyyy-MM-dd")
                                                      Ctl(Of DateTimePicker)(d, "daterq").Value = #12/5/2026#
                                                      Click(d, "Button1_Click")
@@ -108,7 +104,7 @@ Public Class ReportTests
         Assert.Empty(Dialogs(Sub() Invoke(f, "initdatagx")))
         Assert.Equal({"Cash|1,307.00|300.00|50.00|1,557.00", "现金合计|1,307.00|300.00|50.00|1,557.00", "ICBC|5,000.00|1,260.00|400.00|5,860.00",
                       "银行合计|5,000.00|1,260.00|400.00|5,860.00", "合计|6,307.00|1,560.00|450.00|7,417.00"}, Lines(f, "c1fgysk", 0, 1, 2, 3, 4))
-        Answer(Of FRMybsel)(Sub() Press(f, "选择"), Sub(d)
+        Answer(Of FRMybsel)(Sub() PressTag(f, "选择"), Sub(d)
                                                      Ctl(Of ComboBox)(d, "comboperiod").SelectedIndex = 10
                                                      Click(d, "Button1_Click")
                                                  End Sub)
@@ -153,7 +149,7 @@ Public Class ReportTests
         Dim x = Quiet(New FrmXMBB(sel.strreturn, 15))
         Click(x, "FrmXMBB_Load")
         Dim account = ""
-        Answer(Of FRMxmbbsel)(Sub() Press(x, "选择"), Sub(d)
+        Answer(Of FRMxmbbsel)(Sub() PressTag(x, "选择"), Sub(d)
                                                        Tick(d)
                                                        account = Ctl(Of ComboBox)(d, "combolx").Text
                                                        Click(d, "Button1_Click")
@@ -180,7 +176,7 @@ Public Class ReportTests
         Dim mc = Quiet(New FrmXMBBmc("0,2,0,0,,,,3", 18, "P1"))
         Click(mc, "FrmYHZ_Load")
         Ctl(Of C1FlexGrid)(mc, "c1fgcust").Cols(5).WidthDisplay = 210
-        Assert.Contains("默认打印列宽保存成功！", Dialogs(Sub() Press(mc, "保存格式")))
+        Assert.Contains("默认打印列宽保存成功！", Dialogs(Sub() PressTag(mc, "保存格式")))
         Assert.Equal(17L, Query("select count(*) from XIN_PRINTSYS2 where fid = 18").Rows(0)(0))
         Dim again = Quiet(New FrmXMBBmc("0,2,0,0,,,,3", 18, "P1"))
         Click(again, "FrmYHZ_Load")
@@ -199,20 +195,20 @@ Public Class ReportTests
         Dim g = Ctl(Of C1FlexGrid)(f, "c1fgcust")
         Assert.Equal({"Cash|第11期", "ICBC|第6期"}, Lines(f, "c1fgcust", 1, 2))
         g.Row = 1
-        Assert.Contains("请在全部过账后再结账。", Dialogs(Sub() Press(f, "结账")))
+        Assert.Contains("请在全部过账后再结账。", Dialogs(Sub() PressTag(f, "结账")))
         Assert.Equal(#11/1/2025#, closeOff())
 
         Query("update BookOfAccount set FAudited = -1")
-        Assert.Contains("结账完成。", Dialogs(Sub() Press(f, "结账")))
+        Assert.Contains("结账完成。", Dialogs(Sub() PressTag(f, "结账")))
         Assert.Equal(#12/1/2025#, closeOff())
         Assert.Equal("第12期", g(1, 2))
         Dim j = Quiet(New frmxjz)
         Click(j, "FrmYHZ_Load")
         Dialogs(Sub() Invoke(j, "initdata"))
         Assert.Equal(#12/1/2025#, Ctl(Of Date)(j, "datebegin"))
-        Assert.Contains("请使用年度结转。", Dialogs(Sub() Press(f, "结账")))
+        Assert.Contains("请使用年度结转。", Dialogs(Sub() PressTag(f, "结账")))
 
-        Assert.Contains("反结账完成。", Dialogs(Sub() Press(f, "反结账")))
+        Assert.Contains("反结账完成。", Dialogs(Sub() PressTag(f, "反结账")))
         Assert.Equal(#11/1/2025#, closeOff())
     End Sub
 End Class

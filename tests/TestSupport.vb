@@ -100,6 +100,11 @@ Public Module TestSupport
         Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(Ctl(Of ToolBarButton)(f, button)))
     End Sub
 
+    ''' <summary>Clicks ToolBar1 as a button with this Tag would.</summary>
+    Public Sub PressTag(ByVal f As Form, ByVal tag As String)
+        Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(New ToolBarButton With {.Tag = tag}))
+    End Sub
+
     ''' <summary>A grid of the form.</summary>
     Public Function Grid(ByVal f As Form, Optional ByVal name As String = "c1fgcust") As C1.Win.C1FlexGrid.C1FlexGrid
         Return Ctl(Of C1.Win.C1FlexGrid.C1FlexGrid)(f, name)

@@ -183,10 +183,10 @@ Public Class UplinkTests
         Dim f As New FRMZzDZ("2,1002_银行存款,3,2")
         Click(f, "FRMZYDZ_Load")
         Dim top = Ctl(Of C1FlexGrid)(f, "c1fgysk"), bottom = Ctl(Of C1FlexGrid)(f, "c1fg2")
-        Bar(f, "全部下载")
+        PressTag(f, "全部下载")
         Assert.Equal("103,104,105", Lines(2))
         ledger.Run(db, "INSERT INTO GL_accvouch VALUES (107,3,'PZ',15,1,'2024-03-12 00:00:00','利息','1002',500,0,'张三',NULL,NULL,NULL,NULL)")
-        Bar(f, "增量下载")
+        PressTag(f, "增量下载")
         Assert.Equal("103,104,105,107", Lines(2))
         Assert.Equal(5, top.Rows.Count)
         Assert.Equal(5, bottom.Rows.Count)
@@ -196,19 +196,19 @@ Public Class UplinkTests
         Assert.Equal("自动对账完成，共找到匹配账目3条。", Auto(f, 3))
         Assert.Equal({"103-4", "104-5", "105-6", "107-7"}, Pairs())
         top.Row = Enumerable.Range(1, 4).First(Function(r) CStr(top(r, 7)) = "电汇")
-        Bar(f, "取消对账")
+        PressTag(f, "取消对账")
         Assert.Equal({"103-4", "105-6", "107-7"}, Pairs())
         Assert.Equal(0, CInt(Query("select FCheckOffAccFlag from bookofaccount where fid = 5").Rows(0)(0)))
-        Assert.Equal({"确定要取消全部对账状态吗？"}, Dialogs(Sub() Bar(f, "取消全部"), yes:=False))
+        Assert.Equal({"确定要取消全部对账状态吗？"}, Dialogs(Sub() PressTag(f, "取消全部"), yes:=False))
         Assert.Equal(3, Pairs().Length)
-        Dialogs(Sub() Bar(f, "取消全部"))
+        Dialogs(Sub() PressTag(f, "取消全部"))
         Assert.Empty(Pairs())
         Assert.Equal(0, CInt(Query("select (select count(*) from accvouch where FCheckFlag <> 0) + (select count(*) from bookofaccount where FCheckOffAccFlag <> 0)").Rows(0)(0)))
 
         Click(f, "Timer1_Tick")
         Assert.EndsWith("余额：118,000.00", Ctl(Of Label)(f, "label4").Text)
         Assert.EndsWith("余额：118,500.00", Ctl(Of Label)(f, "label5").Text)
-        Dialogs(Sub() Bar(f, "选择"), Function(d)
+        Dialogs(Sub() PressTag(f, "选择"), Function(d)
                                           Ctl(Of ComboBox)(d, "combolx").SelectedIndex = 0 ' cash
                                           Click(d, "Button1_Click")
                                           Return True
@@ -229,10 +229,10 @@ Public Class UplinkTests
         Link(db)
         Dim f As New FRMZzDZ("2,1002_银行存款,3,2")
         Click(f, "FRMZYDZ_Load")
-        Bar(f, "全部下载")
+        PressTag(f, "全部下载")
         Dim expected = {({"103-4"}), ({"103-4", "105-6"}), ({"103-4", "104-5", "105-6"}), ({"103-4", "104-5", "105-6", "107-7"})}
         For mode = 0 To 3
-            Dialogs(Sub() Bar(f, "取消全部"))
+            Dialogs(Sub() PressTag(f, "取消全部"))
             Assert.Equal("自动对账完成，共找到匹配账目" & expected(mode).Length & "条。", Auto(f, mode))
             Assert.Equal(expected(mode), Pairs())
         Next
@@ -247,19 +247,19 @@ Public Class UplinkTests
         Link(ledger.NewLedger())
         Dim f As New FRMZzDZ("1,1001_库存现金,3,2")
         Click(f, "FRMZYDZ_Load")
-        Bar(f, "全部下载")
+        PressTag(f, "全部下载")
         Dim top = Ctl(Of C1FlexGrid)(f, "c1fgysk"), bottom = Ctl(Of C1FlexGrid)(f, "c1fg2")
         Dim lastTop = top.Cols.Count - 1, lastBottom = bottom.Cols.Count - 1
         top(2, lastTop) = True     ' 102: credit 1,200
         bottom(2, lastBottom) = True ' 700
-        Assert.Equal({"发生金额不相等。"}, Dialogs(Sub() Bar(f, "手工对账")))
+        Assert.Equal({"发生金额不相等。"}, Dialogs(Sub() PressTag(f, "手工对账")))
         Assert.Empty(Pairs())
         bottom(3, lastBottom) = True ' + 500
-        Assert.Empty(Dialogs(Sub() Bar(f, "手工对账")))
+        Assert.Empty(Dialogs(Sub() PressTag(f, "手工对账")))
         Assert.Equal({"102-2", "102-3"}, Pairs())
         Assert.Equal(1, CInt(Query("select count(distinct fjobid) from zzdz").Rows(0)(0)))
         top.Row = 2
-        Bar(f, "取消对账")
+        PressTag(f, "取消对账")
         Assert.Empty(Pairs())
         f.Dispose()
     End Sub
@@ -271,18 +271,18 @@ Public Class UplinkTests
         Link(ledger.NewLedger())
         Dim cash As New FRMZzDZ("1,1001_库存现金,3,2")
         Click(cash, "FRMZYDZ_Load")
-        Bar(cash, "全部下载")
+        PressTag(cash, "全部下载")
         Auto(cash, 0)
         Dim bank As New FRMZzDZ("2,1002_银行存款,3,2")
         Click(bank, "FRMZYDZ_Load")
-        Bar(bank, "全部下载")
-        Bar(bank, "全部下载")
+        PressTag(bank, "全部下载")
+        PressTag(bank, "全部下载")
         Assert.Equal("101,102", Lines(1))
         Assert.Equal({"101-1"}, Pairs())
         Assert.Equal(1, CInt(Query("select FCheckOffAccFlag from bookofaccount where fid = 1").Rows(0)(0)))
 
         FENRELOR.main.strsysserver = ""
-        Bar(cash, "全部下载")
+        PressTag(cash, "全部下载")
         Assert.Equal("101,102", Lines(1))
         Assert.Equal({"101-1"}, Pairs())
         cash.Dispose()
@@ -317,13 +317,9 @@ Public Class UplinkTests
               "(7, 2, 1, '2024-03-12 00:00:00', NULL, NULL, 'interest', 0, 500)")
     End Sub
 
-    Private Shared Sub Bar(ByVal f As FRMZzDZ, ByVal tag As String)
-        Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(New ToolBarButton With {.Tag = tag}))
-    End Sub
-
     ''' <summary>自动对账 with mode 0 voucher, 1 settlement number, 2 its last four digits, 3 amount; returns the message.</summary>
     Private Shared Function Auto(ByVal f As FRMZzDZ, ByVal mode As Integer) As String
-        Return Dialogs(Sub() Bar(f, "自动对账"), Function(d)
+        Return Dialogs(Sub() PressTag(f, "自动对账"), Function(d)
                                                  Ctl(Of RadioButton)(d, {"radiow", "radioy", "radioy", "radioje"}(mode)).Checked = True
                                                  Ctl(Of CheckBox)(d, "chkhd").Checked = (mode = 2)
                                                  Click(d, "Button1_Click")
