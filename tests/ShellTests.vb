@@ -41,14 +41,7 @@ Public Class ShellTests
 
     ''' <summary>A set made from the template in StartupPath\data, with admin logged into it.</summary>
     Private Shared Sub StartupSet(ByVal name As String)
-        Dim dir = Path.Combine(DataDir, name)
-        Directory.CreateDirectory(dir)
-        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data.dll"), Path.Combine(dir, "data.mdb"))
-        FENRELOR.main.strsyszddir = Path.Combine(dir, "data.mdb")
-        FENRELOR.main.strsyszdname = name
-        FENRELOR.main.strsysdata = "Provider=Microsoft.jet.oledb.4.0;Data Source=""" & FENRELOR.main.strsyszddir & """"
-        FENRELOR.main.curuserid = "1"
-        FENRELOR.main.curusername = "admin"
+        NewSet(name, Application.StartupPath)
         FENRELOR.main.nowdate = #3/15/2024#
     End Sub
 

@@ -8,9 +8,9 @@ Imports System.Reflection
 Public Module TestSupport
     Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    ''' <summary>Copies data.dll into data\&lt;name&gt;\data.mdb of a new folder and logs admin into it.</summary>
-    Public Function NewSet(Optional ByVal name As String = "001_测试_2024") As String
-        Dim root = Path.Combine(Path.GetTempPath(), "fenrelor-" & Guid.NewGuid().ToString("N"))
+    ''' <summary>Copies data.dll into data\&lt;name&gt;\data.mdb of root (by default a new folder) and logs admin into it.</summary>
+    Public Function NewSet(Optional ByVal name As String = "001_测试_2024", Optional ByVal root As String = Nothing) As String
+        If root Is Nothing Then root = Path.Combine(Path.GetTempPath(), "fenrelor-" & Guid.NewGuid().ToString("N"))
         Dim dir = Path.Combine(root, "data", name)
         Directory.CreateDirectory(dir)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data.dll"), Path.Combine(dir, "data.mdb"))
