@@ -19,10 +19,6 @@ Public Class OutputTests
         Return Open(New frmxjz)
     End Function
 
-    Private Shared Function Grid(ByVal f As Form) As C1FlexGrid
-        Return Ctl(Of C1FlexGrid)(f, If(TypeOf f Is Frmxjpddz, "c1fgysk", "c1fgcust"))
-    End Function
-
     ''' <summary>The texts laid out on the pages of a print preview's document.</summary>
     Private Shared Function PageTexts(ByVal doc As C1.C1PrintDocument.C1PrintDocument) As List(Of String)
         Dim texts As New List(Of String)
@@ -116,7 +112,7 @@ Public Class OutputTests
 
         Dim pd As New Frmxjpddz("1," & #3/7/2024# & ",1001_Cash")
         pd.Show()
-        p = New Frmmainbillprintp(1, Grid(pd), "现金盘点与对账表", 1, True, "")
+        p = New Frmmainbillprintp(1, Grid(pd, "c1fgysk"), "现金盘点与对账表", 1, True, "")
         p.Show()
         doc = Ctl(Of C1.C1PrintDocument.C1PrintDocument)(p, "C1PrintDocument1")
         texts = PageTexts(doc)
