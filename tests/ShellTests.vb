@@ -45,14 +45,6 @@ Public Class ShellTests
         FENRELOR.main.nowdate = #3/15/2024#
     End Sub
 
-    ''' <summary>The main window, its timers stopped (the tests call their handlers).</summary>
-    Private Shared Function NewMain() As Formmain
-        Dim fm As New Formmain
-        Ctl(Of Timer)(fm, "Timer1").Enabled = False
-        Ctl(Of Timer)(fm, "Timer2").Enabled = False
-        Return fm
-    End Function
-
     ''' <summary>Answers a file dialog as a user typing the path and pressing Save/Open would.</summary>
     Private Shared Function PickFile(ByVal f As Form, ByVal file As String) As Boolean
         Dim owner = TryCast(f.GetType().GetField("owner", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f), FileDialog)

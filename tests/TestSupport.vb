@@ -100,6 +100,14 @@ Public Module TestSupport
         Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(Ctl(Of ToolBarButton)(f, button)))
     End Sub
 
+    ''' <summary>The main window, its timers stopped (the tests call their handlers).</summary>
+    Public Function NewMain() As Formmain
+        Dim fm As New Formmain
+        Ctl(Of Timer)(fm, "Timer1").Enabled = False
+        Ctl(Of Timer)(fm, "Timer2").Enabled = False
+        Return fm
+    End Function
+
     ''' <summary>Clicks ToolBar1 as a button with this Tag would.</summary>
     Public Sub PressTag(ByVal f As Form, ByVal tag As String)
         Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(New ToolBarButton With {.Tag = tag}))

@@ -299,8 +299,7 @@ Public Class UplinkTests
     End Function
 
     Private Function LoginCheck() As List(Of String)
-        Using main As New Formmain
-            Ctl(Of Timer)(main, "Timer2").Enabled = False ' the licence check's tick, not this job
+        Using main = NewMain()
             Return Dialogs(Sub() Click(main, "Timer1_Tick"))
         End Using
     End Function
