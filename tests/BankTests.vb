@@ -6,8 +6,6 @@ Imports C1.Win.C1FlexGrid
 ''' March 2024); the business date is 2024-03-07.
 ''' </summary>
 Public Class BankTests
-    Private Shared opened As New List(Of String)
-
     Private Shared Function NewBank(ByVal pre As Double, ByVal bankPre As Double, Optional ByVal used As Integer = -1) As Integer
         NewSet()
         Query("insert into AccountBookInfo(BookName,BookType,CreateDate,PreBalance,BankPreBalance,CloseOffDate,UsedFlag,FCurrency,SubjectCode)" &
@@ -21,36 +19,6 @@ Public Class BankTests
         Query(String.Format("insert into BookOfAccount(FAccountBookID,FDate,FVoucherID,FSettleStyle,FChequeID,FSummary,FMoneyDirect,FMoney,FExchangeRate,FCheckOffFlag,FBookType,FAudited)" &
                             " values({0},'{1} 00:00:00','{2}','{3}','{4}','{2}',{5},{6},1,0,{7},0)", book, d, text, settle, no, If(money < 0, 1, 0), money, booktype))
         Return CLng(Query("select max(fid) from BookOfAccount").Rows(0)(0))
-    End Function
-
-    Private Shared Function Fill(Of T As Form)(ByVal a As Action(Of T)) As KeyValuePair(Of Type, Action(Of Form))
-        Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) a(CType(f, T)))
-    End Function
-
-    ''' <summary>
-    ''' Runs the action; each modal form that opens takes the first unused fill of its type (posted, so its own
-    ''' message boxes get answered) and is cancelled when that is done; other modal forms are cancelled at once.
-    ''' The modal forms' type names go to opened; returns the message boxes' texts.
-    ''' </summary>
-    Private Shared Function Modal(ByVal action As Action, ByVal ParamArray fills() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
-        Dim todo = fills.ToList(), seen As New HashSet(Of Form), busy As New HashSet(Of Form)
-        opened.Clear()
-        Return Dialogs(action, Function(f)
-                                   If seen.Add(f) Then
-                                       opened.Add(f.GetType().Name)
-                                       Dim i = todo.FindIndex(Function(p) p.Key Is f.GetType())
-                                       If i >= 0 Then
-                                           Dim go = todo(i).Value
-                                           todo.RemoveAt(i)
-                                           busy.Add(f)
-                                           f.BeginInvoke(Sub()
-                                                             go(f)
-                                                             busy.Remove(f)
-                                                         End Sub)
-                                       End If
-                                   End If
-                                   Return busy.Contains(f)
-                               End Function)
     End Function
 
     Private Shared Function Num(ByVal f As Form, ByVal name As String) As NumericUpDown

@@ -5,8 +5,6 @@ Imports C1.Win.C1FlexGrid
 ''' Each test works on a fresh set whose cash book was opened on 2024-03-07, so its period is March 2024.
 ''' </summary>
 Public Class CashTests
-    Private Shared opened As New List(Of String)
-
     Private Shared Function NewBook(Optional ByVal pre As Double = 1000) As Integer
         NewSet()
         Query("insert into AccountBookInfo(BookName,BookType,CreateDate,PreBalance,CloseOffDate,UsedFlag,FCurrency,SubjectCode) values('cash1',0,'2024-03-07 00:00:00'," & pre & ",'2024-03-07 00:00:00',-1,1,'')")
@@ -19,26 +17,6 @@ Public Class CashTests
         Query(String.Format("insert into BookOfAccount(FAccountBookID,FDate,FVoucherID,FSummary,FMoneyDirect,FMoney,FExchangeRate,FCheckOffFlag,FBookType,FAudited,FXJLL,FJK)" &
                             " values({0},'{1} 00:00:00','{2}','{2}',{3},{4},1,0,{5},{6},'{7}',0)", book, d, text, If(money < 0, 1, 0), money, booktype, audited, xjll))
     End Sub
-
-    ''' <summary>Runs the action; the first modal T that opens gets fill, any other modal window is cancelled
-    ''' (T too once fill is done). The names of the modal forms go to opened; returns the message boxes.</summary>
-    Private Shared Function Run(Of T As Form)(ByVal action As Action, ByVal fill As Action(Of T)) As List(Of String)
-        Dim done As New HashSet(Of Form), filling As Form = Nothing
-        opened.Clear()
-        Return Dialogs(action, Function(f)
-                                   If done.Add(f) Then opened.Add(f.GetType().Name)
-                                   If TypeOf f Is T AndAlso fill IsNot Nothing Then
-                                       Dim go = fill
-                                       fill = Nothing
-                                       filling = f
-                                       f.BeginInvoke(Sub()
-                                                         go(CType(f, T))
-                                                         filling = Nothing
-                                                     End Sub)
-                                   End If
-                                   Return f Is filling
-                               End Function)
-    End Function
 
     Private Shared Function Tool(ByVal f As Form, ByVal name As String) As ToolStripButton
         Return Ctl(Of ToolStripButton)(f, name)
@@ -72,15 +50,15 @@ Public Class CashTests
         Query("update SysParam set FValue='1' where FName='XJLL'")
         Query("insert into XJLLKM(FCode,Fname,flevel,fmc) values('01','ops',0,1)")
         Dim f = Open(New frmxjz)
-        Dim msgs = Run(Of FRMADDxjz)(Sub() Invoke(f, "ToolStripButton1_Click", Nothing, EventArgs.Empty),
-            Sub(d)
+        Dim msgs = Modal(Sub() Invoke(f, "ToolStripButton1_Click", Nothing, EventArgs.Empty),
+            Fill(Of FRMADDxjz)(Sub(d)
                 Ctl(Of TextBox)(d, "txtpzh").Text = "V1"
                 Click(d, "btnok_Click")
                 Ctl(Of NumericUpDown)(d, "numj").Value = 500
                 Click(d, "btnok_Click")
                 Ctl(Of ComboBox)(d, "comboxjll").SelectedIndex = 0
                 Click(d, "btnok_Click")
-            End Sub)
+            End Sub))
         Assert.Equal({"请输入金额。", "必须选择对应的现金流量项目。", "添加成功。"}, msgs)
         Dim row = Query("select FVoucherID,FMoney,FMoneyDirect,FXJLL,substr(FDate,1,19) from BookOfAccount").Rows
         Assert.Equal("V1|500|0|01_ops|2024-03-31 00:00:00", String.Join("|", row(0).ItemArray))
@@ -95,17 +73,17 @@ Public Class CashTests
             Entry(book, "2024-03-10", 1)
         Next
         Dim f = Open(New frmxjz)
-        Dim msgs = Run(Of FRMADDxjz)(Sub() Invoke(f, "ToolStripButton1_Click", Nothing, EventArgs.Empty),
-            Sub(d)
+        Dim msgs = Modal(Sub() Invoke(f, "ToolStripButton1_Click", Nothing, EventArgs.Empty),
+            Fill(Of FRMADDxjz)(Sub(d)
                 Ctl(Of NumericUpDown)(d, "numj").Value = 5
                 Ctl(Of DateTimePicker)(d, "daterq").Value = #3/10/2024#
                 Click(d, "btnok_Click")
                 Click(d, "btnok_Click")
-            End Sub)
+            End Sub))
         Assert.Equal({"添加成功。"}, msgs)
         Assert.Equal({"FRMADDxjz", "AboutBox3"}, opened)
         Assert.Equal(100L, Query("select count(*) from BookOfAccount").Rows(0)(0))
-        Run(Of FRMADDxjz)(Sub() Invoke(f, "ToolStripButton1_Click", Nothing, EventArgs.Empty), Nothing)
+        Modal(Sub() Invoke(f, "ToolStripButton1_Click", Nothing, EventArgs.Empty))
         Assert.Equal({"AboutBox3"}, opened)
         f.Close()
     End Sub
@@ -117,12 +95,12 @@ Public Class CashTests
         Dim f = Open(New frmxjz)
         Dim g = Grid(f)
         g.Row = 2
-        Run(Of FRMADDxjz)(Sub() Invoke(f, "ToolStripButton2_Click", Nothing, EventArgs.Empty),
-            Sub(d)
+        Modal(Sub() Invoke(f, "ToolStripButton2_Click", Nothing, EventArgs.Empty),
+            Fill(Of FRMADDxjz)(Sub(d)
                 Ctl(Of NumericUpDown)(d, "numj").Value = 0
                 Ctl(Of NumericUpDown)(d, "numd").Value = 300
                 Click(d, "btnok_Click")
-            End Sub)
+            End Sub))
         Assert.Equal("-300|1|2024-03-05 00:00:00", String.Join("|", Query("select FMoney,FMoneyDirect,substr(FDate,1,19) from BookOfAccount").Rows(0).ItemArray))
         Assert.Equal("0|300|借|700", Line(g, 2, 7, 8, 9, 10))
         f.Close()
@@ -135,8 +113,8 @@ Public Class CashTests
         Dim f = Open(New frmxjz)
         Grid(f).Row = 2
         Dim canSave As Boolean = True
-        Run(Of FRMADDxjz)(Sub() Invoke(f, "c1fgcust_DoubleClick", Nothing, EventArgs.Empty),
-                          Sub(d) canSave = Ctl(Of Button)(d, "btnok").Enabled)
+        Modal(Sub() Invoke(f, "c1fgcust_DoubleClick", Nothing, EventArgs.Empty),
+                          Fill(Of FRMADDxjz)(Sub(d) canSave = Ctl(Of Button)(d, "btnok").Enabled))
         Assert.Equal({"FRMADDxjz"}, opened)
         Assert.False(canSave)
         f.Close()
@@ -150,7 +128,7 @@ Public Class CashTests
         Dim f = Open(New frmxjz)
         Dim g = Grid(f)
         g.Row = 3
-        Dim msgs = Run(Of Form)(Sub() Invoke(f, "ToolStripButton3_Click", Nothing, EventArgs.Empty), Nothing)
+        Dim msgs = Modal(Sub() Invoke(f, "ToolStripButton3_Click", Nothing, EventArgs.Empty))
         Assert.Single(msgs)
         Assert.Equal("V1", Query("select FVoucherID from BookOfAccount").Rows.Cast(Of DataRow).Single()(0))
         Assert.Equal(2, g.Row)
@@ -224,7 +202,7 @@ Public Class CashTests
         Entry(book, "2024-03-07", -100)
         Dim sel = Open(New Frmxjsel(""))
         Ctl(Of DateTimePicker)(sel, "daterq").Value = #3/7/2024#
-        Dim msgs = Run(Of Form)(Sub() Click(sel, "Button1_Click"), Nothing)
+        Dim msgs = Modal(Sub() Click(sel, "Button1_Click"))
         Assert.Equal({"请输入对应会计科目。"}, msgs)
         Ctl(Of TextBox)(sel, "txtkm").Text = "1001"
         Click(sel, "Button1_Click")
@@ -273,17 +251,17 @@ Public Class CashTests
         NewSet()
         Dim f = Open(New FRMCNXJLL)
         Dim g = Grid(f)
-        Dim edit = Function(button As String, code As String, name As String) Run(Of FRMADDxjll)(Sub() Press(f, button),
-            Sub(d)
+        Dim edit = Function(button As String, code As String, name As String) Modal(Sub() Press(f, button),
+            Fill(Of FRMADDxjll)(Sub(d)
                 If code <> "" Then Ctl(Of TextBox)(d, "txtcode").Text = code
                 Ctl(Of TextBox)(d, "txtname").Text = name
                 Click(d, "Button1_Click")
-            End Sub)
+            End Sub))
         Dim items = Function() String.Join(",", Query("select FCode||':'||Fname||':'||flevel||':'||fmc from XJLLKM order by FCode").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
         Dim pick = Sub(code As String) g.Row = Enumerable.Range(1, g.Rows.Count - 1).First(Function(r) CStr(g(r, 1)) = code)
         Dim del = Function(code As String)
                       pick(code)
-                      Return Run(Of Form)(Sub() Press(f, "toolbardel"), Nothing)
+                      Return Modal(Sub() Press(f, "toolbardel"))
                   End Function
         For Each c In {"01", "0101", "0102"}
             Assert.Empty(edit("toolbarnew", c, "item" & c))

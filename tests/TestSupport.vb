@@ -66,6 +66,40 @@ Public Module TestSupport
         Return seen
     End Function
 
+    ''' <summary>The type names of the modal forms the last Modal call met.</summary>
+    Public ReadOnly opened As New List(Of String)
+
+    ''' <summary>A fill for Modal: what the next modal form of type T gets.</summary>
+    Public Function Fill(Of T As Form)(ByVal a As Action(Of T)) As KeyValuePair(Of Type, Action(Of Form))
+        Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) a(CType(f, T)))
+    End Function
+
+    ''' <summary>
+    ''' Runs the action; each modal form that opens takes the first unused fill of its type (posted, so its own
+    ''' message boxes get answered) and is cancelled when that is done; other modal forms are cancelled at once.
+    ''' The modal forms' type names go to opened; returns the message boxes' texts.
+    ''' </summary>
+    Public Function Modal(ByVal action As Action, ByVal ParamArray fills() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
+        Dim todo = fills.ToList(), seen As New HashSet(Of Form), busy As New HashSet(Of Form)
+        opened.Clear()
+        Return Dialogs(action, Function(f)
+                                   If seen.Add(f) Then
+                                       opened.Add(f.GetType().Name)
+                                       Dim i = todo.FindIndex(Function(p) p.Key Is f.GetType())
+                                       If i >= 0 Then
+                                           Dim go = todo(i).Value
+                                           todo.RemoveAt(i)
+                                           busy.Add(f)
+                                           f.BeginInvoke(Sub()
+                                                             go(f)
+                                                             busy.Remove(f)
+                                                         End Sub)
+                                       End If
+                                   End If
+                                   Return busy.Contains(f)
+                               End Function)
+    End Function
+
     ''' <summary>Calls a private method of the form with these arguments.</summary>
     Public Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
         Dim m = target.GetType().GetMethods(Hidden).First(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
