@@ -45,28 +45,6 @@ Public Class ReportTests
         Return Enumerable.Range(1, g.Rows.Count - 1).Select(Function(r) String.Join("|", cols.Select(Function(c) g.GetDataDisplay(r, c)))).ToArray()
     End Function
 
-    ''' <summary>Runs action; the first modal T gets work (posted, so its own message boxes are answered) and is then
-    ''' cancelled unless work closed it. An exception in work is thrown here.</summary>
-    Private Shared Function Answer(Of T As Form)(ByVal action As Action, ByVal work As Action(Of T)) As List(Of String)
-        Dim started As Form = Nothing, err As Exception = Nothing
-        Dim seen = Dialogs(action, Function(f)
-                                       If started Is Nothing AndAlso TypeOf f Is T Then
-                                           started = f
-                                           f.BeginInvoke(Sub()
-                                                             Try
-                                                                 work(CType(f, T))
-                                                             Catch ex As Exception
-                                                                 err = ex
-                                                             End Try
-                                                             If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
-                                                         End Sub)
-                                       End If
-                                       Return f Is started
-                                   End Function)
-        If err IsNot Nothing Then Throw err
-        Return seen
-    End Function
-
     <Fact>
     Public Sub DailyReportGivesEachAccountsBalancesWithCashAndBankSubtotalsAndReselects()
         Seed()
@@ -81,11 +59,11 @@ Public Class ReportTests
                       "银行合计|6,000.00|250.00|400.00|5,850.00", "合计|7,300.00|550.00|450.00|7,400.00"}, Lines(f, "c1fgysk", 0, 4, 5, 6, 7))
         ' 选择 shows the current date and currency; another date rebuilds the report.
         Dim shown = ""
-        Answer(Of FRMrbsel)(Sub() PressTag(f, "选择"), Sub(d)
+        Modal(Sub() PressTag(f, "选择"), Fill(Of FRMrbsel)(Sub(d)
                                                      shown = Ctl(Of ComboBox)(d, "combolx").Text & " " & Format(Ctl(Of DateTimePicker)(d, "daterq").Value, "yyyy-MM-dd")
                                                      Ctl(Of DateTimePicker)(d, "daterq").Value = #12/5/2026#
                                                      Click(d, "Button1_Click")
-                                                 End Sub)
+                                                 End Sub))
         Assert.Equal("人民币 2026-12-14", shown)
         Assert.Equal("ICBC|5,000.00|1,000.00|0.00|6,000.00", Lines(f, "c1fgysk", 0, 4, 5, 6, 7)(2))
     End Sub
@@ -104,10 +82,10 @@ Public Class ReportTests
         Assert.Empty(Dialogs(Sub() Invoke(f, "initdatagx")))
         Assert.Equal({"Cash|1,307.00|300.00|50.00|1,557.00", "现金合计|1,307.00|300.00|50.00|1,557.00", "ICBC|5,000.00|1,260.00|400.00|5,860.00",
                       "银行合计|5,000.00|1,260.00|400.00|5,860.00", "合计|6,307.00|1,560.00|450.00|7,417.00"}, Lines(f, "c1fgysk", 0, 1, 2, 3, 4))
-        Answer(Of FRMybsel)(Sub() PressTag(f, "选择"), Sub(d)
+        Modal(Sub() PressTag(f, "选择"), Fill(Of FRMybsel)(Sub(d)
                                                      Ctl(Of ComboBox)(d, "comboperiod").SelectedIndex = 10
                                                      Click(d, "Button1_Click")
-                                                 End Sub)
+                                                 End Sub))
         Assert.Equal("Cash|1,000.00|507.00|200.00|1,307.00", Lines(f, "c1fgysk", 0, 1, 2, 3, 4)(0))
     End Sub
 
@@ -149,23 +127,23 @@ Public Class ReportTests
         Dim x = Quiet(New FrmXMBB(sel.strreturn, 15))
         Click(x, "FrmXMBB_Load")
         Dim account = ""
-        Answer(Of FRMxmbbsel)(Sub() PressTag(x, "选择"), Sub(d)
+        Modal(Sub() PressTag(x, "选择"), Fill(Of FRMxmbbsel)(Sub(d)
                                                        Tick(d)
                                                        account = Ctl(Of ComboBox)(d, "combolx").Text
                                                        Click(d, "Button1_Click")
-                                                   End Sub)
+                                                   End Sub))
         Assert.Equal("全部", account)
         Ctl(Of C1FlexGrid)(x, "c1fgcust").Row = 1
         Dim detail As String() = Nothing, journal As Form = Nothing
-        Answer(Of FrmXMBBmc)(Sub() Invoke(x, "c1fgcust_DoubleClick", Nothing, EventArgs.Empty),
-                             Sub(mc)
+        Modal(Sub() Invoke(x, "c1fgcust_DoubleClick", Nothing, EventArgs.Empty),
+                             Fill(Of FrmXMBBmc)(Sub(mc)
                                  Tick(mc)
                                  detail = Lines(mc, "c1fgcust", 5, 6, 7, 8, 9, 10)
                                  Ctl(Of C1FlexGrid)(mc, "c1fgcust").Row = 1
                                  Invoke(mc, "c1fgcust_DoubleClick", Nothing, EventArgs.Empty)
                                  journal = Application.OpenForms.Cast(Of Form)().First(Function(o) TypeOf o Is Frmxjrjz)
                                  journal.Close()
-                             End Sub)
+                             End Sub))
         Assert.Equal({"Cash|P1|800.00||借|800.00", "BOA|P1|100.00||借|100.00", "ICBC|P1|1,250.00||借|1,250.00", "合计|合计|2,150.00|0.00|借|2,150.00"}, detail)
         Assert.Equal("1,0,11,12,,,,,0,0,,,,,P1,0", Ctl(Of String)(journal, "strsel"))
     End Sub

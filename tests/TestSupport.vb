@@ -77,12 +77,12 @@ Public Module TestSupport
     ''' <summary>
     ''' Runs the action; each modal form that opens takes the first unused fill of its type (posted, so its own
     ''' message boxes get answered) and is cancelled when that is done; other modal forms are cancelled at once.
-    ''' The modal forms' type names go to opened; returns the message boxes' texts.
+    ''' The modal forms' type names go to opened; returns the message boxes' texts. An exception in a fill is thrown here.
     ''' </summary>
     Public Function Modal(ByVal action As Action, ByVal ParamArray fills() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
-        Dim todo = fills.ToList(), seen As New HashSet(Of Form), busy As New HashSet(Of Form)
+        Dim todo = fills.ToList(), seen As New HashSet(Of Form), busy As New HashSet(Of Form), err As Exception = Nothing
         opened.Clear()
-        Return Dialogs(action, Function(f)
+        Dim shown = Dialogs(action, Function(f)
                                    If seen.Add(f) Then
                                        opened.Add(f.GetType().Name)
                                        Dim i = todo.FindIndex(Function(p) p.Key Is f.GetType())
@@ -91,13 +91,19 @@ Public Module TestSupport
                                            todo.RemoveAt(i)
                                            busy.Add(f)
                                            f.BeginInvoke(Sub()
-                                                             go(f)
+                                                             Try
+                                                                 go(f)
+                                                             Catch ex As Exception
+                                                                 err = ex
+                                                             End Try
                                                              busy.Remove(f)
                                                          End Sub)
                                        End If
                                    End If
                                    Return busy.Contains(f)
                                End Function)
+        If err IsNot Nothing Then Throw err
+        Return shown
     End Function
 
     ''' <summary>Calls a private method of the form with these arguments.</summary>
