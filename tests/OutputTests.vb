@@ -16,14 +16,7 @@ Public Class OutputTests
         Query("insert into BookOfAccount(FAccountBookID,FDate,FVoucherID,FSummary,FOppCo,FMoneyDirect,FMoney,FBookType) values" &
               "(1,'2024-03-05 00:00:00','V001','Sales receipt','Alpha',0,500,0),(1,'2024-03-05 00:00:00','V002','Office supplies','Beta',1,-120.5,0)," &
               "(1,'2024-03-06 00:00:00','V003','Customer payment','',0,2345.67,0)")
-        Dim f As New frmxjz
-        f.Show()
-        Click(f, "Timer1_Tick")
-        Return f
-    End Function
-
-    Private Shared Function Grid(ByVal f As Form) As C1FlexGrid
-        Return Ctl(Of C1FlexGrid)(f, If(TypeOf f Is Frmxjpddz, "c1fgysk", "c1fgcust"))
+        Return Open(New frmxjz)
     End Function
 
     ''' <summary>The texts laid out on the pages of a print preview's document.</summary>
@@ -119,7 +112,7 @@ Public Class OutputTests
 
         Dim pd As New Frmxjpddz("1," & #3/7/2024# & ",1001_Cash")
         pd.Show()
-        p = New Frmmainbillprintp(1, Grid(pd), "现金盘点与对账表", 1, True, "")
+        p = New Frmmainbillprintp(1, Grid(pd, "c1fgysk"), "现金盘点与对账表", 1, True, "")
         p.Show()
         doc = Ctl(Of C1.C1PrintDocument.C1PrintDocument)(p, "C1PrintDocument1")
         texts = PageTexts(doc)

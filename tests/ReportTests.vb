@@ -39,36 +39,10 @@ Public Class ReportTests
         If Ctl(Of Timer)(f, "Timer1").Enabled Then Invoke(f, "Timer1_Tick", Nothing, EventArgs.Empty)
     End Sub
 
-    Private Shared Sub Press(ByVal f As Form, ByVal tag As String)
-        Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(New ToolBarButton With {.Tag = tag}))
-    End Sub
-
     ''' <summary>Grid rows 1.. as "col|col|…" of the displayed texts.</summary>
     Private Shared Function Lines(ByVal f As Form, ByVal grid As String, ParamArray cols() As Integer) As String()
         Dim g = Ctl(Of C1FlexGrid)(f, grid)
         Return Enumerable.Range(1, g.Rows.Count - 1).Select(Function(r) String.Join("|", cols.Select(Function(c) g.GetDataDisplay(r, c)))).ToArray()
-    End Function
-
-    ''' <summary>Runs action; the first modal T gets work (posted, so its own message boxes are answered) and is then
-    ''' cancelled unless work closed it. An exception in work is thrown here.</summary>
-    Private Shared Function Answer(Of T As Form)(ByVal action As Action, ByVal work As Action(Of T)) As List(Of String)
-        Dim started As Form = Nothing, err As Exception = Nothing
-        Dim seen = Dialogs(action, Function(f)
-                                       If started Is Nothing AndAlso TypeOf f Is T Then
-                                           started = f
-                                           f.BeginInvoke(Sub()
-                                                             Try
-                                                                 work(CType(f, T))
-                                                             Catch ex As Exception
-                                                                 err = ex
-                                                             End Try
-                                                             If f.DialogResult = DialogResult.None Then f.DialogResult = DialogResult.Cancel
-                                                         End Sub)
-                                       End If
-                                       Return f Is started
-                                   End Function)
-        If err IsNot Nothing Then Throw err
-        Return seen
     End Function
 
     <Fact>
@@ -85,11 +59,11 @@ Public Class ReportTests
                       "银行合计|6,000.00|250.00|400.00|5,850.00", "合计|7,300.00|550.00|450.00|7,400.00"}, Lines(f, "c1fgysk", 0, 4, 5, 6, 7))
         ' 选择 shows the current date and currency; another date rebuilds the report.
         Dim shown = ""
-        Answer(Of FRMrbsel)(Sub() Press(f, "选择"), Sub(d)
+        Modal(Sub() PressTag(f, "选择"), Fill(Of FRMrbsel)(Sub(d)
                                                      shown = Ctl(Of ComboBox)(d, "combolx").Text & " " & Format(Ctl(Of DateTimePicker)(d, "daterq").Value, "yyyy-MM-dd")
                                                      Ctl(Of DateTimePicker)(d, "daterq").Value = #12/5/2026#
                                                      Click(d, "Button1_Click")
-                                                 End Sub)
+                                                 End Sub))
         Assert.Equal("人民币 2026-12-14", shown)
         Assert.Equal("ICBC|5,000.00|1,000.00|0.00|6,000.00", Lines(f, "c1fgysk", 0, 4, 5, 6, 7)(2))
     End Sub
@@ -108,10 +82,10 @@ Public Class ReportTests
         Assert.Empty(Dialogs(Sub() Invoke(f, "initdatagx")))
         Assert.Equal({"Cash|1,307.00|300.00|50.00|1,557.00", "现金合计|1,307.00|300.00|50.00|1,557.00", "ICBC|5,000.00|1,260.00|400.00|5,860.00",
                       "银行合计|5,000.00|1,260.00|400.00|5,860.00", "合计|6,307.00|1,560.00|450.00|7,417.00"}, Lines(f, "c1fgysk", 0, 1, 2, 3, 4))
-        Answer(Of FRMybsel)(Sub() Press(f, "选择"), Sub(d)
+        Modal(Sub() PressTag(f, "选择"), Fill(Of FRMybsel)(Sub(d)
                                                      Ctl(Of ComboBox)(d, "comboperiod").SelectedIndex = 10
                                                      Click(d, "Button1_Click")
-                                                 End Sub)
+                                                 End Sub))
         Assert.Equal("Cash|1,000.00|507.00|200.00|1,307.00", Lines(f, "c1fgysk", 0, 1, 2, 3, 4)(0))
     End Sub
 
@@ -153,23 +127,23 @@ Public Class ReportTests
         Dim x = Quiet(New FrmXMBB(sel.strreturn, 15))
         Click(x, "FrmXMBB_Load")
         Dim account = ""
-        Answer(Of FRMxmbbsel)(Sub() Press(x, "选择"), Sub(d)
+        Modal(Sub() PressTag(x, "选择"), Fill(Of FRMxmbbsel)(Sub(d)
                                                        Tick(d)
                                                        account = Ctl(Of ComboBox)(d, "combolx").Text
                                                        Click(d, "Button1_Click")
-                                                   End Sub)
+                                                   End Sub))
         Assert.Equal("全部", account)
         Ctl(Of C1FlexGrid)(x, "c1fgcust").Row = 1
         Dim detail As String() = Nothing, journal As Form = Nothing
-        Answer(Of FrmXMBBmc)(Sub() Invoke(x, "c1fgcust_DoubleClick", Nothing, EventArgs.Empty),
-                             Sub(mc)
+        Modal(Sub() Invoke(x, "c1fgcust_DoubleClick", Nothing, EventArgs.Empty),
+                             Fill(Of FrmXMBBmc)(Sub(mc)
                                  Tick(mc)
                                  detail = Lines(mc, "c1fgcust", 5, 6, 7, 8, 9, 10)
                                  Ctl(Of C1FlexGrid)(mc, "c1fgcust").Row = 1
                                  Invoke(mc, "c1fgcust_DoubleClick", Nothing, EventArgs.Empty)
                                  journal = Application.OpenForms.Cast(Of Form)().First(Function(o) TypeOf o Is Frmxjrjz)
                                  journal.Close()
-                             End Sub)
+                             End Sub))
         Assert.Equal({"Cash|P1|800.00||借|800.00", "BOA|P1|100.00||借|100.00", "ICBC|P1|1,250.00||借|1,250.00", "合计|合计|2,150.00|0.00|借|2,150.00"}, detail)
         Assert.Equal("1,0,11,12,,,,,0,0,,,,,P1,0", Ctl(Of String)(journal, "strsel"))
     End Sub
@@ -180,7 +154,7 @@ Public Class ReportTests
         Dim mc = Quiet(New FrmXMBBmc("0,2,0,0,,,,3", 18, "P1"))
         Click(mc, "FrmYHZ_Load")
         Ctl(Of C1FlexGrid)(mc, "c1fgcust").Cols(5).WidthDisplay = 210
-        Assert.Contains("默认打印列宽保存成功！", Dialogs(Sub() Press(mc, "保存格式")))
+        Assert.Contains("默认打印列宽保存成功！", Dialogs(Sub() PressTag(mc, "保存格式")))
         Assert.Equal(17L, Query("select count(*) from XIN_PRINTSYS2 where fid = 18").Rows(0)(0))
         Dim again = Quiet(New FrmXMBBmc("0,2,0,0,,,,3", 18, "P1"))
         Click(again, "FrmYHZ_Load")
@@ -199,20 +173,20 @@ Public Class ReportTests
         Dim g = Ctl(Of C1FlexGrid)(f, "c1fgcust")
         Assert.Equal({"Cash|第11期", "ICBC|第6期"}, Lines(f, "c1fgcust", 1, 2))
         g.Row = 1
-        Assert.Contains("请在全部过账后再结账。", Dialogs(Sub() Press(f, "结账")))
+        Assert.Contains("请在全部过账后再结账。", Dialogs(Sub() PressTag(f, "结账")))
         Assert.Equal(#11/1/2025#, closeOff())
 
         Query("update BookOfAccount set FAudited = -1")
-        Assert.Contains("结账完成。", Dialogs(Sub() Press(f, "结账")))
+        Assert.Contains("结账完成。", Dialogs(Sub() PressTag(f, "结账")))
         Assert.Equal(#12/1/2025#, closeOff())
         Assert.Equal("第12期", g(1, 2))
         Dim j = Quiet(New frmxjz)
         Click(j, "FrmYHZ_Load")
         Dialogs(Sub() Invoke(j, "initdata"))
         Assert.Equal(#12/1/2025#, Ctl(Of Date)(j, "datebegin"))
-        Assert.Contains("请使用年度结转。", Dialogs(Sub() Press(f, "结账")))
+        Assert.Contains("请使用年度结转。", Dialogs(Sub() PressTag(f, "结账")))
 
-        Assert.Contains("反结账完成。", Dialogs(Sub() Press(f, "反结账")))
+        Assert.Contains("反结账完成。", Dialogs(Sub() PressTag(f, "反结账")))
         Assert.Equal(#11/1/2025#, closeOff())
     End Sub
 End Class

@@ -8,9 +8,9 @@ Imports System.Reflection
 Public Module TestSupport
     Private Const Hidden As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
 
-    ''' <summary>Copies data.dll into data\&lt;name&gt;\data.mdb of a new folder and logs admin into it.</summary>
-    Public Function NewSet(Optional ByVal name As String = "001_测试_2024") As String
-        Dim root = Path.Combine(Path.GetTempPath(), "fenrelor-" & Guid.NewGuid().ToString("N"))
+    ''' <summary>Copies data.dll into data\&lt;name&gt;\data.mdb of root (by default a new folder) and logs admin into it.</summary>
+    Public Function NewSet(Optional ByVal name As String = "001_测试_2024", Optional ByVal root As String = Nothing) As String
+        If root Is Nothing Then root = Path.Combine(Path.GetTempPath(), "fenrelor-" & Guid.NewGuid().ToString("N"))
         Dim dir = Path.Combine(root, "data", name)
         Directory.CreateDirectory(dir)
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "data.dll"), Path.Combine(dir, "data.mdb"))
@@ -66,6 +66,46 @@ Public Module TestSupport
         Return seen
     End Function
 
+    ''' <summary>The type names of the modal forms the last Modal call met.</summary>
+    Public ReadOnly opened As New List(Of String)
+
+    ''' <summary>A fill for Modal: what the next modal form of type T gets.</summary>
+    Public Function Fill(Of T As Form)(ByVal a As Action(Of T)) As KeyValuePair(Of Type, Action(Of Form))
+        Return New KeyValuePair(Of Type, Action(Of Form))(GetType(T), Sub(f) a(CType(f, T)))
+    End Function
+
+    ''' <summary>
+    ''' Runs the action; each modal form that opens takes the first unused fill of its type (posted, so its own
+    ''' message boxes get answered) and is cancelled when that is done; other modal forms are cancelled at once.
+    ''' The modal forms' type names go to opened; returns the message boxes' texts. An exception in a fill is thrown here.
+    ''' </summary>
+    Public Function Modal(ByVal action As Action, ByVal ParamArray fills() As KeyValuePair(Of Type, Action(Of Form))) As List(Of String)
+        Dim todo = fills.ToList(), seen As New HashSet(Of Form), busy As New HashSet(Of Form), err As Exception = Nothing
+        opened.Clear()
+        Dim shown = Dialogs(action, Function(f)
+                                   If seen.Add(f) Then
+                                       opened.Add(f.GetType().Name)
+                                       Dim i = todo.FindIndex(Function(p) p.Key Is f.GetType())
+                                       If i >= 0 Then
+                                           Dim go = todo(i).Value
+                                           todo.RemoveAt(i)
+                                           busy.Add(f)
+                                           f.BeginInvoke(Sub()
+                                                             Try
+                                                                 go(f)
+                                                             Catch ex As Exception
+                                                                 err = ex
+                                                             End Try
+                                                             busy.Remove(f)
+                                                         End Sub)
+                                       End If
+                                   End If
+                                   Return busy.Contains(f)
+                               End Function)
+        If err IsNot Nothing Then Throw err
+        Return shown
+    End Function
+
     ''' <summary>Calls a private method of the form with these arguments.</summary>
     Public Function Invoke(ByVal target As Object, ByVal name As String, ParamArray args() As Object) As Object
         Dim m = target.GetType().GetMethods(Hidden).First(Function(x) x.Name = name AndAlso x.GetParameters().Length = args.Length)
@@ -98,6 +138,19 @@ Public Module TestSupport
     ''' <summary>Clicks a button of the form's ToolBar1.</summary>
     Public Sub Press(ByVal f As Form, ByVal button As String)
         Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(Ctl(Of ToolBarButton)(f, button)))
+    End Sub
+
+    ''' <summary>The main window, its timers stopped (the tests call their handlers).</summary>
+    Public Function NewMain() As Formmain
+        Dim fm As New Formmain
+        Ctl(Of Timer)(fm, "Timer1").Enabled = False
+        Ctl(Of Timer)(fm, "Timer2").Enabled = False
+        Return fm
+    End Function
+
+    ''' <summary>Clicks ToolBar1 as a button with this Tag would.</summary>
+    Public Sub PressTag(ByVal f As Form, ByVal tag As String)
+        Invoke(f, "ToolBar1_ButtonClick", Nothing, New ToolBarButtonClickEventArgs(New ToolBarButton With {.Tag = tag}))
     End Sub
 
     ''' <summary>A grid of the form.</summary>
