@@ -9,7 +9,6 @@ Imports Mono.Data.Sqlite
 Namespace Global.System.Data.OleDb
 
     Public Enum OleDbType
-        BigInt = 20
         [Date] = 7
         [Integer] = 3
         VarWChar = 202
@@ -91,7 +90,7 @@ Namespace Global.System.Data.OleDb
             Dim v = Value
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
             If Kind = OleDbType.Date Then v = CDate(v)
-            If Kind = OleDbType.Integer OrElse Kind = OleDbType.BigInt Then v = CLng(v)
+            If Kind = OleDbType.Integer Then v = CLng(v)
             If Kind = OleDbType.VarWChar Then v = CStr(v)
             If TypeOf v Is Date Then Return CDate(v).ToString(JetSql.Stored, CultureInfo.InvariantCulture)
             If TypeOf v Is Boolean Then Return If(CBool(v), -1L, 0L)
@@ -257,10 +256,10 @@ Namespace Global.System.Data.OleDb
                 If i + 1 < p.Length Then p(i + 1) = Regex.Replace(p(i + 1), "^\s*\+", "||")
             Next
             Dim s = String.Join("", p).Trim().TrimEnd(";"c)
-            Dim m = Regex.Match(s, "^(select\s+(?:distinct\s+)?)top\s+(\d+)\s", RegexOptions.IgnoreCase)
+            Dim m = Regex.Match(s, "^(select\s+)top\s+(\d+)\s", RegexOptions.IgnoreCase)
             If m.Success Then s = m.Groups(1).Value & s.Substring(m.Length) & " LIMIT " & m.Groups(2).Value
             Dim list As New List(Of String)
-            m = Regex.Match(s, "^alter\s+table\s+(\S+)\s+add\s+(?:column\s+)?(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            m = Regex.Match(s, "^alter\s+table\s+(\S+)\s+add\s+column\s+(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             If m.Success Then
                 For Each col In Regex.Split(m.Groups(2).Value, ",(?![^(]*\))")
                     list.Add("alter table " & m.Groups(1).Value & " add column " & col.Trim())
@@ -277,20 +276,18 @@ Namespace Global.System.Data.OleDb
             Return "'" & CDate(d).ToString(Stored, CultureInfo.InvariantCulture) & "'"
         End Function
 
-        ''' <summary>The .NET type Jet gives for a declared column type; Nothing for expressions.</summary>
+        ''' <summary>The .NET type Jet gives for a column type of the schemas (src/db); Nothing for expressions.</summary>
         Private Shared Function DeclaredType(ByVal decl As String) As Type
             decl = If(decl, "").ToUpperInvariant()
             If decl = "" Then Return Nothing
-            If decl.Contains("CHAR") OrElse decl.Contains("TEXT") OrElse decl.Contains("MEMO") Then Return GetType(String)
-            If decl.Contains("DATE") OrElse decl.Contains("TIME") Then Return GetType(Date)
-            If decl.Contains("BIT") OrElse decl.Contains("BOOL") OrElse decl.Contains("YESNO") Then Return GetType(Boolean)
-            If decl.Contains("BYTE") OrElse decl.Contains("TINYINT") Then Return GetType(Byte)
-            If decl.Contains("SMALLINT") OrElse decl.Contains("SHORT") Then Return GetType(Short)
-            If decl.Contains("BIGINT") Then Return GetType(Long)
-            If decl.Contains("INT") OrElse decl.Contains("LONG") OrElse decl.Contains("COUNTER") Then Return GetType(Integer)
+            If decl.Contains("TEXT") Then Return GetType(String)
+            If decl.Contains("DATE") Then Return GetType(Date)
+            If decl.Contains("BIT") Then Return GetType(Boolean)
+            If decl.Contains("BYTE") Then Return GetType(Byte)
+            If decl.Contains("INT") Then Return GetType(Integer)
             If decl.Contains("SINGLE") Then Return GetType(Single)
-            If decl.Contains("FLOA") OrElse decl.Contains("DOUB") OrElse decl.Contains("REAL") Then Return GetType(Double)
-            If decl.Contains("MONEY") OrElse decl.Contains("CURRENCY") OrElse decl.Contains("DEC") OrElse decl.Contains("NUM") Then Return GetType(Decimal)
+            If decl.Contains("FLOAT") Then Return GetType(Double)
+            If decl.Contains("MONEY") Then Return GetType(Decimal)
             Return Nothing
         End Function
 
