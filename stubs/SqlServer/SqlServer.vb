@@ -2,8 +2,8 @@
 ' A small TDS 7.4 server on 127.0.0.1 for the program's own System.Data.SqlClient: pre-login without encryption,
 ' LOGIN7 with SQL authentication, SQL batches, RPC sp_executesql with typed parameters, result sets, row counts and
 ' errors. Each database is an SQLite file <name>.db in one folder (the login's database picks the file); master
-' answers sysdatabases from that folder and runs CREATE DATABASE <name> (a new empty file). Statements run on SQLite
-' as sent, save that a column compared with a datetime parameter is compared through datetime().
+' answers sysdatabases from that folder. Statements run on SQLite as sent, save that a column compared with a
+' datetime parameter is compared through datetime().
 ' Settings: argument name=value, else environment variable SQLSERVER_<NAME>, else the default:
 '   folder (databases), port (1433), user (sa), password (empty).
 ' Start: mono SqlServer.exe folder=<databases folder> port=1433 user=sa password=<password>
@@ -274,52 +274,23 @@ Class Session
         Return Execute(CStr(vals(0)), pars, True)
     End Function
 
-    ' One parameter value: its TYPE_INFO, then the value (NULL as DBNull).
+    ' One parameter value: its TYPE_INFO, then the value (NULL as DBNull). The program sends text and dates.
     Function ReadValue(b As Byte(), ByRef p As Integer) As Object
         Dim t = b(p)
         p += 1
         Select Case t
-            Case &HE7, &HEF ' nvarchar, nchar: max length, collation, then 2-byte length or (max) chunks
-                Dim max = BitConverter.ToUInt16(b, p)
+            Case &HE7, &HEF ' nvarchar, nchar: max length, collation, then 2-byte length
                 p += 7
-                Dim data As New MemoryStream
-                If max = &HFFFF Then
-                    If BitConverter.ToInt64(b, p) = -1 Then p += 8 : Return DBNull.Value
-                    p += 8
-                    Dim c = BitConverter.ToInt32(b, p)
-                    Do While c > 0
-                        data.Write(b, p + 4, c)
-                        p += 4 + c
-                        c = BitConverter.ToInt32(b, p)
-                    Loop
-                    p += 4
-                Else
-                    Dim l = BitConverter.ToUInt16(b, p)
-                    p += 2
-                    If l = &HFFFF Then Return DBNull.Value
-                    data.Write(b, p, l)
-                    p += l
-                End If
-                Return Encoding.Unicode.GetString(data.ToArray())
-            Case &H26, &H68, &H6D, &H6E, &H6F, &H6A, &H6C ' int, bit, float, money, datetime, decimal, numeric
-                Dim scale = 0
-                If t = &H6A OrElse t = &H6C Then scale = b(p + 2) : p += 2
+                Dim l = BitConverter.ToUInt16(b, p)
+                p += 2
+                If l = &HFFFF Then Return DBNull.Value
+                p += l
+                Return Encoding.Unicode.GetString(b, p - l, l)
+            Case &H6F ' datetime: days since 1900-01-01, then 1/300 seconds since midnight
                 Dim l = b(p + 1), s = p + 2
                 p = s + l
                 If l = 0 Then Return DBNull.Value
-                Select Case t
-                    Case &H26 : Return If(l = 1, b(s), If(l = 2, BitConverter.ToInt16(b, s), If(l = 4, BitConverter.ToInt32(b, s), BitConverter.ToInt64(b, s))))
-                    Case &H68 : Return b(s) <> 0
-                    Case &H6D : Return If(l = 4, BitConverter.ToSingle(b, s), BitConverter.ToDouble(b, s))
-                    Case &H6E : Return If(l = 4, BitConverter.ToInt32(b, s), (CLng(BitConverter.ToInt32(b, s)) << 32) Or BitConverter.ToUInt32(b, s + 4)) / 10000D
-                    Case &H6F
-                        If l = 4 Then Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToUInt16(b, s)).AddMinutes(BitConverter.ToUInt16(b, s + 2))
-                        Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(b, s)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(b, s + 4) / 0.3))
-                    Case Else ' sign (0 negative), then the magnitude, little-endian
-                        Dim m(15) As Byte
-                        Array.Copy(b, s + 1, m, 0, l - 1)
-                        Return New Decimal(BitConverter.ToInt32(m, 0), BitConverter.ToInt32(m, 4), BitConverter.ToInt32(m, 8), b(s) = 0, scale)
-                End Select
+                Return New DateTime(1900, 1, 1).AddDays(BitConverter.ToInt32(b, s)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(b, s + 4) / 0.3))
         End Select
         Throw New NotSupportedException("Parameter type 0x" & Hex(t) & " is not supported.")
     End Function
@@ -329,40 +300,30 @@ Class Session
     Function Execute(sql As String, pars As Dictionary(Of String, Object), rpc As Boolean) As BinaryWriter
         Dim w = NewW(), inner = If(rpc, &HFF, &HFD)
         Try
-            Dim m = Regex.Match(sql, "^\s*CREATE\s+DATABASE\s+\[?(\w+)\]?\s*;?\s*$", RegexOptions.IgnoreCase)
-            If dbName = "master" AndAlso m.Success Then
-                Dim f = Path.Combine(Folder, m.Groups(1).Value & ".db")
-                If File.Exists(f) OrElse m.Groups(1).Value.Equals("master", StringComparison.OrdinalIgnoreCase) Then Throw New Exception("Database '" & m.Groups(1).Value & "' already exists.")
-                SqliteConnection.CreateFile(f)
-                Done(w, inner, 1, 0, 0)
-            Else
-                If dbName = "master" Then
-                    Exec("DELETE FROM sysdatabases")
-                    Exec("INSERT INTO sysdatabases VALUES (@v)", "master")
-                    For Each f In Directory.GetFiles(Folder, "*.db")
-                        Exec("INSERT INTO sysdatabases VALUES (@v)", Path.GetFileNameWithoutExtension(f))
-                    Next
-                End If
-                Using cmd As New SqliteCommand(sql, db)
-                    For Each p In pars
-                        Dim v = p.Value
-                        If TypeOf v Is DateTime Then
-                            v = CDate(v).ToString("yyyy-MM-dd HH:mm:ss", Inv)
-                            cmd.CommandText = Regex.Replace(cmd.CommandText, "([\w.\[\]]+)\s*(<=|>=|<>|!=|=|<|>)\s*" & Regex.Escape(p.Key) & "\b", "datetime($1) $2 " & p.Key)
-                        ElseIf TypeOf v Is Decimal Then
-                            v = CDbl(v)
-                        End If
-                        cmd.Parameters.AddWithValue(p.Key, v)
-                    Next
-                    Using r = cmd.ExecuteReader()
-                        Dim sets = 0
-                        Do
-                            If r.FieldCount > 0 Then WriteResult(w, r, inner) : sets += 1
-                        Loop While r.NextResult()
-                        If sets = 0 Then Done(w, inner, &H11, 0, Math.Max(0, r.RecordsAffected))
-                    End Using
-                End Using
+            If dbName = "master" Then
+                Exec("DELETE FROM sysdatabases")
+                Exec("INSERT INTO sysdatabases VALUES (@v)", "master")
+                For Each f In Directory.GetFiles(Folder, "*.db")
+                    Exec("INSERT INTO sysdatabases VALUES (@v)", Path.GetFileNameWithoutExtension(f))
+                Next
             End If
+            Using cmd As New SqliteCommand(sql, db)
+                For Each p In pars
+                    Dim v = p.Value
+                    If TypeOf v Is DateTime Then
+                        v = CDate(v).ToString("yyyy-MM-dd HH:mm:ss", Inv)
+                        cmd.CommandText = Regex.Replace(cmd.CommandText, "([\w.\[\]]+)\s*(<=|>=|<>|!=|=|<|>)\s*" & Regex.Escape(p.Key) & "\b", "datetime($1) $2 " & p.Key)
+                    End If
+                    cmd.Parameters.AddWithValue(p.Key, v)
+                Next
+                Using r = cmd.ExecuteReader()
+                    Dim sets = 0
+                    Do
+                        If r.FieldCount > 0 Then WriteResult(w, r, inner) : sets += 1
+                    Loop While r.NextResult()
+                    If sets = 0 Then Done(w, inner, &H11, 0, Math.Max(0, r.RecordsAffected))
+                End Using
+            End Using
         Catch ex As Exception
             Dim lines = ex.Message.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
             Return Failure(50000, 16, lines(lines.Length - 1), If(rpc, &HFE, &HFD))
@@ -377,15 +338,15 @@ Class Session
         Return w
     End Function
 
-    ' The TDS type of a column, from its declared type, else from its first value:
+    ' The TDS type of a column, from its declared type (ledger.sql), else from its first value:
     ' i int, b bigint, m money, f float, d datetime, s nvarchar.
     Shared Function Kind(decl As String, vals As List(Of Object)) As Char
         Dim d = decl.ToLowerInvariant()
         If d = "" AndAlso vals.Count > 0 Then d = vals(0).GetType().Name.ToLowerInvariant()
         If d.Contains("int") Then Return If(vals.All(Function(x) Math.Abs(Convert.ToInt64(x, Inv)) <= Integer.MaxValue), "i"c, "b"c)
-        If d.Contains("money") OrElse d.Contains("dec") OrElse d.Contains("numeric") Then Return "m"c
-        If d.Contains("float") OrElse d.Contains("real") OrElse d.Contains("double") OrElse d.Contains("single") Then Return "f"c
-        If d.Contains("date") OrElse d.Contains("time") Then Return "d"c
+        If d.Contains("money") Then Return "m"c
+        If d.Contains("double") Then Return "f"c
+        If d.Contains("date") Then Return "d"c
         Return "s"c
     End Function
 

@@ -1,6 +1,5 @@
 -- Stand-in schema: the general-ledger tables of the accounting system's database that the program reads when
--- uplinked, with only the columns it reads; no rows. Create a database through the stand-in (CREATE DATABASE <name>
--- in master), then run this script in it; or: sqlite3 <folder>/<name>.db < ledger.sql
+-- uplinked, with only the columns it reads; no rows. Make a database with: sqlite3 <folder>/<name>.db < ledger.sql
 -- Dates are written 'YYYY-MM-DD HH:MM:SS'.
 
 -- Subjects (FRMADDzh lists the cash 1001... and bank 1002... subjects)
