@@ -4,7 +4,7 @@
 ' errors. Each database is an SQLite file <name>.db in one folder (the login's database picks the file); master
 ' answers sysdatabases from that folder. Statements run on SQLite as sent, save that a column compared with a
 ' datetime parameter is compared through datetime().
-' Settings: argument name=value, else environment variable SQLSERVER_<NAME>, else the default:
+' Settings: argument name=value, else the default:
 '   folder (databases), port (1433), user (sa), password (empty).
 ' Start: mono SqlServer.exe folder=<databases folder> port=1433 user=sa password=<password>
 Module Server
@@ -14,7 +14,7 @@ Module Server
         For Each a In args
             If a.StartsWith(name & "=", StringComparison.OrdinalIgnoreCase) Then Return a.Substring(name.Length + 1)
         Next
-        Return If(Environment.GetEnvironmentVariable("SQLSERVER_" & name.ToUpperInvariant()), def)
+        Return def
     End Function
 
     Sub Main(args As String())
@@ -241,21 +241,16 @@ Class Session
         Return Execute(Encoding.Unicode.GetString(b, h, b.Length - h), New Dictionary(Of String, Object), False)
     End Function
 
-    ' RPC: ALL_HEADERS, the procedure (sp_executesql by name or as id 10), option flags, then the parameters:
+    ' RPC: ALL_HEADERS, the procedure (SqlClient sends sp_executesql as id 10), option flags, then the parameters:
     ' the statement, the declarations, then the named values.
     Function Rpc(b As Byte()) As BinaryWriter
-        Dim names As New List(Of String), vals As New List(Of Object), proc As String
+        Dim names As New List(Of String), vals As New List(Of Object)
+        Dim p = BitConverter.ToInt32(b, 0)
+        If BitConverter.ToUInt16(b, p) <> &HFFFF OrElse BitConverter.ToUInt16(b, p + 2) <> 10 Then
+            Return Failure(2812, 16, "Only sp_executesql is supported.", &HFE)
+        End If
         Try
-            Dim p = BitConverter.ToInt32(b, 0)
-            Dim nl = BitConverter.ToUInt16(b, p)
-            If nl = &HFFFF Then
-                proc = If(BitConverter.ToUInt16(b, p + 2) = 10, "sp_executesql", "#" & BitConverter.ToUInt16(b, p + 2))
-                p += 4
-            Else
-                proc = Encoding.Unicode.GetString(b, p + 2, nl * 2)
-                p += 2 + nl * 2
-            End If
-            p += 2
+            p += 6
             Do While p < b.Length
                 names.Add(Encoding.Unicode.GetString(b, p + 1, b(p) * 2))
                 p += 2 + b(p) * 2
@@ -264,9 +259,6 @@ Class Session
         Catch ex As Exception
             Return Failure(8009, 16, ex.Message, &HFE)
         End Try
-        If Not proc.EndsWith("sp_executesql", StringComparison.OrdinalIgnoreCase) OrElse vals.Count = 0 Then
-            Return Failure(2812, 16, "Could not find stored procedure '" & proc & "'.", &HFE)
-        End If
         Dim pars As New Dictionary(Of String, Object)
         For i = 2 To vals.Count - 1
             pars(names(i)) = vals(i)
