@@ -1,6 +1,6 @@
 ' Stand-in for the Jet 4.0 OLE DB provider (System.Data.OleDb), written from the program's callers: it runs the
 ' program's Access SQL on SQLite files through Mono.Data.Sqlite (#date# literals, TOP n, "< =", string "+",
-' ALTER TABLE ADD with several columns, positional ? parameters, -1 booleans) and gives values back typed as Jet
+' positional ? parameters, -1 booleans) and gives values back typed as Jet
 ' does (DateTime for date columns, Int32, Single, Decimal ...). One file per database: no pooling, no WAL.
 Imports System.Globalization
 Imports System.Text.RegularExpressions
@@ -135,22 +135,19 @@ Namespace Global.System.Data.OleDb
 
         Friend Function Run(ByRef changed As Integer) As DataTable
             If Connection Is Nothing OrElse Connection.Db Is Nothing Then Throw New InvalidOperationException("The command requires an open connection.")
-            Dim used As Integer = 0, result As DataTable = Nothing
-            For Each stmt In JetSql.Translate(CommandText)
-                Using c = Connection.Db.CreateCommand()
-                    c.CommandText = stmt
-                    For i = 1 To JetSql.CountMarks(stmt)
-                        If used >= Parameters.Count Then Throw New InvalidOperationException("No value given for one or more required parameters.")
-                        c.Parameters.Add(New SqliteParameter With {.Value = Parameters(used).DbValue()})
-                        used += 1
-                    Next
-                    Using r = c.ExecuteReader()
-                        result = JetSql.Load(r)
-                        If r.RecordsAffected > 0 Then changed += r.RecordsAffected
-                    End Using
+            Using c = Connection.Db.CreateCommand()
+                c.CommandText = JetSql.Translate(CommandText)
+                Dim marks = JetSql.CountMarks(c.CommandText)
+                If marks > Parameters.Count Then Throw New InvalidOperationException("No value given for one or more required parameters.")
+                For i = 0 To marks - 1
+                    c.Parameters.Add(New SqliteParameter With {.Value = Parameters(i).DbValue()})
+                Next
+                Using r = c.ExecuteReader()
+                    Dim result = JetSql.Load(r)
+                    If r.RecordsAffected > 0 Then changed = r.RecordsAffected
+                    Return result
                 End Using
-            Next
-            Return result
+            End Using
         End Function
     End Class
 
@@ -244,7 +241,7 @@ Namespace Global.System.Data.OleDb
             Return n
         End Function
 
-        Friend Shared Function Translate(ByVal sql As String) As List(Of String)
+        Friend Shared Function Translate(ByVal sql As String) As String
             Dim p = Pieces(If(sql, ""))
             For i = 0 To p.Length - 1 Step 2
                 p(i) = Regex.Replace(p(i), "#([^#]*)#", AddressOf DateLiteral)
@@ -258,16 +255,7 @@ Namespace Global.System.Data.OleDb
             Dim s = String.Join("", p).Trim().TrimEnd(";"c)
             Dim m = Regex.Match(s, "^(select\s+)top\s+(\d+)\s", RegexOptions.IgnoreCase)
             If m.Success Then s = m.Groups(1).Value & s.Substring(m.Length) & " LIMIT " & m.Groups(2).Value
-            Dim list As New List(Of String)
-            m = Regex.Match(s, "^alter\s+table\s+(\S+)\s+add\s+column\s+(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-            If m.Success Then
-                For Each col In Regex.Split(m.Groups(2).Value, ",(?![^(]*\))")
-                    list.Add("alter table " & m.Groups(1).Value & " add column " & col.Trim())
-                Next
-            Else
-                list.Add(s)
-            End If
-            Return list
+            Return s
         End Function
 
         Private Shared Function DateLiteral(ByVal m As Match) As String
