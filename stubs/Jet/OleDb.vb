@@ -271,7 +271,6 @@ Namespace Global.System.Data.OleDb
             If decl.Contains("TEXT") Then Return GetType(String)
             If decl.Contains("DATE") Then Return GetType(Date)
             If decl.Contains("BIT") Then Return GetType(Boolean)
-            If decl.Contains("BYTE") Then Return GetType(Byte)
             If decl.Contains("INT") Then Return GetType(Integer)
             If decl.Contains("SINGLE") Then Return GetType(Single)
             If decl.Contains("FLOAT") Then Return GetType(Double)
