@@ -1,6 +1,6 @@
 ' Stand-in for the Jet 4.0 OLE DB provider (System.Data.OleDb), written from the program's callers: it runs the
 ' program's Access SQL on SQLite files through Mono.Data.Sqlite (#date# literals, TOP n, "< =", string "+",
-' ALTER TABLE ADD with several columns, positional ? parameters, -1 booleans) and gives values back typed as Jet
+' positional ? parameters, -1 booleans) and gives values back typed as Jet
 ' does (DateTime for date columns, Int32, Single, Decimal ...). One file per database: no pooling, no WAL.
 Imports System.Globalization
 Imports System.Text.RegularExpressions
@@ -9,7 +9,6 @@ Imports Mono.Data.Sqlite
 Namespace Global.System.Data.OleDb
 
     Public Enum OleDbType
-        BigInt = 20
         [Date] = 7
         [Integer] = 3
         VarWChar = 202
@@ -91,7 +90,7 @@ Namespace Global.System.Data.OleDb
             Dim v = Value
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
             If Kind = OleDbType.Date Then v = CDate(v)
-            If Kind = OleDbType.Integer OrElse Kind = OleDbType.BigInt Then v = CLng(v)
+            If Kind = OleDbType.Integer Then v = CLng(v)
             If Kind = OleDbType.VarWChar Then v = CStr(v)
             If TypeOf v Is Date Then Return CDate(v).ToString(JetSql.Stored, CultureInfo.InvariantCulture)
             If TypeOf v Is Boolean Then Return If(CBool(v), -1L, 0L)
@@ -136,22 +135,19 @@ Namespace Global.System.Data.OleDb
 
         Friend Function Run(ByRef changed As Integer) As DataTable
             If Connection Is Nothing OrElse Connection.Db Is Nothing Then Throw New InvalidOperationException("The command requires an open connection.")
-            Dim used As Integer = 0, result As DataTable = Nothing
-            For Each stmt In JetSql.Translate(CommandText)
-                Using c = Connection.Db.CreateCommand()
-                    c.CommandText = stmt
-                    For i = 1 To JetSql.CountMarks(stmt)
-                        If used >= Parameters.Count Then Throw New InvalidOperationException("No value given for one or more required parameters.")
-                        c.Parameters.Add(New SqliteParameter With {.Value = Parameters(used).DbValue()})
-                        used += 1
-                    Next
-                    Using r = c.ExecuteReader()
-                        result = JetSql.Load(r)
-                        If r.RecordsAffected > 0 Then changed += r.RecordsAffected
-                    End Using
+            Using c = Connection.Db.CreateCommand()
+                c.CommandText = JetSql.Translate(CommandText)
+                Dim marks = JetSql.CountMarks(c.CommandText)
+                If marks > Parameters.Count Then Throw New InvalidOperationException("No value given for one or more required parameters.")
+                For i = 0 To marks - 1
+                    c.Parameters.Add(New SqliteParameter With {.Value = Parameters(i).DbValue()})
+                Next
+                Using r = c.ExecuteReader()
+                    Dim result = JetSql.Load(r)
+                    If r.RecordsAffected > 0 Then changed = r.RecordsAffected
+                    Return result
                 End Using
-            Next
-            Return result
+            End Using
         End Function
     End Class
 
@@ -245,7 +241,7 @@ Namespace Global.System.Data.OleDb
             Return n
         End Function
 
-        Friend Shared Function Translate(ByVal sql As String) As List(Of String)
+        Friend Shared Function Translate(ByVal sql As String) As String
             Dim p = Pieces(If(sql, ""))
             For i = 0 To p.Length - 1 Step 2
                 p(i) = Regex.Replace(p(i), "#([^#]*)#", AddressOf DateLiteral)
@@ -257,18 +253,9 @@ Namespace Global.System.Data.OleDb
                 If i + 1 < p.Length Then p(i + 1) = Regex.Replace(p(i + 1), "^\s*\+", "||")
             Next
             Dim s = String.Join("", p).Trim().TrimEnd(";"c)
-            Dim m = Regex.Match(s, "^(select\s+(?:distinct\s+)?)top\s+(\d+)\s", RegexOptions.IgnoreCase)
+            Dim m = Regex.Match(s, "^(select\s+)top\s+(\d+)\s", RegexOptions.IgnoreCase)
             If m.Success Then s = m.Groups(1).Value & s.Substring(m.Length) & " LIMIT " & m.Groups(2).Value
-            Dim list As New List(Of String)
-            m = Regex.Match(s, "^alter\s+table\s+(\S+)\s+add\s+(?:column\s+)?(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
-            If m.Success Then
-                For Each col In Regex.Split(m.Groups(2).Value, ",(?![^(]*\))")
-                    list.Add("alter table " & m.Groups(1).Value & " add column " & col.Trim())
-                Next
-            Else
-                list.Add(s)
-            End If
-            Return list
+            Return s
         End Function
 
         Private Shared Function DateLiteral(ByVal m As Match) As String
@@ -277,20 +264,17 @@ Namespace Global.System.Data.OleDb
             Return "'" & CDate(d).ToString(Stored, CultureInfo.InvariantCulture) & "'"
         End Function
 
-        ''' <summary>The .NET type Jet gives for a declared column type; Nothing for expressions.</summary>
+        ''' <summary>The .NET type Jet gives for a column type of the schemas (src/db); Nothing for expressions.</summary>
         Private Shared Function DeclaredType(ByVal decl As String) As Type
             decl = If(decl, "").ToUpperInvariant()
             If decl = "" Then Return Nothing
-            If decl.Contains("CHAR") OrElse decl.Contains("TEXT") OrElse decl.Contains("MEMO") Then Return GetType(String)
-            If decl.Contains("DATE") OrElse decl.Contains("TIME") Then Return GetType(Date)
-            If decl.Contains("BIT") OrElse decl.Contains("BOOL") OrElse decl.Contains("YESNO") Then Return GetType(Boolean)
-            If decl.Contains("BYTE") OrElse decl.Contains("TINYINT") Then Return GetType(Byte)
-            If decl.Contains("SMALLINT") OrElse decl.Contains("SHORT") Then Return GetType(Short)
-            If decl.Contains("BIGINT") Then Return GetType(Long)
-            If decl.Contains("INT") OrElse decl.Contains("LONG") OrElse decl.Contains("COUNTER") Then Return GetType(Integer)
+            If decl.Contains("TEXT") Then Return GetType(String)
+            If decl.Contains("DATE") Then Return GetType(Date)
+            If decl.Contains("BIT") Then Return GetType(Boolean)
+            If decl.Contains("INT") Then Return GetType(Integer)
             If decl.Contains("SINGLE") Then Return GetType(Single)
-            If decl.Contains("FLOA") OrElse decl.Contains("DOUB") OrElse decl.Contains("REAL") Then Return GetType(Double)
-            If decl.Contains("MONEY") OrElse decl.Contains("CURRENCY") OrElse decl.Contains("DEC") OrElse decl.Contains("NUM") Then Return GetType(Decimal)
+            If decl.Contains("FLOAT") Then Return GetType(Double)
+            If decl.Contains("MONEY") Then Return GetType(Decimal)
             Return Nothing
         End Function
 
