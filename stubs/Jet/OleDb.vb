@@ -1,6 +1,6 @@
 ' Stand-in for the Jet 4.0 OLE DB provider (System.Data.OleDb), written from the program's callers: it runs the
 ' program's Access SQL on SQLite files through Mono.Data.Sqlite (#date# literals, TOP n, "< =", string "+",
-' positional ? parameters, -1 booleans) and gives values back typed as Jet
+' ALTER TABLE ADD with several columns, positional ? parameters, -1 booleans) and gives values back typed as Jet
 ' does (DateTime for date columns, Int32, Single, Decimal ...). One file per database: no pooling, no WAL.
 Imports System.Globalization
 Imports System.Text.RegularExpressions
@@ -135,19 +135,22 @@ Namespace Global.System.Data.OleDb
 
         Friend Function Run(ByRef changed As Integer) As DataTable
             If Connection Is Nothing OrElse Connection.Db Is Nothing Then Throw New InvalidOperationException("The command requires an open connection.")
-            Using c = Connection.Db.CreateCommand()
-                c.CommandText = JetSql.Translate(CommandText)
-                Dim marks = JetSql.CountMarks(c.CommandText)
-                If marks > Parameters.Count Then Throw New InvalidOperationException("No value given for one or more required parameters.")
-                For i = 0 To marks - 1
-                    c.Parameters.Add(New SqliteParameter With {.Value = Parameters(i).DbValue()})
-                Next
-                Using r = c.ExecuteReader()
-                    Dim result = JetSql.Load(r)
-                    If r.RecordsAffected > 0 Then changed = r.RecordsAffected
-                    Return result
+            Dim used As Integer = 0, result As DataTable = Nothing
+            For Each stmt In JetSql.Translate(CommandText)
+                Using c = Connection.Db.CreateCommand()
+                    c.CommandText = stmt
+                    For i = 1 To JetSql.CountMarks(stmt)
+                        If used >= Parameters.Count Then Throw New InvalidOperationException("No value given for one or more required parameters.")
+                        c.Parameters.Add(New SqliteParameter With {.Value = Parameters(used).DbValue()})
+                        used += 1
+                    Next
+                    Using r = c.ExecuteReader()
+                        result = JetSql.Load(r)
+                        If r.RecordsAffected > 0 Then changed += r.RecordsAffected
+                    End Using
                 End Using
-            End Using
+            Next
+            Return result
         End Function
     End Class
 
@@ -241,7 +244,7 @@ Namespace Global.System.Data.OleDb
             Return n
         End Function
 
-        Friend Shared Function Translate(ByVal sql As String) As String
+        Friend Shared Function Translate(ByVal sql As String) As List(Of String)
             Dim p = Pieces(If(sql, ""))
             For i = 0 To p.Length - 1 Step 2
                 p(i) = Regex.Replace(p(i), "#([^#]*)#", AddressOf DateLiteral)
@@ -255,7 +258,16 @@ Namespace Global.System.Data.OleDb
             Dim s = String.Join("", p).Trim().TrimEnd(";"c)
             Dim m = Regex.Match(s, "^(select\s+)top\s+(\d+)\s", RegexOptions.IgnoreCase)
             If m.Success Then s = m.Groups(1).Value & s.Substring(m.Length) & " LIMIT " & m.Groups(2).Value
-            Return s
+            Dim list As New List(Of String)
+            m = Regex.Match(s, "^alter\s+table\s+(\S+)\s+add\s+column\s+(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            If m.Success Then
+                For Each col In Regex.Split(m.Groups(2).Value, ",(?![^(]*\))")
+                    list.Add("alter table " & m.Groups(1).Value & " add column " & col.Trim())
+                Next
+            Else
+                list.Add(s)
+            End If
+            Return list
         End Function
 
         Private Shared Function DateLiteral(ByVal m As Match) As String
@@ -271,6 +283,7 @@ Namespace Global.System.Data.OleDb
             If decl.Contains("TEXT") Then Return GetType(String)
             If decl.Contains("DATE") Then Return GetType(Date)
             If decl.Contains("BIT") Then Return GetType(Boolean)
+            If decl.Contains("BYTE") Then Return GetType(Byte)
             If decl.Contains("INT") Then Return GetType(Integer)
             If decl.Contains("SINGLE") Then Return GetType(Single)
             If decl.Contains("FLOAT") Then Return GetType(Double)
