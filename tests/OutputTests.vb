@@ -134,6 +134,10 @@ Public Class OutputTests
 
     <Fact>
     Public Sub ReportPreviewFillsTheRecordsAndNamesFromTheJournal()
+        ' the template where the program looks for it: Application.StartupPath\Print (under dotnet test the test host's folder)
+        Dim printDir = Path.Combine(Application.StartupPath, "Print")
+        Directory.CreateDirectory(printDir)
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Print", "XJRJZ.grf"), Path.Combine(printDir, "XJRJZ.grf"), True)
         Dim f = CashJournal()
         Dim g = Grid(f)
         Dim rows As List(Of String()) = Nothing

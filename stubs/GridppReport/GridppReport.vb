@@ -22,9 +22,6 @@ Namespace gregn6Lib
 
         Public Sub LoadFromFile(ByVal path As String)
             FileName = path.Replace("\"c, IO.Path.DirectorySeparatorChar)
-            ' Under a host other than the program (a test runner) StartupPath is the host's folder: the files are beside the program.
-            Dim sp As String = Application.StartupPath
-            If Not File.Exists(FileName) AndAlso path.StartsWith(sp) Then FileName = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, FileName.Substring(sp.Length).TrimStart(IO.Path.DirectorySeparatorChar))
             Title = "" : Comments.Clear() : Headers.Clear() : Parameters.Clear() : Columns.Clear() : Landscape = False
             For Each ln As String In File.ReadAllLines(FileName)
                 Dim k As Integer = ln.IndexOf("="c)
