@@ -46,7 +46,7 @@ Namespace Global.C1.C1PrintDocument
         Public Style As New Style
     End Class
 
-    ''' <summary>A length: UnitValue is a number in [Type] (Default = the document's DefaultUnit) or a string like "0.5in".</summary>
+    ''' <summary>A length: UnitValue is a number in [Type] (Default = the document's DefaultUnit).</summary>
     Public Class Unit
         Public [Type] As UnitTypeEnum
         Public UnitValue As Object
@@ -170,20 +170,16 @@ Namespace Global.C1.C1PrintDocument
             End Select
         End Function
 
-        ''' <summary>A length string ("0.5cm", "2mm", "0.5in", "10pt", "33%" of whole, a bare number in inches) in 1/100 inch.</summary>
+        ''' <summary>A length string ("0.5cm", "33%" of whole, a bare number in inches) in 1/100 inch.</summary>
         Private Shared Function ParseLen(ByVal s As String, ByVal whole As Single) As Single
             s = LCase(Trim(s))
             Dim v = CSng(Val(s))
             If s.EndsWith("%") Then Return whole * v / 100
             If s.EndsWith("cm") Then Return v * 100 / 2.54F
-            If s.EndsWith("mm") Then Return v * 10 / 2.54F
-            If s.EndsWith("pt") Then Return v * 100 / 72
-            If s.EndsWith("twip") Then Return v * 100 / 1440
             Return v * 100
         End Function
 
         Private Function UnitLen(ByVal u As Unit) As Single
-            If TypeOf u.UnitValue Is String Then Return ParseLen(u.UnitValue, 0)
             Return CSng(ConvertUnit(CDbl(u.UnitValue), If(u.Type = UnitTypeEnum.Default, DefaultUnit, u.Type), UnitTypeEnum.Inch) * 100)
         End Function
 

@@ -78,7 +78,6 @@ Namespace gregn6Lib
         Friend Sub Prepare()
             If fetched Then Return
             fetched = True
-            DetailGrid.Recordset.Rows.Clear()
             RaiseEvent FetchRecord()
         End Sub
 
@@ -212,11 +211,6 @@ Namespace gregn6Lib
     Public Class IGRField
         Public Property Name As String
         Public Property Value As Object
-        Public ReadOnly Property AsString As String
-            Get
-                Return If(Value Is Nothing OrElse IsDBNull(Value), "", CStr(Value))
-            End Get
-        End Property
     End Class
 
     Public Class IGRRecordset
@@ -234,7 +228,7 @@ Namespace gregn6Lib
         End Sub
 
         Public Sub Post()
-            Rows.Add(Fields.Select(Function(f) f.AsString).ToArray)
+            Rows.Add(Fields.Select(Function(f) If(f.Value Is Nothing OrElse IsDBNull(f.Value), "", CStr(f.Value))).ToArray)
         End Sub
     End Class
 
