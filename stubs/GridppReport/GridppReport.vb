@@ -22,9 +22,6 @@ Namespace gregn6Lib
 
         Public Sub LoadFromFile(ByVal path As String)
             FileName = path.Replace("\"c, IO.Path.DirectorySeparatorChar)
-            ' Under a host other than the program (a test runner) StartupPath is the host's folder: the files are beside the program.
-            Dim sp As String = Application.StartupPath
-            If Not File.Exists(FileName) AndAlso path.StartsWith(sp) Then FileName = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, FileName.Substring(sp.Length).TrimStart(IO.Path.DirectorySeparatorChar))
             Title = "" : Comments.Clear() : Headers.Clear() : Parameters.Clear() : Columns.Clear() : Landscape = False
             For Each ln As String In File.ReadAllLines(FileName)
                 Dim k As Integer = ln.IndexOf("="c)
@@ -81,7 +78,6 @@ Namespace gregn6Lib
         Friend Sub Prepare()
             If fetched Then Return
             fetched = True
-            DetailGrid.Recordset.Rows.Clear()
             RaiseEvent FetchRecord()
         End Sub
 
@@ -215,11 +211,6 @@ Namespace gregn6Lib
     Public Class IGRField
         Public Property Name As String
         Public Property Value As Object
-        Public ReadOnly Property AsString As String
-            Get
-                Return If(Value Is Nothing OrElse IsDBNull(Value), "", CStr(Value))
-            End Get
-        End Property
     End Class
 
     Public Class IGRRecordset
@@ -237,7 +228,7 @@ Namespace gregn6Lib
         End Sub
 
         Public Sub Post()
-            Rows.Add(Fields.Select(Function(f) f.AsString).ToArray)
+            Rows.Add(Fields.Select(Function(f) If(f.Value Is Nothing OrElse IsDBNull(f.Value), "", CStr(f.Value))).ToArray)
         End Sub
     End Class
 
