@@ -41,7 +41,7 @@ Public Class FRMrbsel
         Try
             daterq.Value = nowdate.Date
             dbconn.Open()
-            dbcmd.CommandText = "select fid,CurrencyName,ExchangeRate from CurrencyType order by CurrencyName"
+            dbcmd.CommandText = "select fid,CurrencyName from CurrencyType order by CurrencyName"
             sa.SelectCommand = dbcmd
             sa.Fill(dtzh)
             dbconn.Close()

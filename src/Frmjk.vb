@@ -99,14 +99,12 @@ Public Class Frmjk
             If values(1) = 0 Then
                 '取会计期数据
                 Dim period As Short = 0
-                Dim period2 As Short = 0
                 ' Period2 is the month-end settlement day. A missing row or 0 means calendar
                 ' months.
                 cmd.CommandText = "select fvalue from sysparam where fname ='Period2'"
                 rdr = cmd.ExecuteReader
                 If rdr.Read Then
                     period = rdr.Item(0)
-                    period2 = period + 1
                 End If
                 rdr.Close()
                 If period = 0 Then

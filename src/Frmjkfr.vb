@@ -101,7 +101,6 @@ Public Class Frmjkfr
             ' are dates.
             If strs(1) = 0 Then
                 Dim speryear As Short = 0
-                Dim speryear2 As Short = 0
                 ' Period2 is a cut-off day; 0 means calendar months. With 25 and months 3 to 5,
                 ' the period runs from the 26th of month 2 to the 25th of month 5, and month 1
                 ' starts on the 26th of December the year before.
@@ -109,7 +108,6 @@ Public Class Frmjkfr
                 dr = cmd.ExecuteReader
                 If dr.Read Then
                     speryear = dr(0)
-                    speryear2 = speryear + 1
                 End If
                 dr.Close()
                 If speryear = 0 Then
