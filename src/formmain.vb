@@ -39,7 +39,7 @@ Partial Public Class Formmain
         If MsgBox("确认要退出安易出纳通吗？", MsgBoxStyle.Question + MsgBoxStyle.OkCancel, "安易资金出纳通") = MsgBoxResult.Ok Then
 
             ' Application.Exit closes every open form, including the modeless windows opened from
-            ' the tiles, and ends the message loop. It closes this form too: the question is not asked again.
+            ' the tiles, and ends the message loop. It raises Closing here again, so the handler goes first.
             RemoveHandler MyBase.Closing, AddressOf frmmain_Closing
             Application.Exit()
         Else
