@@ -16,15 +16,6 @@ Public Class FRMADDbz
             MsgBox("请输入币种名称。", MsgBoxStyle.Information, "币种设置")
             Exit Sub
         End If
-        ' Other forms pick the currency by a RowFilter on its name, which a quote would break.
-        If txtname.Text.IndexOf("'") >= 0 Then
-            MsgBox("币种名称中不能包含单引号。", MsgBoxStyle.Information, "币种设置")
-            Exit Sub
-        End If
-        If numrate.Value <= 0 Then
-            MsgBox("汇率必须大于0。", MsgBoxStyle.Information, "币种设置")
-            Exit Sub
-        End If
         Dim ccon As New OleDbConnection(strsysdata)
         Dim ccom As New OleDbCommand
         Dim chaveRecords As Boolean = False

@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 ''' <summary>
 ''' Dialog that adds (parfid 0) or edits a subject of the local CODE table. Entries store a copy of
-''' "Fcode_Fname", so a code may not contain "_" and is fixed once saved.
+''' "Fcode_Fname", so a code is fixed once saved.
 ''' </summary>
 Public Class FRMADDkm
     Dim intdeptid As Integer
@@ -17,10 +17,6 @@ Public Class FRMADDkm
         End If
         If txtname.Text = "" Then
             MsgBox("名称不能为空。", MsgBoxStyle.OkOnly, "提示")
-            Exit Sub
-        End If
-        If txtcode.Text.IndexOf("_") >= 0 Then
-            MsgBox("代码中不能包含下划线 _ 。", MsgBoxStyle.OkOnly, "提示")
             Exit Sub
         End If
         Dim fenrelor1 As New OleDbConnection(strsysdata)

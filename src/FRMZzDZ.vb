@@ -301,12 +301,14 @@ Public Class FRMZzDZ
                 Dim strsql As String
                 Dim strdata As String = ""
                 cmt.Transaction = tran
-                cmt.CommandText = "update bookofaccount set FCheckOffAccFlag =0 where fid in (select fcashid from zzdz where faccountid in (select fid from  accvouch where fperiod =" & arrselstr(2) & " and fbookid =" & arrselstr(0) & "))"
+                cmt.Parameters.AddWithValue("@fbookid", CInt(arrselstr(0)))
+                cmt.CommandText = "update bookofaccount set FCheckOffAccFlag =0 where fid in (select fcashid from zzdz where faccountid in (select fid from  accvouch where fperiod =" & arrselstr(2) & " and fbookid =?))"
                 cmt.ExecuteNonQuery()
-                cmt.CommandText = "delete  from zzdz where faccountid in (select fid from  accvouch where fperiod =" & arrselstr(2) & " and fbookid =" & arrselstr(0) & ")"
+                cmt.CommandText = "delete  from zzdz where faccountid in (select fid from  accvouch where fperiod =" & arrselstr(2) & " and fbookid =?)"
                 cmt.ExecuteNonQuery()
-                cmt.CommandText = "delete from accvouch where fperiod =" & arrselstr(2) & " and fbookid =" & arrselstr(0)
+                cmt.CommandText = "delete from accvouch where fperiod =" & arrselstr(2) & " and fbookid =?"
                 cmt.ExecuteNonQuery()
+                cmt.Parameters.Clear()
                 For i = 0 To CShort(dt.Rows.Count - 1)
                     strdata = " values(" & arrselstr(0) & "," & dt.Rows(i).Item("i_id") & "," & _
                     dt.Rows(i).Item("ino_id") & "," & dt.Rows(i).Item("inid") & "," & _

@@ -115,9 +115,9 @@ Public Class Frmxjll
 
                         For j As Short = 0 To dv.Count - 1
                             If dtsum.Rows(i)("fmoneydirect") = 0 Then     '按方向
-                                dv(j)("fje") += dtsum.Rows(i)("fsum")
+                                dv(0)("fje") += dtsum.Rows(i)("fsum")
                             Else
-                                dv(j)("fje") += dtsum.Rows(i)("fsum")
+                                dv(0)("fje") += dtsum.Rows(i)("fsum")
                             End If
                         Next
                     End If

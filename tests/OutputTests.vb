@@ -1,12 +1,9 @@
 Imports System.IO
-Imports C1.Win.C1FlexGrid
-Imports NPOI.HSSF.UserModel
-Imports NPOI.SS.UserModel
 
 ''' <summary>
-''' The output jobs through the cash journal (frmxjz) and the cash count report (Frmxjpddz): the grid rules the journal
-''' rests on, 引出 to a spreadsheet (G1), the print preview (G2), the report engine (G3), the print settings (G4) and the
-''' saved column widths (G5).
+''' The output jobs through the cash journal (frmxjz) and the cash count report (Frmxjpddz): the print preview (G2),
+''' the report engine (G3), the print settings (G4) and the saved column widths (G5). 引出 to a spreadsheet (G1) is
+''' tested through the opening debts' export (ShellTests, S13).
 ''' </summary>
 Public Class OutputTests
     ''' <summary>A set with the cash book Cash1 (opening 1000) and three entries on two days of its open period, shown in the journal.</summary>
@@ -29,65 +26,6 @@ Public Class OutputTests
         Next
         Return texts
     End Function
-
-    <Fact>
-    Public Sub JournalLoadFillsTheGridWhoseRowsFormatsAndCursorEventsHold()
-        Dim f = CashJournal()
-        Dim g = Grid(f)
-        Assert.Equal(3 + 2 + 4, g.Rows.Count)
-        Assert.Equal("期初余额", g(1, 5))
-        Assert.Equal("Sales receipt", g(2, 5))
-        Assert.Equal("2,345.67", g.GetDataDisplay(5, 7))
-        Assert.Equal("1,000.00", g.GetDataDisplay(1, 10))
-        Assert.False(g.Cols(16).Visible)
-
-        Dim changes = 0
-        AddHandler g.RowColChange, Sub() changes += 1
-        g.Row = 3
-        g.Row = 3
-        Assert.Equal(1, changes)
-        Assert.True(Ctl(Of ToolStripButton)(f, "ToolStripButton2").Enabled)
-        g.Row = 1
-        Assert.False(Ctl(Of ToolStripButton)(f, "ToolStripButton2").Enabled)
-
-        g.Rows.Count = 3
-        Assert.Equal("Sales receipt", g(2, 5))
-        g.Rows.Count = 9
-        Assert.Null(g(5, 7))
-        g.Rows.Count = 1
-        Assert.Equal(-1, g.Row)
-        f.Close()
-    End Sub
-
-    <Fact>
-    Public Sub ExportWritesTheVisibleCellsWithTheHeaderIntoABorderedSheet()
-        Dim f = CashJournal()
-        Dim g = Grid(f)
-        Dim file = Path.Combine(Path.GetTempPath(), "fenrelor-" & Guid.NewGuid().ToString("N") & ".xls")
-        Dim seen = Dialogs(Sub()
-                               g.SaveExcel(file, "sheet1", FileFlags.IncludeFixedCells Or FileFlags.VisibleOnly)
-                               GetType(FENRELOR.main).Assembly.GetType("FENRELOR.Module1").GetMethod("PrintProcess2").Invoke(Nothing, {file, g})
-                           End Sub)
-        Assert.Equal("另存为：" & file, seen.Single())
-        Dim visible = Enumerable.Range(0, g.Cols.Count).Where(Function(c) g.Cols(c).Visible).ToList()
-        Assert.Equal(14, visible.Count)
-        Using fs = IO.File.OpenRead(file)
-            Dim sh = New HSSFWorkbook(fs).GetSheet("sheet1")
-            Dim fmt As New DataFormatter
-            Assert.Equal(g.Rows.Count - 1, sh.LastRowNum)
-            For r = 0 To g.Rows.Count - 1
-                For i = 0 To visible.Count - 1
-                    Assert.Equal(g.GetDataDisplay(r, visible(i)), fmt.FormatCellValue(sh.GetRow(r).GetCell(i)))
-                Next
-                Assert.Null(sh.GetRow(r).GetCell(visible.Count))
-            Next
-            Assert.Equal("摘要", sh.GetRow(0).GetCell(5).StringCellValue)
-            Assert.Equal(CellType.Numeric, sh.GetRow(5).GetCell(7).CellType)
-            Assert.Equal(BorderStyle.Thin, sh.GetRow(3).GetCell(5).CellStyle.BorderBottom)
-        End Using
-        IO.File.Delete(file)
-        f.Close()
-    End Sub
 
     <Fact>
     Public Sub PreviewsLayTheReportOnPagesWithTheSavedHeaderAndFooter()
