@@ -24,7 +24,7 @@ Public Class FRMDEPT
                 MsgBox("部门 " & depname & " 已被删除。", MsgBoxStyle.Information + MsgBoxStyle.OkOnly, "应收应付")
                 ' The node is removed only after the database delete succeeds; on error the tree
                 ' stays as it was.
-                tvdept.Nodes.Remove(tvdept.SelectedNode)
+                tvdept.SelectedNode.Remove()
             Catch ex As Exception
                 If conn.State = ConnectionState.Open Then
                     conn.Close()

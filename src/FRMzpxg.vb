@@ -85,38 +85,38 @@ Public Class FRMzpxg
             accessCm.Parameters.AddWithValue("@f2", txtpw.Text)
             accessCm.Parameters.AddWithValue("@fnote", txtnote.Text)
             ' Index 0 and any unlisted index append nothing, so freminddate keeps its stored value
-            ' instead of being cleared. Example: settlement date on the 2nd with index 8 gives a
-            ' reminder on the 16th.
+            ' instead of being cleared. The base is the use date (date1), as when issuing. Example:
+            ' use date on the 2nd with index 8 gives a reminder on the 16th.
             Select Case combotx.SelectedIndex
                 Case 1
-                    Dim datetx As Date = (daterq.Value.Date).AddDays(1)
+                    Dim datetx As Date = (date1.Value.Date).AddDays(1)
                     accessCm.CommandText &= ",freminddate=#" & datetx.Date & "#"
                 Case 2
-                    Dim datetx As Date = (daterq.Value.Date).AddDays(2)
+                    Dim datetx As Date = (date1.Value.Date).AddDays(2)
                     accessCm.CommandText &= ",freminddate=#" & datetx.Date & "#"
                 Case 3
-                    Dim datetx As Date = (daterq.Value.Date).AddDays(3)
+                    Dim datetx As Date = (date1.Value.Date).AddDays(3)
                     accessCm.CommandText &= ",freminddate=#" & datetx.Date & "#"
                 Case 4
-                    Dim datetx As Date = (daterq.Value.Date).AddDays(4)
+                    Dim datetx As Date = (date1.Value.Date).AddDays(4)
                     accessCm.CommandText &= ",freminddate=#" & datetx.Date & "#"
                 Case 5
-                    Dim datetx As Date = (daterq.Value.Date).AddDays(5)
+                    Dim datetx As Date = (date1.Value.Date).AddDays(5)
                     accessCm.CommandText &= ",freminddate=#" & datetx.Date & "#"
                 Case 6
-                    Dim datetx As Date = (daterq.Value.Date).AddDays(6)
+                    Dim datetx As Date = (date1.Value.Date).AddDays(6)
                     accessCm.CommandText &= ",freminddate=#" & datetx.Date & "#"
                 Case 7
-                    Dim datetx As Date = (daterq.Value.Date).AddDays(7)
+                    Dim datetx As Date = (date1.Value.Date).AddDays(7)
                     accessCm.CommandText &= ",freminddate=#" & datetx.Date & "#"
                 Case 8
-                    Dim datetx As Date = (daterq.Value.Date).AddDays(14)
+                    Dim datetx As Date = (date1.Value.Date).AddDays(14)
                     accessCm.CommandText &= ",freminddate=#" & datetx.Date & "#"
                 Case 9
-                    Dim datetx As Date = (daterq.Value.Date).AddDays(21)
+                    Dim datetx As Date = (date1.Value.Date).AddDays(21)
                     accessCm.CommandText &= ",freminddate=#" & datetx.Date & "#"
                 Case 10
-                    Dim datetx As Date = (daterq.Value.Date).AddDays(30)
+                    Dim datetx As Date = (date1.Value.Date).AddDays(30)
                     accessCm.CommandText &= ",freminddate=#" & datetx.Date & "#"
             End Select
             ' WHERE is appended last so the optional freminddate assignment stays inside the SET

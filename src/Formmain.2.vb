@@ -406,6 +406,7 @@ Partial Public Class Formmain
         sfrm.ShowDialog()
         Timer2.Enabled = True
         initstatusbar()
+        Me.Button2_Click(Nothing, Nothing)
     End Sub
 
     ''' <summary>
@@ -573,11 +574,12 @@ Partial Public Class Formmain
     End Sub
 
     Private Sub LinkLabel30_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel30.LinkClicked
-        ' The status bar is refreshed after the login dialog closes, whether or not a new login
-        ' took place.
+        ' The status bar and the rights are refreshed after the login dialog closes, whether or not
+        ' a new login took place.
         Dim sfrm As New LoginForm2
         sfrm.ShowDialog()
         initstatusbar()
+        Me.Button2_Click(Nothing, Nothing)
 
     End Sub
 
@@ -585,6 +587,7 @@ Partial Public Class Formmain
         Dim sfrm As New LoginForm2
         sfrm.ShowDialog()
         initstatusbar()
+        Me.Button2_Click(Nothing, Nothing)
     End Sub
 
     Private Sub LinkLabel38_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel38.LinkClicked

@@ -35,7 +35,8 @@ Public Class FrmXMBB
             c1fgcust(0, 1) = "往来单位"
         End If
         '如果设置过则固定列宽
-        Dim tyxmbb As New OleDb.OleDbDataAdapter("select fid,frow,fwidth  from XIN_PRINTSYS2 where fid = " & intmkid & " order by frow", strsysdata)
+        Dim tyxmbb As New OleDb.OleDbDataAdapter("select fid,frow,fwidth  from XIN_PRINTSYS2 where fid = ? order by frow", strsysdata)
+        tyxmbb.SelectCommand.Parameters.AddWithValue("@fid", intmkid)
         Dim rq As New DataTable
         tyxmbb.Fill(rq)
         If rq.Rows.Count >= c1fgcust.Cols.Count Then
@@ -78,9 +79,11 @@ Public Class FrmXMBB
                     datebegin = New Date(Year(ryb1), CInt(astrsel(2)), 1)
                     dateend = New Date(Year(ryb1), CInt(astrsel(3)), 1).AddMonths(1).AddDays(-1)
                 Else
-                    ' Period2 is the closing day: with 25, months 3..5 run from 26 Feb to 25 May.
-                    datebegin = New Date(Year(ryb1), CInt(astrsel(2)), intyearstart).AddMonths(-1).AddDays(1)
-                    dateend = New Date(Year(ryb1), CInt(astrsel(3)), intyearstart)
+                    ' Period2 is the closing day: with 25, months 3..5 run from 26 Feb to 25 May. A
+                    ' closing day past a month's end falls on its last day.
+                    datebegin = New Date(Year(ryb1), CInt(astrsel(2)), 1).AddMonths(-1)
+                    datebegin = datebegin.AddDays(Math.Min(intyearstart, Date.DaysInMonth(datebegin.Year, datebegin.Month)))
+                    dateend = New Date(Year(ryb1), CInt(astrsel(3)), Math.Min(intyearstart, Date.DaysInMonth(Year(ryb1), CInt(astrsel(3)))))
                 End If
             ElseIf astrsel(1) = 1 Then
                 datebegin = CDate(astrsel(2))

@@ -143,7 +143,7 @@ Public Class frmxjz
             cn.Close()
         Catch ex As Exception
             If cn.State = ConnectionState.Open Then cn.Close()
-            MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "银行对账单")
+            MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "现金日记账")
         Finally
             If cn.State = ConnectionState.Open Then cn.Close()
             cn.Dispose()
@@ -443,7 +443,7 @@ Public Class frmxjz
             c1fgcust_RowColChange(Nothing, Nothing)
         Catch ex As Exception
             If cn.State = ConnectionState.Open Then cn.Close()
-            MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "银行对账单")
+            MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "现金日记账")
         Finally
             If cn.State = ConnectionState.Open Then cn.Close()
             cn.Dispose()
@@ -513,7 +513,7 @@ Public Class frmxjz
 
     Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
         If c1fgcust.Row >= 1 Then
-            If MsgBox("确定要删除凭证号为 " & c1fgcust(c1fgcust.Row, 2) & " " & "的银行对账单", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "提示") = MsgBoxResult.Yes Then
+            If MsgBox("确定要删除凭证号为 " & c1fgcust(c1fgcust.Row, 2) & " " & "的现金日记账", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "提示") = MsgBoxResult.Yes Then
                 Dim cn As New OleDbConnection(strsysdata)
                 Dim cm As New OleDbCommand
                 cm.Connection = cn

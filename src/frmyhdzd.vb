@@ -231,18 +231,19 @@ Public Class frmyhdzd
             ' FMoney is treated as signed: the balance adds it for both directions, while the
             ' credit column (8) shows its negation, so credit entries carry negative amounts.
             ' Example: opening 1000, a debit of 500 and a credit stored as -200 give balances 1500
-            ' then 1300, with 200 in column 8.
+            ' then 1300, with 200 in column 8. Every query below takes the start date as its one ?.
+            srccmd.Parameters.AddWithValue("@datebook", datebook)
             srccmd.CommandText = "SELECT BookOfAccount.FDate, BookOfAccount.FVoucherID, BookOfAccount.FSettleStyle, BookOfAccount.FChequeID, " & _
                   "BookOfAccount.FSummary, BookOfAccount.FOppCo, BookOfAccount.FMoney, BookOfAccount.FExchangeRate, " & _
                   "BookOfAccount.FMoneyDirect, BookOfAccount.FDept, BookOfAccount.FPayee, BookOfAccount.FItem, BookOfAccount.FID, " & _
                   "BookOfAccount.FAudited,FCheckOffFlag FROM BookOfAccount " & _
-                  "where  fbooktype =2 and fdate >=#" & datebook & "# and fdate >=#" & Me.datebegin & "# and fdate <=#" & Me.dateend & "# and faccountbookid=" & Me.intzh & " order by fdate,fid"
+                  "where  fbooktype =2 and fdate >=? and fdate >=#" & Me.datebegin & "# and fdate <=#" & Me.dateend & "# and faccountbookid=" & Me.intzh & " order by fdate,fid"
             dsmx.SelectCommand = srccmd
             dsmx.Fill(dateswz)
 
 
             Dim rowscount As Short = 0
-            srccmd.CommandText = "select distinct fdate from bookofaccount where fbooktype =2 and fdate >=#" & datebook & "# and   fdate >=#" & Me.datebegin & "# and fdate <=#" & Me.dateend & "#  and faccountbookid=" & Me.intzh & " order by fdate"
+            srccmd.CommandText = "select distinct fdate from bookofaccount where fbooktype =2 and fdate >=? and   fdate >=#" & Me.datebegin & "# and fdate <=#" & Me.dateend & "#  and faccountbookid=" & Me.intzh & " order by fdate"
             Dim dateswz2 As New System.Data.DataTable
 
             dsmx.SelectCommand = srccmd
@@ -258,7 +259,7 @@ Public Class frmyhdzd
 
             ' Opening balance is the bank's opening balance (bankprebalance) plus every entry from
             ' CreateDate up to the period start.
-            srccmd.CommandText = "select sum(fmoney) from bookofaccount where fbooktype =2 and fdate >=#" & datebook & "#  and  faccountbookid=" & Me.intzh & " and fdate < #" & Me.datebegin & "#"
+            srccmd.CommandText = "select sum(fmoney) from bookofaccount where fbooktype =2 and fdate >=?  and  faccountbookid=" & Me.intzh & " and fdate < #" & Me.datebegin & "#"
             srcdr = srccmd.ExecuteReader
             srcdr.Read()
             If Not IsDBNull(srcdr(0)) Then
@@ -271,17 +272,17 @@ Public Class frmyhdzd
             Dim dbmonerycj As Double = 0
             Dim dbmoneydj As Double = 0
 
-            ' Both year totals have no date filter, so they sum every entry of this account, not
-            ' just the current year. Negating the credit sum makes it positive like the debit
-            ' total.
-            srccmd.CommandText = "select 0 - sum(fmoney) from bookofaccount where FMoneyDirect =1 and fbooktype =2  and  faccountbookid=" & Me.intzh
+            ' Both year totals sum this account's entries from its start date (CreateDate), as the
+            ' list and the period totals do. Negating the credit sum makes it positive like the
+            ' debit total.
+            srccmd.CommandText = "select 0 - sum(fmoney) from bookofaccount where FMoneyDirect =1 and fbooktype =2 and fdate >=? and  faccountbookid=" & Me.intzh
             srcdr = srccmd.ExecuteReader
             srcdr.Read()
             If Not IsDBNull(srcdr(0)) Then
                 dbmoneydj = srcdr(0)
             End If
             srcdr.Close()
-            srccmd.CommandText = "select sum(fmoney) from bookofaccount where FMoneyDirect =0 and fbooktype =2  and  faccountbookid=" & Me.intzh
+            srccmd.CommandText = "select sum(fmoney) from bookofaccount where FMoneyDirect =0 and fbooktype =2 and fdate >=? and  faccountbookid=" & Me.intzh
             srcdr = srccmd.ExecuteReader
             srcdr.Read()
             If Not IsDBNull(srcdr(0)) Then

@@ -149,6 +149,7 @@ Public Class BankTests
                 Click(d, "btnok_Click")
             End Sub))
         Assert.Equal("ZP9|房租|0|350|借|1150", Line(g, 2, 4, 5, 7, 8, 9, 10))
+        Assert.Equal("本年合计|0|350", Line(g, g.Rows.Count - 1, 5, 7, 8))
         g.Row = 2
         Modal(Sub() Click(f, "ToolStripButton3_Click"))
         Assert.Equal(1, Query("select * from BookOfAccount").Rows.Count)

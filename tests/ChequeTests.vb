@@ -163,12 +163,14 @@ Public Class ChequeTests
                                       Ctl(Of NumericUpDown)(f, "numje").Value = 800
                                       Ctl(Of ComboBox)(f, "combodw").Text = "Beta"
                                       Ctl(Of TextBox)(f, "txtnote").Text = "fixed"
+                                      Ctl(Of ComboBox)(f, "combotx").SelectedIndex = 7
                                       Click(f, "Button1_Click")
                                   End Sub))
         Assert.Equal({"超出限额（千）。"}, said)
         Assert.Equal("Beta", Col(list, 2)(0))
         Assert.Equal("800", Col(list, 3)(0))
         Assert.Equal("fixed", Cheque("A1")("fnote"))
+        Assert.Equal(#3/11/2024#, CDate(Cheque("A1")("FRemindDate")))
         list.Close()
     End Sub
 

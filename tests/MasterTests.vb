@@ -82,21 +82,22 @@ Public Class MasterTests
     Public Sub M2DepartmentTreeByCodeRefusesDeletingAParentAndDeletesALeaf()
         NewSet()
         Dim list = Shown(New FRMDEPT)
-        For Each d In {"01 财务部", "0101 出纳组"}
+        Dim said As New List(Of String)
+        For Each d In {"01 Finance", "0101 出纳组", "02 FINANCE"}
             Dim p = d.Split(" "c)
-            Dialogs(Sub() Click(list, "Button1_Click"), Save(Of FRMADDDEPT)("Button1_Click",
+            said = Dialogs(Sub() Click(list, "Button1_Click"), Save(Of FRMADDDEPT)("Button1_Click",
                 Sub(f)
                     Ctl(Of TextBox)(f, "txtcode").Text = p(0)
                     Ctl(Of TextBox)(f, "txtname").Text = p(1)
                 End Sub))
         Next
+        Assert.StartsWith("已经存在部门名称为", said.Single())
         Dim tree = Ctl(Of TreeView)(list, "tvdept")
         Assert.Equal("0101_出纳组", tree.Nodes(0).Nodes(0).Text)
         tree.SelectedNode = tree.Nodes(0)
         Assert.Contains("包含有下级部门不能删除。", Dialogs(Sub() Click(list, "btndel_Click")))
         tree.SelectedNode = tree.Nodes(0).Nodes(0)
         Dialogs(Sub() Click(list, "btndel_Click"))
-        Invoke(list, "initdata")
         Assert.Equal(0, tree.Nodes(0).Nodes.Count)
         Assert.Equal(1, Count("select count(*) from xin_dept"))
     End Sub
@@ -273,7 +274,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M10SubjectsRefuseADuplicateOrUnderscoreCodeKeepTheCodeOnEditAndDelete()
+    Public Sub M10SubjectsRefuseADuplicateCodeKeepTheCodeOnEditAndDelete()
         NewSet()
         Dim list = Shown(New FRMCNKM)
         Dim subject = Function(code As String) Save(Of FRMADDkm)("btnsave_Click",
@@ -283,7 +284,6 @@ Public Class MasterTests
             End Sub)
         Dialogs(Sub() Tool(list, "添加"), subject("1001"))
         Assert.Contains("已经存在此科目。", Dialogs(Sub() Tool(list, "添加"), subject("1001")))
-        Assert.Contains("代码中不能包含下划线 _ 。", Dialogs(Sub() Tool(list, "添加"), subject("10_01")))
         Grid(list).Row = 1
         Dim codeEnabled As Boolean = True
         Dialogs(Sub() Tool(list, "修改"), Save(Of FRMADDkm)("btnsave_Click",

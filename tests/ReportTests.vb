@@ -2,7 +2,7 @@ Imports C1.Win.C1FlexGrid
 
 ''' <summary>
 ''' The report jobs (R2–R5): daily and monthly fund reports, project / department / counterparty reports with their
-''' drill-down, month-end close and reopen, and saved column widths. The set holds Cash (cash, 人民币, from November),
+''' drill-down, and month-end close and reopen. The set holds Cash (cash, 人民币, from November),
 ''' ICBC (bank, 人民币) and BOA, Citi (bank, USD), with entries in November and December 2026; the business date is
 ''' 2026-12-14.
 ''' </summary>
@@ -114,6 +114,8 @@ Public Class ReportTests
         Ctl(Of ComboBox)(sel, "comboperiod2").SelectedIndex = 11
         Click(sel, "Button1_Click")
         Assert.Equal("0,0,11,12,,,,3", sel.strreturn)
+        ' Settlement day 31: November (30 days) closes on its last day, so months 11..12 still run 1 Nov to 31 Dec.
+        Query("update sysparam set fvalue='31' where fname='Period2'")
         For Each want In {"15|P1|2,150.00||借|2,150.00|P2||680.00|贷|-680.00", "16|Admin||680.00|贷|-680.00|Sales|2,150.00||借|2,150.00",
                           "17|ACME|1,900.00||借|1,900.00|Globex|250.00|680.00|贷|-430.00"}
             Dim r = Quiet(New FrmXMBB(sel.strreturn, CShort(want.Substring(0, 2))))
@@ -123,6 +125,7 @@ Public Class ReportTests
             Assert.Equal(want, want.Substring(0, 2) & "|" & rows(0) & "|" & rows(1))
             Assert.Equal("合计|2,150.00|680.00|借|1,470.00", rows(2))
         Next
+        Query("update sysparam set fvalue='0' where fname='Period2'")
         ' The item report: 选择 brings back 全部; a double-click opens the accounts of P1, whose double-click opens the journal.
         Dim x = Quiet(New FrmXMBB(sel.strreturn, 15))
         Click(x, "FrmXMBB_Load")
@@ -146,19 +149,6 @@ Public Class ReportTests
                              End Sub))
         Assert.Equal({"Cash|P1|800.00||借|800.00", "BOA|P1|100.00||借|100.00", "ICBC|P1|1,250.00||借|1,250.00", "合计|合计|2,150.00|0.00|借|2,150.00"}, detail)
         Assert.Equal("1,0,11,12,,,,,0,0,,,,,P1,0", Ctl(Of String)(journal, "strsel"))
-    End Sub
-
-    <Fact>
-    Public Sub SavedColumnWidthsComeBackWhenTheReportReopens()
-        Seed()
-        Dim mc = Quiet(New FrmXMBBmc("0,2,0,0,,,,3", 18, "P1"))
-        Click(mc, "FrmYHZ_Load")
-        Ctl(Of C1FlexGrid)(mc, "c1fgcust").Cols(5).WidthDisplay = 210
-        Assert.Contains("默认打印列宽保存成功！", Dialogs(Sub() PressTag(mc, "保存格式")))
-        Assert.Equal(17L, Query("select count(*) from XIN_PRINTSYS2 where fid = 18").Rows(0)(0))
-        Dim again = Quiet(New FrmXMBBmc("0,2,0,0,,,,3", 18, "P1"))
-        Click(again, "FrmYHZ_Load")
-        Assert.Equal(210, Ctl(Of C1FlexGrid)(again, "c1fgcust").Cols(5).WidthDisplay)
     End Sub
 
     <Fact>

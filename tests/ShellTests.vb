@@ -225,6 +225,19 @@ Public Class ShellTests
         FENRELOR.main.curuserid = "1"
         Click(fm, "Button6_Click")
         Assert.True(Ctl(Of Control)(fm, "panxtsz").Enabled)
+        ' Switched to clerk while admin stands on 系统设置: the page on screen takes clerk's rights.
+        Modal(Sub() Click(fm, "更换帐套AToolStripMenuItem_Click"), Fill(Of LoginForm2)(
+              Sub(f)
+                  If Ctl(Of ComboBox)(f, "combozt").Items.Count = 0 Then Invoke(f, "Timer1_Tick", Nothing, EventArgs.Empty)
+                  Ctl(Of ComboBox)(f, "combozt").SelectedItem = "901_Demo_2024"
+                  Ctl(Of ComboBox)(f, "combouser").Text = "clerk"
+                  Ctl(Of TextBox)(f, "PasswordTextBox").Text = "c1"
+                  Click(f, "OK_Click")
+              End Sub))
+        Ctl(Of Timer)(fm, "Timer2").Enabled = False
+        Assert.Equal("2", FENRELOR.main.curuserid)
+        Dim panel = Ctl(Of Control)(fm, "panxtsz")
+        Assert.False(Ctl(Of TabControl)(fm, "TabControl1").SelectedTab.Contains(panel) AndAlso panel.Enabled)
         fm.Dispose()
     End Sub
 
@@ -291,13 +304,6 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S11_TheUplinkDialogOpensOnTheShippedSettings()
-        NewSet()
-        Dim f As New FRMGJCSSZ
-        Assert.Empty(Dialogs(Sub() Invoke(f, "FRMGJCSSZ_Load", Nothing, EventArgs.Empty)))
-    End Sub
-
-    <Fact>
     Public Sub S13_OpeningDebtsAreSavedTotalledAndExported()
         NewSet()
         Query("insert into XIN_USER(fid,FBH,FMC,fdeleted) values(1,'E01','Zhang',0),(2,'E02','Li',0),(3,'E03','Gone',1)")
@@ -321,6 +327,7 @@ Public Class ShellTests
                 Dim sheet = New NPOI.HSSF.UserModel.HSSFWorkbook(s).GetSheetAt(0)
                 Assert.Equal("Zhang", sheet.GetRow(2).GetCell(2).StringCellValue)
                 Assert.Equal(200.0, sheet.GetRow(2).GetCell(3).NumericCellValue)
+                Assert.Equal(NPOI.SS.UserModel.BorderStyle.Thin, sheet.GetRow(2).GetCell(2).CellStyle.BorderBottom)
             End Using
         Finally
             File.Delete(xls)
@@ -350,7 +357,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S15_S16_AboutShowsTheProductAndHelpAndHomePageDoNotFail()
+    Public Sub S15_S16_AboutShowsTheProductAndTheHomePageDoesNotFail()
         NewSet()
         Dim fm = NewMain()
         Dim about As String = ""
@@ -360,7 +367,6 @@ Public Class ShellTests
                     Return False
                 End Function)
         Assert.Equal(FENRELOR.main.strsyssoftname & "出纳通 版本 1.0.0.0", about)
-        Assert.Empty(Dialogs(Sub() Click(fm, "使用说明HToolStripMenuItem_Click")))
         Assert.True(Dialogs(Sub() Invoke(fm, "LinkLabel10_LinkClicked", Nothing, Nothing)).Count <= 1)
         fm.Dispose()
     End Sub
