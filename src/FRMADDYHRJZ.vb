@@ -363,9 +363,6 @@ Public Class FRMADDYHRJZ
                 If Not IsDBNull(dtr.Item("FPayee")) Then
                     combobxr.Text = dtr.Item("FPayee")
                 End If
-                If Not IsDBNull(dtr.Item("Fitem")) Then
-                    comboxm.Text = dtr.Item("FItem")
-                End If
                 ' This reverses the sign encoding used on save, so that a credit shows as a
                 ' positive amount in numd.
                 If dtr.Item("FMoneyDirect") = 0 Then
@@ -374,6 +371,9 @@ Public Class FRMADDYHRJZ
                 Else
                     numd.Value = CDec(0 - dtr.Item("FMoney"))
                     numj.Value = 0
+                End If
+                If Not IsDBNull(dtr.Item("Fitem")) Then
+                    comboxm.Text = dtr.Item("FItem")
                 End If
                 If Not IsDBNull(dtr.Item("FXJLL")) Then
                     comboxjll.Text = dtr.Item("FXJLL")
