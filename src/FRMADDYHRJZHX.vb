@@ -113,7 +113,8 @@ Public Class FRMADDYHRJZhx
             rs.Close()
 
             ' Earliest allowed date comes from the closing date. With Period2 = 0 it is day 1 of
-            ' the closing month; otherwise it is day Period2+1 of the month before. Example:
+            ' the closing month; otherwise it is day Period2+1 of the month before, or day 1 of the
+            ' closing month when the month before has only Period2 days or fewer. Example:
             ' closing month 5 with Period2 = 25 gives month 4, day 26, and closing month 1 gives
             ' month 12 of the previous year.
             If period1 = 0 Then
@@ -122,7 +123,7 @@ Public Class FRMADDYHRJZhx
                 If rq.Month = 1 Then
                     rq = rq.Year - 1 & "-12" & "-" & period
                 Else
-                    rq = rq.Year & "-" & rq.Month - 1 & "-" & period
+                    rq = New DateTime(rq.Year, rq.Month - 1, 1).AddDays(Math.Min(period1, DateTime.DaysInMonth(rq.Year, rq.Month - 1)))
                 End If
             End If
 
