@@ -76,17 +76,19 @@ Public Class FRMCNKM
 			Dim frmadd As New FRMADDkm(0)
 
 			frmadd.ShowDialog()
+			frmadd.Dispose()
 			initdata("")
 
 		ElseIf i = "修改" Then
-			If c1fgcust.Row > 0 And IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+			If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
 				Dim frmadd As New FRMADDkm(CInt(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)))
 
 				frmadd.ShowDialog()
+				frmadd.Dispose()
 				initdata("")
 			End If
 		ElseIf i = "删除" Then
-			If c1fgcust.Row < 1 Or Not IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then Exit Sub
+			If c1fgcust.Row < 1 OrElse Not IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then Exit Sub
 			Dim dbconn As New OleDbConnection(strsysdata)
 			Dim dbcmd As New OleDbCommand
 			Dim userid As String
@@ -127,10 +129,11 @@ Public Class FRMCNKM
 	End Sub
 
 	Private Sub c1fgcust_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c1fgcust.DoubleClick
-		If c1fgcust.Row > 0 And IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+		If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
 			Dim frmadd As New FRMADDkm(CInt(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)))
 
 			frmadd.ShowDialog()
+			frmadd.Dispose()
 			initdata("")
 		End If
 
