@@ -168,6 +168,8 @@ Public Class FRMGJCSSZ
             objcomm2.ExecuteNonQuery()
             objconn2.Close()
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Information, "提示")
+            Return
         Finally
             If objconn2.State = ConnectionState.Open Then objconn2.Close()
             objconn2.Dispose()
