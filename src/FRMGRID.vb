@@ -61,7 +61,7 @@ Public Class FRMGRID
                     .Parameters.Clear()
                     ' Modes 2 and 3 need strsel to have at least two comma-separated fields, the
                     ' second an integer. For example, "5,3" looks up currency fid 3. Anything else
-                    ' throws and is swallowed below, leaving strbz2 empty.
+                    ' throws and is reported below, leaving strbz2 empty.
                     .Parameters.AddWithValue("?", CInt(strs(1)))
                     dr = .ExecuteReader
                     If dr.Read Then
@@ -74,6 +74,7 @@ Public Class FRMGRID
                 If myoleconn.State = ConnectionState.Open Then
                     myoleconn.Close()
                 End If
+                MessageBox.Show(ex.Message)
             Finally
                 If myoleconn.State = ConnectionState.Open Then
                     myoleconn.Close()
@@ -180,5 +181,6 @@ Public Class FRMGRID
         End Select
         Dim openwin As New FRMGRIDD(mb)
         openwin.ShowDialog()
+        openwin.Dispose()
     End Sub
 End Class
