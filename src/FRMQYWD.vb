@@ -60,6 +60,7 @@ Public Class FRMQYWD
             Case "添加"
                 Dim frmadd As New FRMADDqywd(0, intzh)
                 frmadd.ShowDialog()
+                frmadd.Dispose()
                 ' The list is reloaded whenever the dialog closes, whatever the user did in it.
                 initdata("")
             Case "修改"
@@ -68,6 +69,7 @@ Public Class FRMQYWD
                 If c1fgcust.Row > 0 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim frmadd As New FRMADDqywd(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1), intzh)
                     frmadd.ShowDialog()
+                    frmadd.Dispose()
                     initdata("")
                 End If
             Case "删除"
@@ -104,6 +106,7 @@ Public Class FRMQYWD
         If c1fgcust.Row > 0 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
             Dim frmadd As New FRMADDqywd(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1), intzh)
             frmadd.ShowDialog()
+            frmadd.Dispose()
             initdata("")
         End If
     End Sub
