@@ -72,13 +72,13 @@ Public Class FRMYHWD
                 Call initdata("")
             Case "修改"
                 ' Row 0 is the header, and the last column must hold a numeric fid.
-                If c1fgcust.Row > 0 And IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim obj As New FRMADDYHwd(CInt(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)), intzh)
                     obj.ShowDialog()
                     Call initdata("")
                 End If
             Case "删除"
-                If c1fgcust.Row < 1 Or IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) = False Then Exit Sub
+                If c1fgcust.Row < 1 OrElse IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) = False Then Exit Sub
                 '对银行未达账释放进行定义
                 Dim myconbanhelp As New OleDbConnection(main.strsysdata)
                 Dim mybanhelpcomm As New OleDbCommand
@@ -112,7 +112,7 @@ Public Class FRMYHWD
     End Sub
 
     Private Sub c1fgcust_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c1fgcust.DoubleClick
-        If c1fgcust.Row > 0 And IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+        If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
             Dim obj As New FRMADDYHwd(CInt(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)), intzh)
             obj.ShowDialog()
             Call initdata("")
