@@ -83,8 +83,8 @@ Public Class FRMYHZ
         If combolx.SelectedIndex >= 0 Then
             initdata2()
             ToolStripButton1.Enabled = True
-            ToolStripButton5.Enabled = True
-            ToolStripButton8.Enabled = True
+            ToolStripButton5.Enabled = Not flagqx
+            ToolStripButton8.Enabled = Not flagqx
         End If
 
     End Sub
@@ -202,9 +202,9 @@ Public Class FRMYHZ
                 ' 25 gives day 26 of the previous month to day 25 of this one, and January wraps
                 ' to December of the year before.
                 If datefrom.Month = 1 Then
-                    datebegin = CDate((datefrom.Year - 1) & "-" & "12" & "-" & period1)
+                    datebegin = CDate((datefrom.Year - 1) & "-" & "12" & "-" & "01").AddDays(period2)
                 Else
-                    datebegin = CDate(datefrom.Year & "-" & datefrom.Month - 1 & "-" & period1)
+                    datebegin = CDate(datefrom.Year & "-" & datefrom.Month - 1 & "-" & "01").AddDays(period2)
                 End If
                 dateend = CDate(datefrom.Year & "-" & datefrom.Month & "-" & period2)
             End If
