@@ -65,13 +65,13 @@ Public Class FRMcnhsxm
             Case "修改"
                 ' The last grid column holds FID, the key passed to the edit dialog and used for
                 ' deleting.
-                If c1fgcust.Row > 0 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim frmmod As New FRMADDhsxm(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1))
                     frmmod.ShowDialog()
                     Call initdata("")
                 End If
             Case "删除"
-                If c1fgcust.Row >= 1 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If c1fgcust.Row >= 1 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim conn As New OleDb.OleDbConnection(strsysdata)
                     Dim comm As New OleDb.OleDbCommand
                     Dim docno As String
@@ -109,7 +109,7 @@ Public Class FRMcnhsxm
     End Sub
 
     Private Sub c1fgcust_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles c1fgcust.DoubleClick
-        If c1fgcust.Row > 0 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+        If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
             Dim frmmod As New FRMADDhsxm(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1))
             frmmod.ShowDialog()
             Call initdata("")
