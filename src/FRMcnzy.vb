@@ -57,13 +57,13 @@ Public Class FRMcnzy
             Case "修改"
                 ' The last grid column holds fID. Row 0 is the header, and IsNumeric skips rows
                 ' with no fID.
-                If (c1fgcust.Row > 0) And IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If (c1fgcust.Row > 0) AndAlso IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim myfrm As New FRMADDcnzy(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1))
                     myfrm.ShowDialog()
                     initdata("")
                 End If
             Case "删除"
-                If (c1fgcust.Row >= 1) And IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If (c1fgcust.Row >= 1) AndAlso IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim conn As New OleDbConnection(main.strsysdata)
                     Dim cmd As New OleDbCommand
                     Dim delfid As String
@@ -100,7 +100,7 @@ Public Class FRMcnzy
     End Sub
 
     Private Sub c1fgcust_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c1fgcust.DoubleClick
-        If (c1fgcust.Row > 0) And IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+        If (c1fgcust.Row > 0) AndAlso IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
             Dim myfrm As New FRMADDcnzy(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1))
             myfrm.ShowDialog()
             initdata("")
