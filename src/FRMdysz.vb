@@ -186,6 +186,7 @@ Public Class FRMdysz
             cnSYSdata.Close()
         Catch ex As Exception
             If cnSYSdata.State = ConnectionState.Open Then cnSYSdata.Close()
+            MessageBox.Show(ex.Message)
         Finally
             If cnSYSdata.State = ConnectionState.Open Then cnSYSdata.Close()
             cnSYSdata.Dispose()
@@ -216,12 +217,13 @@ Public Class FRMdysz
             cmdSYSdata.Parameters.AddWithValue("@fj3", txt6.Text)
             cmdSYSdata.ExecuteNonQuery()
             cnSYSdata.Close()
-            ' Reached only after ExecuteNonQuery succeeds. A failed save is swallowed by the
+            ' Reached only after ExecuteNonQuery succeeds. A failed save is reported by the
             ' Catch, and the dialog stays open.
             Me.DialogResult = Windows.Forms.DialogResult.OK
             Me.Close()
         Catch ex As Exception
             If cnSYSdata.State = ConnectionState.Open Then cnSYSdata.Close()
+            MessageBox.Show(ex.Message)
         Finally
             If cnSYSdata.State = ConnectionState.Open Then cnSYSdata.Close()
             cnSYSdata.Dispose()
