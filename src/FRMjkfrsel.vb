@@ -14,6 +14,7 @@ Public Class FRMjkfrsel
         Dim dv = dtzh.DefaultView
         ' Quotes are doubled so an account name containing ' keeps the filter expression valid.
         dv.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
+        If dv.Count = 0 Then Exit Sub
         ' The result reads fid,mode,from,to,borrower, where mode 0 means periods and 1 means
         ' dates; initdata parses the same layout.
         strreturn = dv.Item(0)("fid")
@@ -26,7 +27,7 @@ Public Class FRMjkfrsel
             strreturn &= ",1," & daterq.Value.Date & "," & daterq2.Value.Date & ","
         End If
         ' With no borrower picked, the first one in the list is used.
-        If combojkr.SelectedIndex < 0 Then combojkr.SelectedIndex = 0
+        If combojkr.SelectedIndex < 0 AndAlso combojkr.Items.Count > 0 Then combojkr.SelectedIndex = 0
         strreturn &= combojkr.Text
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
@@ -110,12 +111,13 @@ Public Class FRMjkfrsel
                     combolx.SelectedIndex = 0
                 End If
             Else
-                ' The borrower in str(4) is not restored here.
+                ' The borrower in str(4) is restored after the account is selected.
                 Dim str() As String = strsel.Split(",")
                 Dim dv = dtzh.DefaultView
                 dv.RowFilter = "fid =" & str(0)
                 If dv.Count > 0 Then
                     combolx.Text = dv.Item(0)("bookname")
+                    If str.Length > 4 Then combojkr.Text = str(4)
                     If str(1) = 0 Then
                         radioperiod.Checked = True
                         comboperiod.SelectedIndex = str(2) - 1
