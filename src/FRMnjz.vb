@@ -45,6 +45,7 @@ Public Class FRMnjz
                 oleconn.Close()
             End If
             MsgBox(ex.Message, MsgBoxStyle.Information, "常用摘要")
+            Exit Sub
         Finally
             If oleconn.State = ConnectionState.Open Then
                 oleconn.Close()
@@ -74,15 +75,16 @@ Public Class FRMnjz
             Exit Sub
         End If
         Dim strdbname As String = Application.StartupPath & "\data\" & dirname & "\data.mdb"
+        Dim oleconn1 As New OleDbConnection("Provider=Microsoft.jet.oledb.4.0;Data Source=""" & strdbname & """")
+        Dim olecmd1 As New OleDbCommand
+        olecmd1.Connection = oleconn1
+        Try
         If Directory.Exists(Application.StartupPath & "\data\" & dirname) = False Then
             Directory.CreateDirectory(Application.StartupPath & "\data\" & dirname)
         End If
         ' The folder was just created, so the target file cannot exist yet and File.Copy does not
         ' fail on it.
         File.Copy(strsyszddir, strdbname)
-        Dim oleconn1 As New OleDbConnection("Provider=Microsoft.jet.oledb.4.0;Data Source=""" & strdbname & """")
-        Dim olecmd1 As New OleDbCommand
-        olecmd1.Connection = oleconn1
 
         oleconn1.Open()
         ' The balances are summed from the new copy, not from strsysdata. Only entries dated on or
@@ -135,7 +137,6 @@ Public Class FRMnjz
         ' fails, the catch deletes the whole new directory, including the balances written above.
         oletra = oleconn1.BeginTransaction
         olecmd1.Transaction = oletra
-        Try
 
             olecmd1.CommandText = "delete from  AccVouch "
             olecmd1.ExecuteNonQuery()
@@ -186,7 +187,7 @@ Public Class FRMnjz
             If oleconn1.State = ConnectionState.Open Then
                 oleconn1.Close()
             End If
-            If System.IO.File.Exists(strdbname) = True Then
+            If System.IO.Directory.Exists(Application.StartupPath & "\data\" & dirname) = True Then
                 System.IO.Directory.Delete(Application.StartupPath & "\data\" & dirname, True)
             End If
             MsgBox("程序运行出错。" & strerr, MsgBoxStyle.Information, "帐套管理")
@@ -314,7 +315,7 @@ Public Class FRMnjz
     End Sub
     Private Sub updatezc()
         '编辑时的处理
-        Dim str As String = txtcode.Text & "_" & txtname.Text
+        Dim str As String = strztmc
         '更新账套信息
         Dim pathdb As String = Application.StartupPath & "\data\" & str & "\data.mdb"
         Dim oleconn1 As New OleDbConnection("Provider=Microsoft.jet.oledb.4.0;Data Source=""" & pathdb & """")
