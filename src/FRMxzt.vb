@@ -57,14 +57,13 @@ Public Class FRMxzt
         If Not Directory.Exists(Application.StartupPath & "\data\" & zcmc) Then
             Directory.CreateDirectory(Application.StartupPath & "\data\" & zcmc)
         End If
-        ' The template data.dll becomes data.mdb. This copy runs before the Try, so its errors are
-        ' not caught here.
-        File.Copy(Application.StartupPath & "\data.dll", zcfile)
         ' The path is quoted because the set name may contain spaces.
         Dim conn As New OleDbConnection("Provider=Microsoft.jet.oledb.4.0;Data Source=""" & zcfile & """")
         Dim comm As New OleDbCommand
         comm.Connection = conn
         Try
+            ' The template data.dll becomes data.mdb.
+            File.Copy(Application.StartupPath & "\data.dll", zcfile)
             conn.Open()
             ' 公司全称 fid=12
             comm.CommandText = "update sysparam set fvalue =? where fid =12"
@@ -102,7 +101,7 @@ Public Class FRMxzt
             If conn.State = ConnectionState.Open Then
                 conn.Close()
             End If
-            If File.Exists(zcfile) Then
+            If Directory.Exists(Application.StartupPath & "\data\" & zcmc) Then
                 ' Deletes the whole new folder so a half-filled set does not block this code and
                 ' name later.
                 Directory.Delete(Application.StartupPath & "\data\" & zcmc, True)
@@ -117,9 +116,8 @@ Public Class FRMxzt
     End Sub
     Private Sub updatezc()
         Dim zcmc As String
-        ' The folder path is rebuilt from the code, name and year boxes, so they must spell the
-        ' existing folder name.
-        zcmc = Me.txtcode.Text & "_" & Me.txtname.Text & "_" & Me.txtnd.Text
+        ' The folder path is the existing folder name of the set being edited.
+        zcmc = Me.strztmc
 
         Dim zcfile As String
         zcfile = Application.StartupPath & "\data\" & zcmc & "\data.mdb"
@@ -179,11 +177,15 @@ Public Class FRMxzt
             Me.txtcode.Enabled = False
             Me.txtname.Enabled = False
             Me.txtnd.Enabled = False
-            ' The folder name is code_name_year. Part 0 is taken as the code and part 1 as the
-            ' name, e.g. "A1_Shop_…" gives "A1" and "Shop".
+            ' The folder name is code_name_year. Part 0 is taken as the code and the text between
+            ' the first and last "_" as the name, e.g. "A1_Shop_…" gives "A1" and "Shop".
             Dim strzts() As String = strztmc.Split("_"c)
             Me.txtcode.Text = strzts(0)
-            Me.txtname.Text = strzts(1)
+            If strzts.Length > 2 Then
+                Me.txtname.Text = strztmc.Substring(strzts(0).Length + 1, strztmc.LastIndexOf("_"c) - strzts(0).Length - 1)
+            Else
+                Me.txtname.Text = strzts(1)
+            End If
             Dim strzt As String = Me.strztmc
             Dim zcfile As String
             zcfile = Application.StartupPath & "\data\" & strzt & "\data.mdb"
