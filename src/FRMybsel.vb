@@ -23,6 +23,7 @@ Public Class FRMybsel
         ' Doubled quotes keep a currency name containing an apostrophe valid in the filter. The
         ' typed text must equal a loaded CurrencyName for row 0 to exist.
         tempdv.RowFilter = "CurrencyName ='" & combolx.Text.Replace("'", "''") & "'"
+        If tempdv.Count = 0 Then Exit Sub
         ' Index 2 ("第3期") gives period 3, so the result reads "3,<fid>".
         strreturn = comboperiod.SelectedIndex + 1
         strreturn = strreturn & "," & tempdv(0)("fid")
