@@ -32,6 +32,7 @@ Public Class FRMyetjsel
         ' Doubling quotes lets book names with apostrophes match. This filter replaces the fid
         ' filter initdata left on the shared default view.
         mydv.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
+        If mydv.Count = 0 Then Exit Sub
         strreturn = mydv(0).Item("fid")
         Me.DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
