@@ -378,6 +378,7 @@ Public Class Frmyhrjz
                 c1fgcust.SetData(irows, 16, "")
 
                 c1fgcust.SetData(irows, 5, "本日合计")
+                c1fgcust.Rows(irows).Style = c1fgcust.Styles("date3")
                 c1fgcust.SetData(irows, 7, dbznrjf)
                 c1fgcust.SetData(irows, 8, dbznrdf)
                 If amonery > 0 Then
