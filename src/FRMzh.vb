@@ -152,9 +152,10 @@ Public Class FRMzh
                     Dim sid As String
                     sid = c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)
                     cmddelete.Connection = cnndelete
-                    cnndelete.Open()
-                    Dim delTrans As OleDbTransaction = cnndelete.BeginTransaction()
+                    Dim delTrans As OleDbTransaction = Nothing
                     Try
+                        cnndelete.Open()
+                        delTrans = cnndelete.BeginTransaction()
                         cmddelete.Transaction = delTrans
                         ' The one fid parameter serves all three child-table deletes, since each
                         ' has a single placeholder. The child rows are deleted before the
@@ -185,7 +186,7 @@ Public Class FRMzh
                         c1fgcust.Rows.Remove(c1fgcust.Row)
 
                     Catch ex As Exception
-                        delTrans.Rollback()
+                        If delTrans IsNot Nothing Then delTrans.Rollback()
                         Dim myex As Exception = ex
                         If cnndelete.State = ConnectionState.Open Then
                             cnndelete.Close()
@@ -226,8 +227,8 @@ Public Class FRMzh
                     ' the fbooktype 1 sum. For example, 1000 + 50 against 900 + 150 gives 1050 on
                     ' both sides, so the account is enabled.
                     If c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 2) = 1 Then '老三栏账户 数据导入账户时才检查
-                        Dim AccountBalance As Double
-                        Dim BankBalance As Double
+                        Dim AccountBalance As Decimal
+                        Dim BankBalance As Decimal
                         AccountBalance = 0
                         BankBalance = 0
 
@@ -254,8 +255,8 @@ Public Class FRMzh
                             AccountBalance += dreaderstart(0)
                         End If
                         dreaderstart.Close()
-                        ' The two Double values are compared exactly, so any difference, however
-                        ' small, blocks enabling. Exit Sub still runs the Finally block, which
+                        ' The two Decimal values are compared exactly, so any difference blocks
+                        ' enabling. Exit Sub still runs the Finally block, which
                         ' disposes the connection.
                         If BankBalance <> AccountBalance Then
                             cnnstart.Close()
