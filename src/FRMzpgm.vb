@@ -27,10 +27,10 @@ Public Class FRMzpgm
         otrans = objconsys.BeginTransaction
         Try
             ocmdsys.Transaction = otrans
-            Dim maxplount As Short
+            Dim maxplount As Integer
             maxplount = numzs.Value
             Dim mnum As Integer = numqsh.Value
-            For I As Short = 0 To maxplount - 1
+            For I As Integer = 0 To maxplount - 1
                 ocmdsys.CommandText = "insert into cheque(fzh,fnum,f1,fje,fyt,fzt,fuseman,fspman,fhxman,fxe,f2,fnote,fzF) values(?,"
                 ocmdsys.CommandText += "?,'',0,'','未用','','','','','','',0" & ")"
                 ' The same command is reused for every cheque, so the parameters from the previous
