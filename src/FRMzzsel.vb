@@ -22,9 +22,11 @@ Public Class FRMzzsel
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         strreturn = ""
         Dim dvselbook As DataView = dtzh.DefaultView
-        dvselbook.RowFilter = "bookname ='" & combolx.Text & "'"
-        ' Requires combolx.Text to name a loaded book, otherwise the view is empty and reading row
-        ' 0 throws.
+        dvselbook.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
+        ' When combolx.Text names no loaded book the view is empty and the dialog stays open.
+        If dvselbook.Count = 0 Then
+            Exit Sub
+        End If
         strreturn = dvselbook(0)("fid")
         strreturn = strreturn & "," & txtkm.Text & "," & shortperiod
 
@@ -116,7 +118,7 @@ Public Class FRMzzsel
                 If dvselbook.Count > 0 Then
                     combolx.Text = dvselbook(0)("bookname")
                     txtkm.Text = strarr(1)
-                    txtqj.Text = strarr(2)
+                    txtqj.Text = "第" & shortperiod & "期"
                     Dim strkmstyle As String = strarr(3)
                     If strkmstyle = "0" Then
                         radiow.Checked = True
