@@ -838,6 +838,8 @@ Partial Public Class Form1
                     End If
                     ' Leaves before the connection string is built and before any server is
                     ' contacted.
+                    moleDR.Close()
+                    moleConnection.Close()
                     Exit Sub
                 End If
             End If
@@ -875,7 +877,7 @@ Partial Public Class Form1
             moleCmd.CommandText = "SELECT fvalue FROM sysparam WHERE (fname = 'UpLinkDBPW')"
             moleDR = moleCmd.ExecuteReader
             If moleDR.Read Then
-                SqlConnstr = SqlConnstr & SqlConnstr & moleDR.Item(0) & ";"
+                SqlConnstr = SqlConnstr & moleDR.Item(0) & ";"
             End If
             moleDR.Close()
 
