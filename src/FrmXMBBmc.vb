@@ -196,10 +196,10 @@ Public Class FrmXMBBmc
             If astrsel(7) = 1 Then '支出
                 strsql = "SELECT AccountBookInfo.Booktype,AccountBookInfo.BookName, BookOfAccount." & strfieldname & " as fitem, sum(FMoney) as fdebit,0 as fend,0 as fcredit from " & _
                 "BookOfAccount inner join AccountBookInfo on BookOfAccount.FAccountBookID = AccountBookInfo.fid where " & _
-                " FMoneyDirect =0 and  " & strfitem & " group by AccountBookInfo.BookName, " & strfieldname & " having sum(FMoney) <>0 order by  AccountBookInfo.Booktype,AccountBookInfo.BookName," & strfieldname
+                " FMoneyDirect =0 and  " & strfitem & " group by AccountBookInfo.Booktype, AccountBookInfo.BookName, " & strfieldname & " having sum(FMoney) <>0 order by  AccountBookInfo.Booktype,AccountBookInfo.BookName," & strfieldname
             ElseIf astrsel(7) = 2 Then  '收入
                 strsql = "SELECT AccountBookInfo.Booktype, AccountBookInfo.BookName, BookOfAccount." & strfieldname & " as FItem,0 as fdebit, sum(0-FMoney) as fcredit,0 as fend from " & _
-                 "BookOfAccount inner join AccountBookInfo on BookOfAccount.FAccountBookID = AccountBookInfo.fid  where FMoneyDirect =1 and  " & strfitem & " group by AccountBookInfo.BookName, " & strfieldname & " having sum(FMoney) <>0 order by AccountBookInfo.Booktype, AccountBookInfo.BookName," & strfieldname
+                 "BookOfAccount inner join AccountBookInfo on BookOfAccount.FAccountBookID = AccountBookInfo.fid  where FMoneyDirect =1 and  " & strfitem & " group by AccountBookInfo.Booktype, AccountBookInfo.BookName, " & strfieldname & " having sum(FMoney) <>0 order by AccountBookInfo.Booktype, AccountBookInfo.BookName," & strfieldname
             Else '全部
                 ' For direction 3 this only lists distinct account/value pairs. The amounts come
                 ' from the two queries further down.
