@@ -222,6 +222,12 @@ Public Class FRMxjpddz
                     c1fgysk.SetData(5, 4, c1fgysk(4, 4) - c1fgysk(2, 4))
 
                 Catch ex As Exception
+                    Dim j As Integer
+                    For j = 1 To 4
+                        c1fgysk.SetData(4, j, "")
+                        c1fgysk.SetData(5, j, "")
+                    Next
+                    MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "现金盘点与对账")
 
                 Finally
                     If acccn.State = ConnectionState.Open Then
