@@ -31,8 +31,9 @@ Public Class Frmxjsel
         strreturn = ""
         With dtzh.DefaultView
             .RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
-            ' Assumes the text matches a loaded book name. Doubled quotes keep names that contain
+            ' The text must match a loaded book name. Doubled quotes keep names that contain
             ' an apostrophe valid in the filter.
+            If .Count = 0 Then Exit Sub
             strreturn = .Item(0).Item("fid")
             ' The date is written in the current culture and read back by CDate in initdata, so
             ' both must run under the same culture.
