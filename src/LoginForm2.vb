@@ -125,7 +125,8 @@ Public Class LoginForm2
         Me.Timer1.Enabled = False
         flaginitdata = True
         Dim strdir As New DirectoryInfo(Application.StartupPath & "\data")
-        Dim dirInfo As DirectoryInfo() = strdir.GetDirectories()
+        Dim dirInfo As DirectoryInfo() = New DirectoryInfo() {}
+        If strdir.Exists Then dirInfo = strdir.GetDirectories()
         Dim j As Integer = dirInfo.GetUpperBound(0)
         Dim i As Integer = 0
         For i = 0 To j
