@@ -178,7 +178,7 @@ Module Module1
         If printcol >= 27 Then
             ' Builds a two-letter end column. For example, 28 gives "A" + "B" = "AB". The last row
             ' is Rows.Count.
-            str_range = "a1:" + Format(Chr(printcol \ 27 + 64)) + Format(Chr(printcol Mod 27 + 65)) + Format(printrow + 1)
+            str_range = "a1:" + Format(Chr((printcol - 1) \ 26 + 64)) + Format(Chr((printcol - 1) Mod 26 + 65)) + Format(printrow + 1)
 
         Else
             str_range = "a1:" + Format(Chr(printcol + 64)) + Format(printrow + 1)
@@ -243,6 +243,7 @@ Module Module1
         ' Excel starts before the dialog, and the sheet is only filled once a file name is chosen.
         Dim xlApp As New Microsoft.Office.Interop.Excel.ApplicationClass
         Dim xlBook As Microsoft.Office.Interop.Excel.WorkbookClass = xlApp.Workbooks.Add()
+        Try
         Dim xlSheet1 As Microsoft.Office.Interop.Excel.Worksheet = xlBook.Worksheets(1)
         System.Windows.Forms.Application.DoEvents()
         '选择要保存的路径和文件名
@@ -268,12 +269,13 @@ Module Module1
             xlApp.Visible = False
             xlBook.SaveAs(brsfilenam)
             MessageBox.Show("另存为：" & brsfilenam, strsyssoftname & "出纳通", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+        Finally
             xlBook.Saved = True
             xlBook.Close()
             xlApp.Quit()
             xlApp = Nothing
-
-        End If
+        End Try
     End Sub
     '把Excel转化为Grid处理
     Public Sub PrintProcess2(ByVal parfilename As String, parcg As C1.Win.C1FlexGrid.C1FlexGrid)
