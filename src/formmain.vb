@@ -642,7 +642,7 @@ Partial Public Class Formmain
 
     End Sub
 
-    Private Sub Panel32_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel23.MouseEnter, PictureBox15.Click
+    Private Sub Panel32_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LinkLabel23.MouseEnter, PictureBox15.MouseEnter
         LinkLabel23.LinkColor = Color.Blue
     End Sub
 
