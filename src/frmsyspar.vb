@@ -220,6 +220,7 @@ Public Class FRMSYSPAR
         Catch ee As Exception
             If cnsys.State = ConnectionState.Open Then cnsys.Close()
             MsgBox("程序运行出错。" & ee.Message, MsgBoxStyle.Information, "常用摘要")
+            Exit Sub
         Finally
             If cnsys.State = ConnectionState.Open Then cnsys.Close()
             cnsys.Dispose()
