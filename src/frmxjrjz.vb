@@ -124,9 +124,9 @@ Public Class Frmxjrjz
                     End If
                 Else
                     If ch(2) = 1 Then
-                        datebegin = opperiod.Year - 1 & "-12-" & dayb
+                        datebegin = New Date(opperiod.Year - 1, 12, 1).AddDays(Math.Min(day0, Date.DaysInMonth(opperiod.Year - 1, 12)))
                     Else
-                        datebegin = opperiod.Year & "-" & ch(2) - 1 & "-" & dayb
+                        datebegin = New Date(opperiod.Year, CInt(ch(2)) - 1, 1).AddDays(Math.Min(day0, Date.DaysInMonth(opperiod.Year, CInt(ch(2)) - 1)))
                     End If
                     ' day0 must be a valid day in month ch(3), or the date conversion throws and
                     ' the catch shows the message.
@@ -375,6 +375,7 @@ Public Class Frmxjrjz
                 c1fgcust.SetData(r, 15, "")
                 c1fgcust.SetData(r, 16, "")
                 c1fgcust.SetData(r, 5, "本日合计")
+                c1fgcust.Rows(r).Style = c1fgcust.Styles("date3")
                 c1fgcust.SetData(r, 7, dc)
                 c1fgcust.SetData(r, 8, ds)
                 If op > 0 Then
