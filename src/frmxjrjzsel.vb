@@ -24,7 +24,7 @@ Public Class FRMxjrjzsel
         strreturn = ""
         Dim dv As DataView = dtzh.DefaultView
 
-        dv.RowFilter = "bookname ='" & combolx.Text & "'"
+        dv.RowFilter = "bookname ='" & Replace(combolx.Text, "'", "''") & "'"
         ' The filter needs a bookname that matches exactly. Button1 is only enabled while combolx
         ' has a selected item.
         strreturn = dv(0).Item("fid")
@@ -78,7 +78,7 @@ Public Class FRMxjrjzsel
             flaginitdata = True
             Conn.Open()
             Dim dvsd As DataView = dtzh.DefaultView
-            dvsd.RowFilter = "bookname ='" + combolx.Text + "'"
+            dvsd.RowFilter = "bookname ='" + Replace(combolx.Text, "'", "''") + "'"
             If dvsd.Count > 0 Then
                 Dim fid As Integer
                 fid = dvsd(0).Item("fid")
