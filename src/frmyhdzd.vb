@@ -85,8 +85,8 @@ Public Class frmyhdzd
         If combolx.SelectedIndex >= 0 Then
             initdata2()
             ToolStripButton1.Enabled = True
-            ToolStripButton5.Enabled = True
-            ToolStripButton8.Enabled = True
+            ToolStripButton5.Enabled = Not flagqx
+            ToolStripButton8.Enabled = Not flagqx
         End If
     End Sub
 
