@@ -5,7 +5,7 @@ Public Class frmztgl
 
     Private Sub c1fg1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c1fg1.DoubleClick
         If c1fg1.Row > 0 Then
-            Dim a As New FRMxzt(c1fg1(c1fg1.Row, 1) & "_" & c1fg1(c1fg1.Row, 2) & "_" & c1fg1(c1fg1.Row, 5))
+            Dim a As New FRMxzt(c1fg1(c1fg1.Row, 7))
             a.ShowDialog()
             initdata()
         End If
@@ -36,7 +36,9 @@ Public Class frmztgl
             ' column 7 so the database path below can be rebuilt.
             b = strm.Split("_"c)
             c1fg1.SetData(i + 1, 1, b(0))
-            c1fg1.SetData(i + 1, 2, b(1))
+            If b.Length > 1 Then
+                c1fg1.SetData(i + 1, 2, b(1))
+            End If
             c1fg1.SetData(i + 1, 7, strm)
         Next
 
@@ -85,6 +87,7 @@ Public Class frmztgl
                 If dr.Read Then
                     c1fg1.SetData(i, 6, dr(0))
                 End If
+                dr.Close()
 
                 conn.Close()
             Next i
@@ -117,7 +120,7 @@ Public Class frmztgl
 
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         If c1fg1.Row > 0 Then
-            Dim a As New FRMxzt(c1fg1(c1fg1.Row, 1) & "_" & c1fg1(c1fg1.Row, 2) & "_" & c1fg1(c1fg1.Row, 5))
+            Dim a As New FRMxzt(c1fg1(c1fg1.Row, 7))
             a.ShowDialog()
             initdata()
         End If
@@ -128,9 +131,9 @@ Public Class frmztgl
         Dim settingsDir As String
         If c1fg1.Row >= 1 Then
             If MsgBox("要删除帐套" & c1fg1(c1fg1.Row, 1) & "_" & c1fg1(c1fg1.Row, 2) & "吗?", MsgBoxStyle.YesNo Or MsgBoxStyle.Question, "帐套管理") = MsgBoxResult.Yes Then
-                ' The folder name is rebuilt from columns 1, 2 and 5, and the recursive delete
+                ' The folder name is taken from column 7, and the recursive delete
                 ' also removes the set's database. The row is removed even if no folder was found.
-                settingsDir = Application.StartupPath & "\data\" & c1fg1(c1fg1.Row, 1) & "_" & c1fg1(c1fg1.Row, 2) & "_" & c1fg1(c1fg1.Row, 5)
+                settingsDir = Application.StartupPath & "\data\" & c1fg1(c1fg1.Row, 7)
                 If System.IO.Directory.Exists(settingsDir) = True Then
                     System.IO.Directory.Delete(settingsDir, True)
                 End If
