@@ -28,6 +28,7 @@ Public Class Frmzysel
         strreturn = ""
         Dim dv As DataView = dtzh.DefaultView
         dv.RowFilter = "bookname ='" & combolx.Text & "'"
+        If dv.Count = 0 Then Exit Sub
         strreturn = dv(0)("fid")
         strreturn = strreturn & "," & daterq.Value.Date.ToString
         If radiow.Checked = True Then
@@ -132,7 +133,7 @@ Public Class Frmzysel
                         radiow.Checked = True
                     Case "1"
                         radioy.Checked = True
-                    Case "20"
+                    Case "2"
                         radioall.Checked = True
                 End Select
             End If
