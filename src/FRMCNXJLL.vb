@@ -109,13 +109,13 @@ Public Class FRMCNXJLL
                 frm.ShowDialog()
                 initdata("")
             Case "修改"
-                If c1fgcust.Row > 0 And IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim frm As New FRMADDxjll(CInt(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)))
                     frm.ShowDialog()
                     initdata("")
                 End If
             Case "删除"
-                If c1fgcust.Row >= 1 And IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If c1fgcust.Row >= 1 AndAlso IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     ' Column 4 is fmc; only rows with fmc = 1 (detail items) may be deleted.
                     If c1fgcust.Item(c1fgcust.Row, 4) <> 1 Then
                         MsgBox("此科目不是明细科目，不能删除。", , "提示")
@@ -241,7 +241,7 @@ Public Class FRMCNXJLL
     ''' Does the same as the edit button.
     ''' </summary>
     Private Sub c1fgcust_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c1fgcust.DoubleClick
-        If c1fgcust.Row > 0 And IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+        If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
             Dim frm As New FRMADDxjll(CInt(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)))
             frm.ShowDialog()
             initdata("")

@@ -66,14 +66,14 @@ Public Class FRMQYWD
             Case "修改"
                 ' Row 0 is the header, and the last column holds fid. Rows without a numeric key
                 ' are ignored.
-                If c1fgcust.Row > 0 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim frmadd As New FRMADDqywd(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1), intzh)
                     frmadd.ShowDialog()
                     frmadd.Dispose()
                     initdata("")
                 End If
             Case "删除"
-                If c1fgcust.Row >= 1 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If c1fgcust.Row >= 1 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim conn As New OleDbConnection(strsysdata) '新建连接
                     Dim myCommand As New OleDbCommand()
                     Dim intkey As String = c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)
@@ -103,7 +103,7 @@ Public Class FRMQYWD
     End Sub
 
     Private Sub c1fgcust_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c1fgcust.DoubleClick
-        If c1fgcust.Row > 0 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+        If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
             Dim frmadd As New FRMADDqywd(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1), intzh)
             frmadd.ShowDialog()
             frmadd.Dispose()

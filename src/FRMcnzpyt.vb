@@ -66,14 +66,14 @@ Public Class FRMcnzpyt
             Case "修改"
                 ' Edit and delete read FID from the last grid column; IsNumeric skips rows without
                 ' an id.
-                If Me.c1fgcust.Row > 0 And IsNumeric(Me.c1fgcust.Item(Me.c1fgcust.Row, Me.c1fgcust.Cols.Count - 1)) Then
+                If Me.c1fgcust.Row > 0 AndAlso IsNumeric(Me.c1fgcust.Item(Me.c1fgcust.Row, Me.c1fgcust.Cols.Count - 1)) Then
                     Dim frm = New FRMADDzpyt(Me.c1fgcust.Item(Me.c1fgcust.Row, Me.c1fgcust.Cols.Count - 1))
                     frm.ShowDialog()
                     initdata("")
                 End If
 
             Case "删除"
-                If Me.c1fgcust.Row >= 1 And IsNumeric(Me.c1fgcust.Item(Me.c1fgcust.Row, Me.c1fgcust.Cols.Count - 1)) Then
+                If Me.c1fgcust.Row >= 1 AndAlso IsNumeric(Me.c1fgcust.Item(Me.c1fgcust.Row, Me.c1fgcust.Cols.Count - 1)) Then
 
                     Dim cnn As New OleDbConnection(strsysdata)
                     Dim cmd As New OleDbCommand()

@@ -50,7 +50,7 @@ Public Class FRMzh
     End Sub
 
     Private Sub c1fgcust_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c1fgcust.DoubleClick
-        If c1fgcust.Row > 0 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+        If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
             Dim fadd As New FRMADDzh(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1))
             fadd.ShowDialog()
             ' The grid is reloaded whatever the dialog result, because the dialog may have saved
@@ -132,7 +132,7 @@ Public Class FRMzh
                 freate.ShowDialog()
                 initdata("")
             Case "修改账户"
-                If c1fgcust.Row > 0 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim faccount As New FRMADDzh(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1))
                     faccount.ShowDialog()
                     initdata("")

@@ -74,7 +74,7 @@ Public Class Frmyj
                 If MsgBox("是否要进行结账？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "提示") <> MsgBoxResult.Yes Then Exit Sub
                 ' The last column is expected to hold the book's fid, and a non-numeric value
                 ' there means no book is selected.
-                If (c1fgcust.Row < 1) Or ((IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) = False)) Then Exit Sub
+                If (c1fgcust.Row < 1) OrElse ((IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) = False)) Then Exit Sub
 
                 ' This text must match the label built in initdata. Period 12 is left to year-end
                 ' carry-over.
@@ -177,7 +177,7 @@ Public Class Frmyj
                 End Try
 
             Case "反结账"
-                If (c1fgcust.Row < 1) Or ((IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) = False)) Then Exit Sub
+                If (c1fgcust.Row < 1) OrElse ((IsNumeric(c1fgcust.Item(c1fgcust.Row, c1fgcust.Cols.Count - 1)) = False)) Then Exit Sub
                 If MsgBox("是否要进行反结账？", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "提示") <> MsgBoxResult.Yes Then Exit Sub
 
 
