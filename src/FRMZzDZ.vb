@@ -156,7 +156,7 @@ Public Class FRMZzDZ
                 If startdate.Month = 1 Then
                     datebegin = CStr(startdate.Year - 1) & "-12-" & day2
                 Else
-                    datebegin = CStr(startdate.Year) & "-" & CStr(startdate.Month - 1) & "-" & day2
+                    datebegin = CDate(CStr(startdate.Year) & "-" & CStr(startdate.Month - 1) & "-01").AddDays(day1)
                 End If
                 dateend = CStr(startdate.Year) & "-" & CStr(startdate.Month) & "-" & day1
             End If
@@ -697,7 +697,7 @@ Public Class FRMZzDZ
                 If closestartdate.Month = 1 Then
                     Dim startdate1 As Date = CStr(closestartdate.Year - 1) & "-12-" & day2
                 Else
-                    Dim startdate2 As Date = CStr(closestartdate.Year) & "-" & CStr(closestartdate.Month - 1) & "-" & day2
+                    Dim startdate2 As Date = CDate(CStr(closestartdate.Year) & "-" & CStr(closestartdate.Month - 1) & "-01").AddDays(day1)
                 End If
                 balancedate = CStr(closestartdate.Year) & "-" & CStr(closestartdate.Month) & "-" & day1
             End If

@@ -123,7 +123,7 @@ Public Class Frmyhrjz
                         ' February to 25 April. Month 1 starts on 26 December of the year before.
                         datebegin = CStr(closeoffdate.Year - 1) & "-12-" & CStr(intend2)
                     Else
-                        datebegin = CStr(closeoffdate.Year) & "-" & CStr(CDbl(ary1(2)) - 1) & "-" & CStr(intend2)
+                        datebegin = CDate(CStr(closeoffdate.Year) & "-" & CStr(CDbl(ary1(2)) - 1) & "-01").AddDays(intbegin2)
                     End If
                     dateend = CStr(closeoffdate.Year) & "-" & ary1(3) & "-" & CStr(intbegin2)
                 End If

@@ -97,7 +97,7 @@ Public Class FRMzjYbb
                     ' A January period starts in December of the year before.
                     ctot1 = CStr(ForDate.Year - 1) & "-12-" & intfstart
                 Else
-                    ctot1 = ForDate.Year & "-" & ForDate.Month - 1 & "-" & intfstart
+                    ctot1 = CDate(ForDate.Year & "-" & ForDate.Month - 1 & "-01").AddDays(intfend)
                 End If
                 fendDate = ForDate.Year & "-" & ForDate.Month & "-" & intfend
             End If

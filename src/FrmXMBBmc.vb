@@ -143,7 +143,7 @@ Public Class FrmXMBBmc
                     If astrsel(2) = 1 Then
                         datebegin = CDate(Year(ryb1) - 1 & "-12-" & iqjrqnum)
                     Else
-                        datebegin = CDate(Year(ryb1) & "-" & astrsel(2) - 1 & "-" & iqjrqnum)
+                        datebegin = CDate(Year(ryb1) & "-" & astrsel(2) - 1 & "-01").AddDays(intyearstart)
                     End If
                     dateend = CDate(Year(ryb1) & "-" & astrsel(3) & "-" & intyearstart)
                 End If

@@ -126,7 +126,7 @@ Public Class Frmyj
                         If cktime.Month = 1 Then
                             dateb = (cktime.Year - 1) & "-12-" & sfnextb
                         Else
-                            dateb = (cktime.Year) & "-" & cktime.Month - 1 & "-" & sfnextb
+                            dateb = CDate((cktime.Year) & "-" & cktime.Month - 1 & "-01").AddDays(sfday)
                         End If
                         datee = cktime.Year & "-" & cktime.Month & "-" & sfday
                     End If

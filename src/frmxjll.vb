@@ -72,7 +72,7 @@ Public Class Frmxjll
                     If strparameter(1) = 1 Then
                         datebegin = accountdate.Year - 1 & "-12-" & dfrom
                     Else
-                        datebegin = accountdate.Year & "-" & strparameter(1) - 1 & "-" & dfrom
+                        datebegin = CDate(accountdate.Year & "-" & strparameter(1) - 1 & "-01").AddDays(dju)
                     End If
                     dateend = accountdate.Year & "-" & strparameter(2) & "-" & dju
                 End If

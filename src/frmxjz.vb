@@ -199,7 +199,7 @@ Public Class frmxjz
                 If d.Month = 1 Then
                     datebegin = CStr(d.Year - 1) & "-12-" & CStr(period2)
                 Else
-                    datebegin = d.Year & "-" & (d.Month - 1) & "-" & CStr(period2)
+                    datebegin = CDate(d.Year & "-" & (d.Month - 1) & "-01").AddDays(period)
                 End If
                 dateend = d.Year & "-" & d.Month & "-" & CStr(period)
             End If

@@ -219,7 +219,7 @@ Public Class frmyhdzd
                 If CloseOffDate.Month() = 1 Then
                     Me.datebegin = CloseOffDate.Year - 1 & "-12" & "-" & Period2EndDay
                 Else
-                    Me.datebegin = CloseOffDate.Year & "-" & CloseOffDate.Month() - 1 & "-" & Period2EndDay
+                    Me.datebegin = CDate(CloseOffDate.Year & "-" & CloseOffDate.Month() - 1 & "-" & "01").AddDays(Period2)
                 End If
                 Me.dateend = CloseOffDate.Year & "-" & CloseOffDate.Month & "-" & Period2
             End If
