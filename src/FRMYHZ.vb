@@ -371,6 +371,7 @@ Public Class FRMYHZ
                 c1fgcust.SetData(k, 15, "")
                 c1fgcust.SetData(k, 16, "")
                 c1fgcust.SetData(k, 5, "本日合计")
+                c1fgcust.Rows(k).Style = c1fgcust.Styles("date3")
                 c1fgcust.SetData(k, 7, daymoney1)
                 c1fgcust.SetData(k, 8, daymoney2)
                 If prebalance > 0 Then

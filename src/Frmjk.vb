@@ -343,6 +343,7 @@ Public Class Frmjk
                 c1fgcust.SetData(rowind, 15, "")
                 c1fgcust.SetData(rowind, 16, "")
                 c1fgcust.SetData(rowind, 5, "本日合计")
+                c1fgcust.Rows(rowind).Style = c1fgcust.Styles("date3")
                 c1fgcust.SetData(rowind, 7, curtotaldirect1)
                 c1fgcust.SetData(rowind, 8, curtotaldirect2)
                 crng = c1fgcust.GetCellRange(rowind, 10, rowind, 10)

@@ -360,6 +360,7 @@ Public Class Frmjkfr
                 Me.c1fgcust.SetData(i, 15, "")
                 Me.c1fgcust.SetData(i, 16, "")
                 Me.c1fgcust.SetData(i, 5, "本日合计")
+                Me.c1fgcust.Rows(i).Style = Me.c1fgcust.Styles("date3")
                 Me.c1fgcust.SetData(i, 7, total1)
                 Me.c1fgcust.SetData(i, 8, total2)
                 crange = Me.c1fgcust.GetCellRange(i, 10, i, 10)

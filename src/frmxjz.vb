@@ -362,6 +362,7 @@ Public Class frmxjz
                 c1fgcust.SetData(startrow, 15, "")
                 c1fgcust.SetData(startrow, 16, "")
                 c1fgcust.SetData(startrow, 5, "本日合计")
+                c1fgcust.Rows(startrow).Style = c1fgcust.Styles("date3")
                 c1fgcust.SetData(startrow, 7, monthjf2)
                 c1fgcust.SetData(startrow, 8, monthdf2)
                 If prebalance > 0 Then

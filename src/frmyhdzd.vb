@@ -424,6 +424,7 @@ Public Class frmyhdzd
                 ' Daily total row: column 7 is that day's debits and column 8 that day's credits,
                 ' already made positive.
                 Me.c1fgcust.SetData(intrb, 5, "本日合计")
+                Me.c1fgcust.Rows(intrb).Style = Me.c1fgcust.Styles("date3")
 
                 Me.c1fgcust.SetData(intrb, 7, rqdbmonerycj)
                 Me.c1fgcust.SetData(intrb, 8, rqdbmoneydj)
