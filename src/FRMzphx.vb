@@ -97,7 +97,7 @@ Public Class FRMzphx
             cn.Close()
             MsgBox("核销成功。", MsgBoxStyle.OkOnly, "提示")
             Dim dv1 As DataView = dtzh.DefaultView
-            dv1.RowFilter = "bookname ='" & combozh.Text & "'"
+            dv1.RowFilter = "bookname ='" & combozh.Text.Replace("'", "''") & "'"
             ' The account fid is found by name, and the first match is used.
             Dim frm As New FRMADDYHRJZhx(dv1(0).Item("fid"), combozphm.Text, numje.Value, daterq.Value.Date)
             frm.ShowDialog()
@@ -127,7 +127,7 @@ Public Class FRMzphx
         combozphm.Items.Clear()
         If combozh.SelectedIndex < 0 Then Return
         Dim dv As DataView = dtzh.DefaultView
-        dv.RowFilter = "bookname ='" & combozh.Text & "'"
+        dv.RowFilter = "bookname ='" & combozh.Text.Replace("'", "''") & "'"
         Dim intzh As Integer = dv(0).Item("fid")
         Dim cn As New OleDbConnection(strsysdata)
         Dim cm As New OleDbCommand

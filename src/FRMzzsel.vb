@@ -58,7 +58,7 @@ Public Class FRMzzsel
             Dim strarr() As String = strsel.Split(",")
 
             Dim dvselbook As DataView = dtzh.DefaultView
-            dvselbook.RowFilter = "bookname ='" & combolx.Text & "'"
+            dvselbook.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
             If dvselbook.Count > 0 Then
                 Dim shortaccountb As Int32
                 shortaccountb = dvselbook(0)("fid")

@@ -30,7 +30,7 @@ Public Class FRMxmbbsel
             Dim dvzh As DataView
 
             dvzh = dtzh.DefaultView
-            dvzh.RowFilter = "bookname ='" & combolx.Text & "'"
+            dvzh.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
             strreturn = dvzh(0).Item("fid")
 
         End If
@@ -96,7 +96,7 @@ Public Class FRMxmbbsel
             Dim dvzh As DataView
             '科目过滤
             dvzh = dtzh.DefaultView
-            dvzh.RowFilter = "bookname ='" & combolx.Text & "'"
+            dvzh.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
 
             If dvzh.Count > 0 Then
                 Dim intzhid As Integer = dvzh(0).Item("fid")

@@ -27,7 +27,7 @@ Public Class Frmzysel
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         strreturn = ""
         Dim dv As DataView = dtzh.DefaultView
-        dv.RowFilter = "bookname ='" & combolx.Text & "'"
+        dv.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
         If dv.Count = 0 Then Exit Sub
         strreturn = dv(0)("fid")
         strreturn = strreturn & "," & daterq.Value.Date.ToString
@@ -61,7 +61,7 @@ Public Class Frmzysel
         Try
             Dim strarr() As String = strsel.Split(",")
             Dim dv As DataView = dtzh.DefaultView
-            dv.RowFilter = "bookname ='" & combolx.Text & "'"
+            dv.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
             ' With no matching account, fid stays 0 and the query still runs for account 0.
             If dv.Count > 0 Then
                 fid = dv(0)("fid")
