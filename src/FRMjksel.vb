@@ -27,6 +27,7 @@ Public Class FRMjksel
         selview = dtzh.DefaultView
         ' Quotes are doubled so a book name with an apostrophe still makes a valid filter.
         selview.RowFilter = "bookname ='" + Me.combolx.Text.Replace("'", "''") + "'"
+        If selview.Count = 0 Then Exit Sub
         ' The result is fid,type,start,end followed by a trailing comma, where type 0 means
         ' periods and 1 means dates. For fid 5 and periods 1 to 3 this gives "5,0,1,3,".
         strreturn = selview(0)("fid")

@@ -24,6 +24,7 @@ Public Class FRMyhrjzsel
         strreturn = ""
         Dim dvzh As DataView = dtzh.DefaultView
         dvzh.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
+        If dvzh.Count = 0 Then Exit Sub
         ' Field 0 is the account fid. The fields that follow must stay in the order initdata reads
         ' them (index 1 to 15), or a saved selection restores into the wrong controls.
         strreturn = dvzh(0).Item("fid")

@@ -25,8 +25,8 @@ Public Class FRMxjrjzsel
         Dim dv As DataView = dtzh.DefaultView
 
         dv.RowFilter = "bookname ='" & Replace(combolx.Text, "'", "''") & "'"
-        ' The filter needs a bookname that matches exactly. Button1 is only enabled while combolx
-        ' has a selected item.
+        If dv.Count = 0 Then Exit Sub
+        ' The filter needs a bookname that matches exactly; with none the dialog stays open.
         strreturn = dv(0).Item("fid")
 
         If radioperiod.Checked = True Then

@@ -31,6 +31,7 @@ Public Class FRMxmbbsel
 
             dvzh = dtzh.DefaultView
             dvzh.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
+            If dvzh.Count = 0 Then Exit Sub
             strreturn = dvzh(0).Item("fid")
 
         End If
