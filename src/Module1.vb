@@ -286,6 +286,7 @@ Module Module1
 
         Dim xlApp As New Microsoft.Office.Interop.Excel.ApplicationClass
         Dim xlBook As Microsoft.Office.Interop.Excel.Workbook = xlApp.Workbooks.Open(brsfilenam)
+        Try
         Dim xlSheet1 As Microsoft.Office.Interop.Excel.Worksheet = xlBook.Worksheets(1)
         System.Windows.Forms.Application.DoEvents()
         '把现在Excel格式化后，再让他按实际情况过滤一下，然后再那个另存
@@ -300,10 +301,12 @@ Module Module1
 
         xlBook.Save() '输出到文件刚选定的文件名，需要供人工选择文件名
         MessageBox.Show("另存为：" & brsfilenam, strsyssoftname & "出纳通", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        xlBook.Saved = True
-        xlBook.Close()
-        xlApp.Quit()
-        xlApp = Nothing
+        Finally
+            xlBook.Saved = True
+            xlBook.Close()
+            xlApp.Quit()
+            xlApp = Nothing
+        End Try
 
 
     End Sub
