@@ -267,12 +267,12 @@ Public Class FRMnjz
         End If
 
 
-        ' strsyszdname is read as code_name_year. The year is text, and adding 1 makes it numeric,
-        ' e.g. "2024" + 1 gives 2025.
+        ' strsyszdname is read as code_name_year, the name being the text between the first and last
+        ' "_". The year is text, and adding 1 makes it numeric, e.g. "2024" + 1 gives 2025.
         Dim strline() As String = strsyszdname.Split("_")
         txtcode.Text = strline(0)
-        txtname.Text = strline(1)
-        txtnd.Text = strline(2) + 1
+        txtname.Text = strsyszdname.Substring(strline(0).Length + 1, strsyszdname.LastIndexOf("_") - strline(0).Length - 1)
+        txtnd.Text = strline(strline.Length - 1) + 1
 
         Dim strfile As String = Application.StartupPath & "\data\" & strsyszdname & "\data.mdb"
         Dim oleconn As New OleDbConnection("Provider=Microsoft.jet.oledb.4.0;Data Source=""" & strfile & """")
