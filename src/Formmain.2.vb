@@ -202,6 +202,8 @@ Partial Public Class Formmain
                 flaglinksuccess = False
                 ' A numeric value is kept as the server type (2 turns FRMZzDZ's downloads off).
                 If IsNumeric(mdatar.Item(0)) Then strsysservertype = mdatar.Item(0)
+                mdatar.Close()
+                msconnect.Close()
 
             Else
                 ' The reader must be closed before the same command runs its next query on this
@@ -236,7 +238,7 @@ Partial Public Class Formmain
                 ocmd.CommandText = "SELECT fvalue FROM sysparam WHERE (fname = 'UpLinkDBPW')"
                 mdatar = ocmd.ExecuteReader
                 If mdatar.Read() Then
-                    strconnect = strconnect & strconnect & mdatar.Item(0) & ";"
+                    strconnect = strconnect & mdatar.Item(0) & ";"
 
 
                 End If
