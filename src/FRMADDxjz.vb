@@ -404,9 +404,6 @@ Public Class FRMADDxjz
                 If Not IsDBNull(dr.Item("FPayee")) Then
                     combobxr.Text = dr.Item("FPayee")
                 End If
-                If Not IsDBNull(dr.Item("Fitem")) Then
-                    comboxm.Text = dr.Item("FItem")
-                End If
 
                 ' This reverses the save rule: direction 0 fills the debit box, and any other
                 ' direction fills the credit box with FMoney negated back to positive.
@@ -416,6 +413,9 @@ Public Class FRMADDxjz
                 Else
                     numd.Value = 0 - dr.Item("FMoney")
                     numj.Value = 0
+                End If
+                If Not IsDBNull(dr.Item("Fitem")) Then
+                    comboxm.Text = dr.Item("FItem")
                 End If
                 If Not IsDBNull(dr.Item("FXJLL")) Then
                     comboxjll.Text = dr.Item("FXJLL")
