@@ -66,6 +66,12 @@ Public Class BankTests
             End Sub))
         Assert.Equal("货款|0|1200|贷|200", Line(g, 2, 5, 7, 8, 9, 10))
         Assert.Equal("1|-1200|admin", String.Join("|", Query("select fmoneydirect, fmoney, foperator from BookOfAccount").Rows(0).ItemArray))
+        ' With projects on, the entry's project stays chosen though loading its amount rebuilds the project list.
+        Query("update sysparam set fvalue='1' where fname='XM'")
+        Query("insert into ItemTable(ItemName,FLX) values('工程','支出')")
+        Query("update BookOfAccount set FItem='工程'")
+        g.Row = 2
+        Assert.Empty(Modal(Sub() Click(f, "ToolStripButton2_Click"), Fill(Of FRMADDYHRJZ)(Sub(d) Click(d, "btnok_Click"))))
 
         g.Row = 2
         Assert.Equal("确定要删除凭证号为 J-1 的日记账", Modal(Sub() Click(f, "ToolStripButton3_Click")).Single())
@@ -124,6 +130,12 @@ Public Class BankTests
         Modal(Sub() Click(f, "c1fgcust_DoubleClick"), Fill(Of FRMADDYHRJZ)(Sub(d) editable = Ctl(Of Button)(d, "btnok").Enabled))
         Assert.False(editable)
         f.Close()
+        ' Without module 5 neither the journal nor the statement offers posting or unposting all.
+        Query("delete from acl where ModuleID=5")
+        For Each l As Form In {Open(New FRMYHZ), Open(New frmyhdzd)}
+            Assert.False(Ctl(Of ToolStripButton)(l, "ToolStripButton5").Enabled OrElse Ctl(Of ToolStripButton)(l, "ToolStripButton8").Enabled)
+            l.Close()
+        Next
     End Sub
 
     <Fact>

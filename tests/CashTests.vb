@@ -41,6 +41,12 @@ Public Class CashTests
         Assert.Equal({"期初余额|||借|1000", "before|100|0|借|1100", "本日合计|100|0|借|1100", "a|500|0|借|1600", "b|0|200|借|1400",
                       "本日合计|500|200|借|1400", "本月合计|600|200|借|1400"},
                      Enumerable.Range(1, g.Rows.Count - 2).Select(Function(r) Line(g, r, 5, 7, 8, 9, 10)))
+        ' With a closing day of 28, March of a year without 29 February starts on 1 March.
+        Query("update SysParam set FValue='28' where FName='Period2'")
+        Query("update AccountBookInfo set CreateDate='2023-01-01 00:00:00', CloseOffDate='2023-03-07 00:00:00'")
+        Entry(book, "2023-03-01", 30, "m")
+        Assert.Empty(Dialogs(Sub() Invoke(f, "combolx_SelectedIndexChanged", Nothing, EventArgs.Empty)))
+        Assert.Equal("m|30|0|借|1030", Line(g, 2, 5, 7, 8, 9, 10))
         f.Close()
     End Sub
 

@@ -66,7 +66,13 @@ Public Class MasterTests
         Assert.Equal(3, g.Rows.Count)
         g.Row = 2
         Assert.StartsWith("期初余额调节不平", Dialogs(Sub() Tool(list, "启用")).Last())
-        Dialogs(Sub() Tool(list, "修改账户"), Save(Of FRMADDzh)("Button1_Click", Sub(d) Ctl(Of NumericUpDown)(d, "numdz").Value = 5000))
+        ' 1.10 on the books and 2.20 of opening items match 3.30 at the bank to the cent.
+        Dialogs(Sub() Tool(list, "修改账户"), Save(Of FRMADDzh)("Button1_Click",
+            Sub(d)
+                Ctl(Of NumericUpDown)(d, "numbegin").Value = 1.1D
+                Ctl(Of NumericUpDown)(d, "numdz").Value = 3.3D
+            End Sub))
+        Query("insert into BookOfAccount(FAccountBookID,FDate,FMoneyDirect,FMoney,FBookType) select fid,CreateDate,0,2.2,2 from AccountBookInfo where BookName='工行'")
         g.Row = 2
         Dialogs(Sub() Tool(list, "启用"))
         Assert.Equal("已启用", g(2, 6))
@@ -217,6 +223,9 @@ Public Class MasterTests
         Dialogs(Sub() Tool(list, "删除"))
         Assert.Equal(1, Grid(list).Rows.Count)
         Assert.Equal(0, Count("select count(*) from SummaryTable"))
+        ' On the empty list, 修改 and 删除 do nothing.
+        Assert.Empty(Dialogs(Sub() Tool(list, "修改")))
+        Assert.Empty(Dialogs(Sub() Tool(list, "删除")))
     End Sub
 
     <Fact>

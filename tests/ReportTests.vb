@@ -178,5 +178,11 @@ Public Class ReportTests
 
         Assert.Contains("反结账完成。", Dialogs(Sub() PressTag(f, "反结账")))
         Assert.Equal(#11/1/2025#, closeOff())
+        ' With a closing day of 28, March of a year without 29 February closes too.
+        Query("update sysparam set fvalue='28' where fname='Period2'")
+        Query("update AccountBookInfo set CloseOffDate='2026-03-01 00:00:00' where fid = 2")
+        Click(f, "Frmyj_Load")
+        g.Row = 2
+        Assert.Contains("结账完成。", Dialogs(Sub() PressTag(f, "结账")))
     End Sub
 End Class

@@ -149,6 +149,21 @@ Public Class ShellTests
         grid.Row = row()
         Assert.StartsWith("要删除帐套901_Demo", Dialogs(Sub() Click(g, "ToolStripButton3_Click")).Single())
         Assert.False(Directory.Exists(Path.Combine(DataDir, "901_Demo_2024")))
+
+        ' A name with "_" in it is edited in its own folder.
+        x = New FRMxzt("")
+        Ctl(Of TextBox)(x, "txtcode").Text = "902"
+        Ctl(Of TextBox)(x, "txtname").Text = "My_Shop"
+        Ctl(Of TextBox)(x, "txtnd").Text = "2024"
+        Dialogs(Sub() Click(x, "Button1_Click"))
+        Invoke(g, "Timer1_Tick", Nothing, EventArgs.Empty)
+        grid.Row = Enumerable.Range(1, grid.Rows.Count - 1).Single(Function(r) CStr(grid(r, 7)) = "902_My_Shop_2024")
+        Dialogs(Sub() Click(g, "ToolStripButton2_Click"),
+                Function(f)
+                    Assert.Equal("My_Shop", Ctl(Of TextBox)(f, "txtname").Text)
+                    Assert.Equal({"保存成功。"}, Dialogs(Sub() Click(f, "Button1_Click")))
+                    Return True
+                End Function)
     End Sub
 
     <Fact>
