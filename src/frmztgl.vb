@@ -32,11 +32,13 @@ Public Class frmztgl
         For i = 0 To fi.GetUpperBound(0)
             strm = fi(i).Name
             Dim b() As String
-            ' The first two underscore parts fill columns 1 and 2. The full folder name goes in
-            ' column 7 so the database path below can be rebuilt.
+            ' The first underscore part fills column 1, and the text between the first and last "_"
+            ' column 2. The full folder name goes in column 7 so the database path below can be rebuilt.
             b = strm.Split("_"c)
             c1fg1.SetData(i + 1, 1, b(0))
-            If b.Length > 1 Then
+            If b.Length > 2 Then
+                c1fg1.SetData(i + 1, 2, strm.Substring(b(0).Length + 1, strm.LastIndexOf("_"c) - b(0).Length - 1))
+            ElseIf b.Length > 1 Then
                 c1fg1.SetData(i + 1, 2, b(1))
             End If
             c1fg1.SetData(i + 1, 7, strm)

@@ -158,6 +158,7 @@ Public Class ShellTests
         Dialogs(Sub() Click(x, "Button1_Click"))
         Invoke(g, "Timer1_Tick", Nothing, EventArgs.Empty)
         grid.Row = Enumerable.Range(1, grid.Rows.Count - 1).Single(Function(r) CStr(grid(r, 7)) = "902_My_Shop_2024")
+        Assert.Equal("My_Shop", CStr(grid(grid.Row, 2)))
         Dialogs(Sub() Click(g, "ToolStripButton2_Click"),
                 Function(f)
                     Assert.Equal("My_Shop", Ctl(Of TextBox)(f, "txtname").Text)
