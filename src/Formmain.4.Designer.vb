@@ -1,4 +1,0 @@
-Partial Class Formmain
-    Inherits System.Windows.Forms.Form
-
-End Class
