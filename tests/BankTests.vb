@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 
 ''' <summary>
-''' The bank jobs (B1–B7): journal, posting, statement lines, reconciliation, adjustment statement, journal report and
+''' The bank jobs: journal, posting, statement lines, reconciliation, adjustment statement, journal report and
 ''' the opening unreconciled items. Each test works on a fresh set with one bank account opened on 2024-03-01 (period
 ''' March 2024); the business date is 2024-03-07.
 ''' </summary>
@@ -42,7 +42,7 @@ Public Class BankTests
     End Function
 
     <Fact>
-    Public Sub B1_JournalRefusesAnEntryWithoutAmountThenAddsEditsAndDeletes()
+    Public Sub JournalRefusesAnEntryWithoutAmountThenAddsEditsAndDeletes()
         NewBank(1000, 1000)
         Dim f = Open(New FRMYHZ), g = Grid(f)
         Dim said = Modal(Sub() Click(f, "ToolStripButton1_Click"), Fill(Of FRMADDYHRJZ)(
@@ -80,7 +80,7 @@ Public Class BankTests
     End Sub
 
     <Fact>
-    Public Sub B1_UnregisteredCopyShowsAboutBox2FromTheListAt50EntriesAndRefusesTheSaveAt100()
+    Public Sub UnregisteredCopyShowsAboutBox2FromTheListAt50EntriesAndRefusesTheSaveAt100()
         Dim book = NewBank(1000, 1000)
         For i = 1 To 50
             Entry(book, 1, "2024-03-05", 1)
@@ -104,7 +104,7 @@ Public Class BankTests
     End Sub
 
     <Fact>
-    Public Sub B2_PostsAndUnpostsOneEntryAndAllOfThePeriodAndAReconciledEntryOpensReadOnly()
+    Public Sub PostsAndUnpostsOneEntryAndAllOfThePeriodAndAReconciledEntryOpensReadOnly()
         Dim book = NewBank(1000, 1000)
         Entry(book, 1, "2024-03-05", 100, "", "a")
         Entry(book, 1, "2024-03-05", -40, "", "b")
@@ -139,7 +139,7 @@ Public Class BankTests
     End Sub
 
     <Fact>
-    Public Sub B3_StatementLinesSaveEditAndDeleteAndRunFromTheBanksOpeningBalance()
+    Public Sub StatementLinesSaveEditAndDeleteAndRunFromTheBanksOpeningBalance()
         Dim book = NewBank(1000, 1500)
         Entry(book, 2, "2024-02-28", 200, "", "bank only, before the start")
         Dim f = Open(New frmyhdzd), g = Grid(f)
@@ -169,7 +169,7 @@ Public Class BankTests
     End Sub
 
     <Fact>
-    Public Sub B4_ReconcilesAutomaticallyAndByHandUndoesOneAndAllWithMarksAndTotals()
+    Public Sub ReconcilesAutomaticallyAndByHandUndoesOneAndAllWithMarksAndTotals()
         Dim book = NewBank(1000, 1000)
         Dim j1 = Entry(book, 1, "2024-03-05", 500, "ZZ1"), j2 = Entry(book, 1, "2024-03-06", -200, "ZP1")
         Dim j3 = Entry(book, 1, "2024-03-07", 80, "DH1"), j4 = Entry(book, 1, "2024-03-08", -70, "ZP2")
@@ -255,7 +255,7 @@ Public Class BankTests
     End Sub
 
     <Fact>
-    Public Sub B5_AdjustmentStatementBringsBankAndBookSidesToTheSameBalance()
+    Public Sub AdjustmentStatementBringsBankAndBookSidesToTheSameBalance()
         Dim book = NewBank(1000, 1500)
         Entry(book, 1, "2024-02-28", -300, "", "company paid, bank not yet")
         Entry(book, 2, "2024-02-28", 200, "", "bank received, company not yet")
@@ -275,7 +275,7 @@ Public Class BankTests
     End Sub
 
     <Fact>
-    Public Sub B6_JournalReportFiltersTheEntriesAndOpensTheBankEntryDialog()
+    Public Sub JournalReportFiltersTheEntriesAndOpensTheBankEntryDialog()
         Dim book = NewBank(1000, 1000)
         Entry(book, 1, "2024-03-05", 500, "ZZ1", "货款", "转账")
         Entry(book, 1, "2024-03-10", -200, "ZP1", "房租", "转账支票")
@@ -297,7 +297,7 @@ Public Class BankTests
     End Sub
 
     <Fact>
-    Public Sub B7_OpeningItemsFromTheAccountsListBalanceTheAccountAndShowInReconciliationAndAdjustment()
+    Public Sub OpeningItemsFromTheAccountsListBalanceTheAccountAndShowInReconciliationAndAdjustment()
         Dim book = NewBank(1000, 1200, 0)
         Dim zh = Open(New FRMzh)
         Grid(zh).Row = 1

@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 
 ''' <summary>
-''' The cash jobs (C1–C10): cash book, entries, posting, journal report, cash count, cash-flow statement and items.
+''' The cash jobs: cash book, entries, posting, journal report, cash count, cash-flow statement and items.
 ''' Each test works on a fresh set whose cash book was opened on 2024-03-07, so its period is March 2024.
 ''' </summary>
 Public Class CashTests
@@ -23,7 +23,7 @@ Public Class CashTests
     End Function
 
     <Fact>
-    Public Sub C1_CashBookListsThePeriodWithDailyAndPeriodTotals()
+    Public Sub CashBookListsThePeriodWithDailyAndPeriodTotals()
         Dim book = NewBook()
         Entry(book, "2024-02-29", 100, "before")
         Entry(book, "2024-03-01", 500, "a")
@@ -51,7 +51,7 @@ Public Class CashTests
     End Sub
 
     <Fact>
-    Public Sub C2_AddEntryRefusesMissingAmountAndCashFlowItem()
+    Public Sub AddEntryRefusesMissingAmountAndCashFlowItem()
         NewBook()
         Query("update SysParam set FValue='1' where FName='XJLL'")
         Query("insert into XJLLKM(FCode,Fname,flevel,fmc) values('01','ops',0,1)")
@@ -73,7 +73,7 @@ Public Class CashTests
     End Sub
 
     <Fact>
-    Public Sub C2_UnregisteredCopyStopsAtTheHundredthEntryOfThePeriod()
+    Public Sub UnregisteredCopyStopsAtTheHundredthEntryOfThePeriod()
         Dim book = NewBook()
         For i = 1 To 99
             Entry(book, "2024-03-10", 1)
@@ -95,7 +95,7 @@ Public Class CashTests
     End Sub
 
     <Fact>
-    Public Sub C3_EditTurnsADebitIntoACredit()
+    Public Sub EditTurnsADebitIntoACredit()
         Dim book = NewBook()
         Entry(book, "2024-03-05", 500, "V1")
         Dim f = Open(New frmxjz)
@@ -113,7 +113,7 @@ Public Class CashTests
     End Sub
 
     <Fact>
-    Public Sub C4_PostedEntryOpensReadOnly()
+    Public Sub PostedEntryOpensReadOnly()
         Dim book = NewBook()
         Entry(book, "2024-03-05", 500, "V1", audited:=-1)
         Dim f = Open(New frmxjz)
@@ -127,7 +127,7 @@ Public Class CashTests
     End Sub
 
     <Fact>
-    Public Sub C5_DeleteRemovesTheEntryAndSelectsTheRowAbove()
+    Public Sub DeleteRemovesTheEntryAndSelectsTheRowAbove()
         Dim book = NewBook()
         Entry(book, "2024-03-05", 500, "V1")
         Entry(book, "2024-03-05", -100, "V2")
@@ -143,7 +143,7 @@ Public Class CashTests
     End Sub
 
     <Fact>
-    Public Sub C6_PostAndUnpostOneAndAllWithinThePeriodAndOnlyWithTheRight()
+    Public Sub PostAndUnpostOneAndAllWithinThePeriodAndOnlyWithTheRight()
         Dim book = NewBook()
         Entry(book, "2024-03-05", 500, "V1")
         Entry(book, "2024-03-06", -100, "V2")
@@ -170,7 +170,7 @@ Public Class CashTests
     End Sub
 
     <Fact>
-    Public Sub C7_JournalReportForVoucherRangeAndForDatesWithASummaryFilter()
+    Public Sub JournalReportForVoucherRangeAndForDatesWithASummaryFilter()
         Dim book = NewBook()
         Entry(book, "2024-02-20", 10, "V0")
         Entry(book, "2024-03-01", 500, "V1")
@@ -201,7 +201,7 @@ Public Class CashTests
     End Sub
 
     <Fact>
-    Public Sub C8_CashCountShowsTheDifferenceToTheJournal()
+    Public Sub CashCountShowsTheDifferenceToTheJournal()
         Dim book = NewBook()
         Entry(book, "2024-03-01", 500)
         Entry(book, "2024-03-07", 300)
@@ -223,7 +223,7 @@ Public Class CashTests
     End Sub
 
     <Fact>
-    Public Sub C9_CashFlowStatementSumsBothDirectionsPerItemAndRollsUpTheLevels()
+    Public Sub CashFlowStatementSumsBothDirectionsPerItemAndRollsUpTheLevels()
         Dim book = NewBook()
         For Each k In {"01,ops,0,0", "0101,sales,1,0", "010101,retail,2,1", "0102,supply,1,1", "02,invest,0,0", "0201,equip,1,1"}
             Dim p = k.Split(","c)
@@ -253,7 +253,7 @@ Public Class CashTests
     End Sub
 
     <Fact>
-    Public Sub C10_CashFlowItemsFollowTheLevelRules()
+    Public Sub CashFlowItemsFollowTheLevelRules()
         NewSet()
         Dim f = Open(New FRMCNXJLL)
         Dim g = Grid(f)

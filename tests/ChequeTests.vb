@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 
 ''' <summary>
-''' Cheques, acceptance bills and staff loans (jobs Q1–Q9) through the program's own windows, and the rules they rest
+''' Cheques, acceptance bills and staff loans through the program's own windows, and the rules they rest
 ''' on: cheque number ranges and statuses, write-off limits, bill statuses and their dates, the reminder window, the
 ''' trial span, loan balances per borrower and periods that end past a month's last day.
 ''' </summary>
@@ -35,7 +35,7 @@ Public Class ChequeTests
     End Function
 
     <Fact>
-    Public Sub Q1_ListSearchesByBookVoidsUnvoidsAndDeletesNamingTheChequeNumber()
+    Public Sub ListSearchesByBookVoidsUnvoidsAndDeletesNamingTheChequeNumber()
         Books()
         Query("insert into Cheque(fzh,fnum,fzt,fzf) values(1,'A1','未用',0),(1,'A2','未用',0),(3,'B1','未用',0)")
         Dim list = Open(New Frmzpgl2)
@@ -63,7 +63,7 @@ Public Class ChequeTests
     End Sub
 
     <Fact>
-    Public Sub Q2_BuyingABookListsItsNumberRangeUnusedAndRefusesAnEmptyPrefix()
+    Public Sub BuyingABookListsItsNumberRangeUnusedAndRefusesAnEmptyPrefix()
         Books()
         Dim list = Open(New Frmzpgl2)
         Ctl(Of ToolStripComboBox)(list, "combolx").SelectedIndex = 1
@@ -84,7 +84,7 @@ Public Class ChequeTests
     End Sub
 
     <Fact>
-    Public Sub Q3_IssuingFromTheListSetsPayeeAndReminderAndOnlyUnusedChequesIssue()
+    Public Sub IssuingFromTheListSetsPayeeAndReminderAndOnlyUnusedChequesIssue()
         Books()
         Query("insert into Cheque(fzh,fnum,fzt,fzf) values(1,'A1','未用',0),(1,'A2','领用',0)")
         Dim bare As New FRMzply()
@@ -118,7 +118,7 @@ Public Class ChequeTests
     End Sub
 
     <Fact>
-    Public Sub Q4_WriteOffKeepsTheLimitAndPostsTheBankJournalEntry()
+    Public Sub WriteOffKeepsTheLimitAndPostsTheBankJournalEntry()
         Books()
         Query("insert into Cheque(fzh,fnum,fzt,fzf,fxe,f1) values(1,'A1','领用',0,'千万','Acme')")
         Dim list = Open(New Frmzpgl2)
@@ -149,7 +149,7 @@ Public Class ChequeTests
     End Sub
 
     <Fact>
-    Public Sub Q5_ModifyRewritesTheChequeAndTheListRowReloads()
+    Public Sub ModifyRewritesTheChequeAndTheListRowReloads()
         Books()
         Query("insert into Cheque(fzh,fnum,fzt,fzf,fxe,f1,fje,fusedate,fhxdate) values(1,'A1','核销',0,'千','Acme',900,'2024-03-04 00:00:00','2024-03-06 00:00:00')")
         Dim list = Open(New Frmzpgl2)
@@ -183,7 +183,7 @@ Public Class ChequeTests
     End Function
 
     <Fact>
-    Public Sub Q6_BillsAddListByStatusEditAndDelete()
+    Public Sub BillsAddListByStatusEditAndDelete()
         Books()
         Dim list = Open(New frmcdhp(""))
         Dim status = Ctl(Of ToolStripComboBox)(list, "combolx")
@@ -213,7 +213,7 @@ Public Class ChequeTests
     End Sub
 
     <Fact>
-    Public Sub Q6_StatusButtonsReloadTheListAndEachSaveKeepsTheEarlierStatusDates()
+    Public Sub StatusButtonsReloadTheListAndEachSaveKeepsTheEarlierStatusDates()
         Books()
         Query("insert into CDHPGL(hphm,zrdw,pmje,zt,ftx) values('HP1','',10500,'可用',0)")
         Dim list = Open(New frmcdhp(""))
@@ -242,7 +242,7 @@ Public Class ChequeTests
     End Sub
 
     <Fact>
-    Public Sub Q6_UnregisteredCopyRefusesNewBillsOnceTheJournalSpansMoreThanSixtyDays()
+    Public Sub UnregisteredCopyRefusesNewBillsOnceTheJournalSpansMoreThanSixtyDays()
         Books()
         Query("insert into BookOfAccount(FAccountBookID,FDate,FMoney,FBookType) values(2,'2024-01-01 00:00:00',1,0),(2,'2024-03-01 00:00:00',1,0)")
         Dim list = Open(New frmcdhp(""))
@@ -264,7 +264,7 @@ Public Class ChequeTests
     End Sub
 
     <Fact>
-    Public Sub Q7_ReminderListsOnlyBillsWhoseReminderIsSetAndDue()
+    Public Sub ReminderListsOnlyBillsWhoseReminderIsSetAndDue()
         Books()
         Dim d = Function(n As Integer) Date.Today.AddDays(n).ToString("yyyy-MM-dd 00:00:00")
         Query("insert into CDHPGL(hphm,zrdw,pmje,zt,ftx,ftxrq) values" &
@@ -303,7 +303,7 @@ Public Class ChequeTests
     End Sub
 
     <Fact>
-    Public Sub Q8_LoanStatisticsOfACashBookForAPeriod()
+    Public Sub LoanStatisticsOfACashBookForAPeriod()
         Loans()
         Dim sel = Open(New FRMjksel(""))
         Assert.Equal("Cash", Ctl(Of ComboBox)(sel, "combolx").Text)
@@ -322,7 +322,7 @@ Public Class ChequeTests
     End Sub
 
     <Fact>
-    Public Sub Q9_LoanStatisticsOfOneBorrowerKeepHisOwnBalance()
+    Public Sub LoanStatisticsOfOneBorrowerKeepHisOwnBalance()
         Loans()
         For Each who In {"Zhang", "Li"}
             Dim sel = Open(New FRMjkfrsel(""))

@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 
 ''' <summary>
-''' Master data jobs M1-M10 through the list forms and their dialogs as the program joins them: the list loads, the add
+''' Master data jobs through the list forms and their dialogs as the program joins them: the list loads, the add
 ''' dialog saves, the list reloads, delete; and the rules the dialogs and lists check.
 ''' </summary>
 Public Class MasterTests
@@ -41,7 +41,7 @@ Public Class MasterTests
     End Function
 
     <Fact>
-    Public Sub M1AccountsAddCashAndBankEnableWhenReconciledDisableAndDelete()
+    Public Sub AccountsAddCashAndBankEnableWhenReconciledDisableAndDelete()
         NewSet()
         Query("update sysparam set fvalue ='" & Date.Today.Year & "' where fid =14")
         Dim list = Shown(New FRMzh)
@@ -85,7 +85,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M2DepartmentTreeByCodeRefusesDeletingAParentAndDeletesALeaf()
+    Public Sub DepartmentTreeByCodeRefusesDeletingAParentAndDeletesALeaf()
         NewSet()
         Dim list = Shown(New FRMDEPT)
         Dim said As New List(Of String)
@@ -118,7 +118,7 @@ Public Class MasterTests
     End Function
 
     <Fact>
-    Public Sub M3CounterpartiesListOnOpenTakePinyinInitialsSearchAndDelete()
+    Public Sub CounterpartiesListOnOpenTakePinyinInitialsSearchAndDelete()
         NewSet()
         Dim first = Shown(New FRMCUST)
         Assert.Contains("保存成功。", Dialogs(Sub() Click(first, "btnadd_Click"), Partner("S001", "上海东方钢铁有限公司")))
@@ -136,7 +136,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M3CounterpartyPickerListsOnOpenSearchesAndReturnsTheChosenId()
+    Public Sub CounterpartyPickerListsOnOpenSearchesAndReturnsTheChosenId()
         NewSet()
         Dialogs(Sub() Click(Shown(New FRMCUST), "btnadd_Click"), Partner("S001", "上海东方钢铁"))
         Dialogs(Sub() Click(Shown(New FRMCUST), "btnadd_Click"), Partner("S002", "广州南方贸易"))
@@ -151,7 +151,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M3ImportReadsTheExportIntoAFreshSetCountsAndSkipsDuplicates()
+    Public Sub ImportReadsTheExportIntoAFreshSetCountsAndSkipsDuplicates()
         NewSet()
         Dim source = Shown(New FRMCUST)
         Dialogs(Sub() Click(source, "btnadd_Click"), Partner("S001", "上海东方钢铁"))
@@ -170,7 +170,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M4CurrenciesReloadAfterAddAndEditAndOneInUseIsNotDeleted()
+    Public Sub CurrenciesReloadAfterAddAndEditAndOneInUseIsNotDeleted()
         NewSet()
         Dim list = Shown(New Frmbz)
         Dim usd = Save(Of FRMADDbz)("btnsave_Click",
@@ -197,7 +197,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M5SettlementTypesAddRefuseADuplicateAndDelete()
+    Public Sub SettlementTypesAddRefuseADuplicateAndDelete()
         NewSet()
         Dim list = Shown(New FRmjsfs)
         Dim cash = Save(Of FRMADDjsfs)("Button1_Click", Sub(d) Ctl(Of TextBox)(d, "txtname").Text = "现金")
@@ -212,7 +212,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M6SummariesAddRefuseADuplicateAndDelete()
+    Public Sub SummariesAddRefuseADuplicateAndDelete()
         NewSet()
         Dim list = Shown(New FRMcnzy)
         Dim draw = Save(Of FRMADDcnzy)("Button1_Click", Sub(d) Ctl(Of TextBox)(d, "txtcode").Text = "提现")
@@ -229,7 +229,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M7StaffAddShowInTheCashEntryBorrowersAndDeleteSoftly()
+    Public Sub StaffAddShowInTheCashEntryBorrowersAndDeleteSoftly()
         NewSet()
         Dim list = Shown(New FRMzy)
         Dim zhang = Save(Of FRMADDzy)("Button1_Click",
@@ -250,7 +250,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M8ChequePurposesAddEditAndDelete()
+    Public Sub ChequePurposesAddEditAndDelete()
         NewSet()
         Dim list = Shown(New FRMcnzpyt)
         Dialogs(Sub() Tool(list, "添加"), Save(Of FRMADDzpyt)("Button1_Click", Sub(d) Ctl(Of TextBox)(d, "txtcode").Text = "工资"))
@@ -262,7 +262,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M9AccountingItemsTakeTheirTypeFromTheRadioButtonsAndUniqueNames()
+    Public Sub AccountingItemsTakeTheirTypeFromTheRadioButtonsAndUniqueNames()
         NewSet()
         Dim list = Shown(New FRMcnhsxm)
         Dialogs(Sub() Tool(list, "添加"), Save(Of FRMADDhsxm)("Button1_Click",
@@ -283,7 +283,7 @@ Public Class MasterTests
     End Sub
 
     <Fact>
-    Public Sub M10SubjectsRefuseADuplicateCodeKeepTheCodeOnEditAndDelete()
+    Public Sub SubjectsRefuseADuplicateCodeKeepTheCodeOnEditAndDelete()
         NewSet()
         Dim list = Shown(New FRMCNKM)
         Dim subject = Function(code As String) Save(Of FRMADDkm)("btnsave_Click",

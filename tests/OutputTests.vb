@@ -1,9 +1,9 @@
 Imports System.IO
 
 ''' <summary>
-''' The output jobs through the cash journal (frmxjz) and the cash count report (Frmxjpddz): the print preview (G2),
-''' the report engine (G3), the print settings (G4) and the saved column widths (G5). 引出 to a spreadsheet (G1) is
-''' tested through the opening debts' export (ShellTests, S13).
+''' The output jobs through the cash journal (frmxjz) and the cash count report (Frmxjpddz): the print preview,
+''' the report engine, the print settings and the saved column widths. 引出 to a spreadsheet is
+''' tested through the opening debts' export (ShellTests).
 ''' </summary>
 Public Class OutputTests
     ''' <summary>A set with the cash book Cash1 (opening 1000) and three entries on two days of its open period, shown in the journal.</summary>

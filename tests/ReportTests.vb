@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 
 ''' <summary>
-''' The report jobs (R2–R5): daily and monthly fund reports, project / department / counterparty reports with their
+''' The report jobs: daily and monthly fund reports, project / department / counterparty reports with their
 ''' drill-down, and month-end close and reopen. The set holds Cash (cash, 人民币, from November),
 ''' ICBC (bank, 人民币) and BOA, Citi (bank, USD), with entries in November and December 2026; the business date is
 ''' 2026-12-14.

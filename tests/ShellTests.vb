@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Reflection
 
 ''' <summary>
-''' The start and the shell (jobs S1-S19): login, account sets, users and rights, year-end, backup, parameters,
+''' The start and the shell: login, account sets, users and rights, year-end, backup, parameters,
 ''' registration and the main window's own handlers. Sets that go through the login forms live where the program
 ''' looks for them, Application.StartupPath\data (under dotnet test the test host's folder); sysdb.dll is a copy.
 ''' </summary>
@@ -66,7 +66,7 @@ Public Class ShellTests
     End Function
 
     <Fact>
-    Public Sub S1_LoginRefusesAWrongPasswordThenOpensTheMainWindowOnTheSetWithUserAndDate()
+    Public Sub LoginRefusesAWrongPasswordThenOpensTheMainWindowOnTheSetWithUserAndDate()
         StartupSet("901_Demo_2024")
         Dim login As New LoginForm1
         Invoke(login, "Timer1_Tick", Nothing, EventArgs.Empty)
@@ -95,7 +95,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S2_TheFirstRunAsksForASetAndTheNewSetIsListedWithItsCreationDate()
+    Public Sub TheFirstRunAsksForASetAndTheNewSetIsListedWithItsCreationDate()
         Dim login As New LoginForm1
         Dim shown = Dialogs(Sub() Invoke(login, "Timer1_Tick", Nothing, EventArgs.Empty),
                             Function(f)
@@ -120,7 +120,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S3_SetsAreListedEditedAndDeletedAndADuplicateIsRefused()
+    Public Sub SetsAreListedEditedAndDeletedAndADuplicateIsRefused()
         Dim x As New FRMxzt("")
         Ctl(Of TextBox)(x, "txtcode").Text = "901"
         Ctl(Of TextBox)(x, "txtname").Text = "Demo"
@@ -168,7 +168,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S4_ReloginFromTheMenuSwitchesTheSetAndTheStatusBar()
+    Public Sub ReloginFromTheMenuSwitchesTheSetAndTheStatusBar()
         StartupSet("902_Other_2024")
         StartupSet("901_Demo_2024")
         Dim fm = NewMain()
@@ -190,7 +190,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S5_APasswordChangedWithTheRightOldOneIsTheOneLoginTakes()
+    Public Sub APasswordChangedWithTheRightOldOneIsTheOneLoginTakes()
         StartupSet("901_Demo_2024")
         Dim mp As New FRMMP
         Ctl(Of TextBox)(mp, "txtold").Text = "x"
@@ -207,7 +207,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S6_S18_AUserWithSomeModulesLogsInAndTheOtherPagesAreDisabled()
+    Public Sub AUserWithSomeModulesLogsInAndTheOtherPagesAreDisabled()
         StartupSet("901_Demo_2024")
         Dim add As New FRMADDuser(0)
         Invoke(add, "FRMADDuser_Load", Nothing, EventArgs.Empty)
@@ -258,7 +258,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S7_YearEndRefusesUnauditedEntriesThenMakesNextYearsSetWithTheBalancesCarried()
+    Public Sub YearEndRefusesUnauditedEntriesThenMakesNextYearsSetWithTheBalancesCarried()
         StartupSet("901_Demo_2024")
         Query("insert into AccountBookInfo(BookName,BookType,CreateDate,PreBalance,UsedFlag) values('Cash',0,'2024-01-01 00:00:00',1000,-1)")
         Query("insert into XIN_USER(fid,FBH,FMC,fdeleted,fstatus) values(1,'E01','Zhang',0,200)")
@@ -281,7 +281,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S8_S9_ABackupRestoredUndoesTheChangeMadeSince()
+    Public Sub ABackupRestoredUndoesTheChangeMadeSince()
         NewSet()
         Dim bak = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".AYBACK")
         Dim fm = NewMain()
@@ -297,7 +297,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S10_ParametersAreSavedAndShownAgainAndProjectsDoNotTurnOnAudit()
+    Public Sub ParametersAreSavedAndShownAgainAndProjectsDoNotTurnOnAudit()
         NewSet()
         Dim par As New FRMSYSPAR
         Invoke(par, "initdata")
@@ -320,7 +320,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S13_OpeningDebtsAreSavedTotalledAndExported()
+    Public Sub OpeningDebtsAreSavedTotalledAndExported()
         NewSet()
         Query("insert into XIN_USER(fid,FBH,FMC,fdeleted) values(1,'E01','Zhang',0),(2,'E02','Li',0),(3,'E03','Gone',1)")
         Dim f As New FRMINITdata2
@@ -351,7 +351,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S14_RegistrationStoresUnitAndCodeAndAWrongCodeLeavesTheCopyUnregistered()
+    Public Sub RegistrationStoresUnitAndCodeAndAWrongCodeLeavesTheCopyUnregistered()
         NewSet()
         Dim fm = NewMain()
         Dim code = New String("A"c, 27)
@@ -373,7 +373,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S15_S16_AboutShowsTheProductAndTheHomePageDoesNotFail()
+    Public Sub AboutShowsTheProductAndTheHomePageDoesNotFail()
         NewSet()
         Dim fm = NewMain()
         Dim about As String = ""
@@ -388,7 +388,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S17_ClosingTheMainWindowAsksOnceAndEndsOnlyWhenConfirmed()
+    Public Sub ClosingTheMainWindowAsksOnceAndEndsOnlyWhenConfirmed()
         NewSet()
         Dim fm = NewMain()
         fm.Show()
@@ -404,7 +404,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub S19_TheUpgradeLeavesASetMadeFromTheTemplateAsItIs()
+    Public Sub TheUpgradeLeavesASetMadeFromTheTemplateAsItIs()
         NewSet()
         Dim shape = Function() String.Join(vbLf, Query("select name, sql from sqlite_master order by name").Rows.Cast(Of DataRow)().Select(Function(r) r(0) & r(1))) &
                                CStr(Query("select count(*) from sysparam").Rows(0)(0)) & CStr(Query("select count(*) from ModuleTable").Rows(0)(0))

@@ -5,8 +5,8 @@ Imports C1.Win.C1FlexGrid
 
 ''' <summary>
 ''' The uplink to the general ledger against the SQL Server stand-in, started here with mono on a free port and
-''' serving ledger files made in a temp folder: the link settings (S11), the check after login (S12), the ledger
-''' subjects of an account (M1), the ledger row of the cash count (C8) and the reconciliation with the ledger (R1).
+''' serving ledger files made in a temp folder: the link settings, the check after login, the ledger
+''' subjects of an account, the ledger row of the cash count and the reconciliation with the ledger.
 ''' </summary>
 Public Class UplinkTests
     Implements IClassFixture(Of UplinkTests.LedgerServer), IDisposable
