@@ -246,20 +246,20 @@ Public Class ChequeTests
         Books()
         Query("insert into BookOfAccount(FAccountBookID,FDate,FMoney,FBookType) values(2,'2024-01-01 00:00:00',1,0),(2,'2024-03-01 00:00:00',1,0)")
         Dim list = Open(New frmcdhp(""))
-        Dim opened = 0
+        Dim openCount = 0
         Dim said = Dialogs(Sub() Click(list, "ToolStripButton1_Click"), Function(f)
-                                                                            opened += 1
+                                                                            openCount += 1
                                                                             Return False
                                                                         End Function)
         Assert.Empty(said)
-        Assert.Equal(1, opened)
+        Assert.Equal(1, openCount)
         Query("insert into BookOfAccount(FAccountBookID,FDate,FMoney,FBookType) values(2,'2024-03-02 00:00:00',1,0)")
         said = Dialogs(Sub() Click(list, "ToolStripButton1_Click"), Function(f)
-                                                                        opened += 1
+                                                                        openCount += 1
                                                                         Return False
                                                                     End Function)
         Assert.Equal({"软件试用期已到，请购买正版。"}, said)
-        Assert.Equal(1, opened)
+        Assert.Equal(1, openCount)
         list.Close()
     End Sub
 
