@@ -60,18 +60,20 @@ Public Class FRMQYWD
             Case "添加"
                 Dim frmadd As New FRMADDqywd(0, intzh)
                 frmadd.ShowDialog()
+                frmadd.Dispose()
                 ' The list is reloaded whenever the dialog closes, whatever the user did in it.
                 initdata("")
             Case "修改"
                 ' Row 0 is the header, and the last column holds fid. Rows without a numeric key
                 ' are ignored.
-                If c1fgcust.Row > 0 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim frmadd As New FRMADDqywd(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1), intzh)
                     frmadd.ShowDialog()
+                    frmadd.Dispose()
                     initdata("")
                 End If
             Case "删除"
-                If c1fgcust.Row >= 1 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+                If c1fgcust.Row >= 1 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
                     Dim conn As New OleDbConnection(strsysdata) '新建连接
                     Dim myCommand As New OleDbCommand()
                     Dim intkey As String = c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)
@@ -101,9 +103,10 @@ Public Class FRMQYWD
     End Sub
 
     Private Sub c1fgcust_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles c1fgcust.DoubleClick
-        If c1fgcust.Row > 0 And IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
+        If c1fgcust.Row > 0 AndAlso IsNumeric(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1)) Then
             Dim frmadd As New FRMADDqywd(c1fgcust(c1fgcust.Row, c1fgcust.Cols.Count - 1), intzh)
             frmadd.ShowDialog()
+            frmadd.Dispose()
             initdata("")
         End If
     End Sub

@@ -83,8 +83,8 @@ Public Class FRMYHZ
         If combolx.SelectedIndex >= 0 Then
             initdata2()
             ToolStripButton1.Enabled = True
-            ToolStripButton5.Enabled = True
-            ToolStripButton8.Enabled = True
+            ToolStripButton5.Enabled = Not flagqx
+            ToolStripButton8.Enabled = Not flagqx
         End If
 
     End Sub
@@ -202,9 +202,9 @@ Public Class FRMYHZ
                 ' 25 gives day 26 of the previous month to day 25 of this one, and January wraps
                 ' to December of the year before.
                 If datefrom.Month = 1 Then
-                    datebegin = CDate((datefrom.Year - 1) & "-" & "12" & "-" & period1)
+                    datebegin = CDate((datefrom.Year - 1) & "-" & "12" & "-" & "01").AddDays(period2)
                 Else
-                    datebegin = CDate(datefrom.Year & "-" & datefrom.Month - 1 & "-" & period1)
+                    datebegin = CDate(datefrom.Year & "-" & datefrom.Month - 1 & "-" & "01").AddDays(period2)
                 End If
                 dateend = CDate(datefrom.Year & "-" & datefrom.Month & "-" & period2)
             End If
@@ -371,6 +371,7 @@ Public Class FRMYHZ
                 c1fgcust.SetData(k, 15, "")
                 c1fgcust.SetData(k, 16, "")
                 c1fgcust.SetData(k, 5, "本日合计")
+                c1fgcust.Rows(k).Style = c1fgcust.Styles("date3")
                 c1fgcust.SetData(k, 7, daymoney1)
                 c1fgcust.SetData(k, 8, daymoney2)
                 If prebalance > 0 Then

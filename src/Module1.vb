@@ -178,7 +178,7 @@ Module Module1
         If printcol >= 27 Then
             ' Builds a two-letter end column. For example, 28 gives "A" + "B" = "AB". The last row
             ' is Rows.Count.
-            str_range = "a1:" + Format(Chr(printcol \ 27 + 64)) + Format(Chr(printcol Mod 27 + 65)) + Format(printrow + 1)
+            str_range = "a1:" + Format(Chr((printcol - 1) \ 26 + 64)) + Format(Chr((printcol - 1) Mod 26 + 65)) + Format(printrow + 1)
 
         Else
             str_range = "a1:" + Format(Chr(printcol + 64)) + Format(printrow + 1)
@@ -243,6 +243,7 @@ Module Module1
         ' Excel starts before the dialog, and the sheet is only filled once a file name is chosen.
         Dim xlApp As New Microsoft.Office.Interop.Excel.ApplicationClass
         Dim xlBook As Microsoft.Office.Interop.Excel.WorkbookClass = xlApp.Workbooks.Add()
+        Try
         Dim xlSheet1 As Microsoft.Office.Interop.Excel.Worksheet = xlBook.Worksheets(1)
         System.Windows.Forms.Application.DoEvents()
         '选择要保存的路径和文件名
@@ -268,12 +269,13 @@ Module Module1
             xlApp.Visible = False
             xlBook.SaveAs(brsfilenam)
             MessageBox.Show("另存为：" & brsfilenam, strsyssoftname & "出纳通", MessageBoxButtons.OK, MessageBoxIcon.Information)
+        End If
+        Finally
             xlBook.Saved = True
             xlBook.Close()
             xlApp.Quit()
             xlApp = Nothing
-
-        End If
+        End Try
     End Sub
     '把Excel转化为Grid处理
     Public Sub PrintProcess2(ByVal parfilename As String, parcg As C1.Win.C1FlexGrid.C1FlexGrid)
@@ -284,6 +286,7 @@ Module Module1
 
         Dim xlApp As New Microsoft.Office.Interop.Excel.ApplicationClass
         Dim xlBook As Microsoft.Office.Interop.Excel.Workbook = xlApp.Workbooks.Open(brsfilenam)
+        Try
         Dim xlSheet1 As Microsoft.Office.Interop.Excel.Worksheet = xlBook.Worksheets(1)
         System.Windows.Forms.Application.DoEvents()
         '把现在Excel格式化后，再让他按实际情况过滤一下，然后再那个另存
@@ -298,10 +301,12 @@ Module Module1
 
         xlBook.Save() '输出到文件刚选定的文件名，需要供人工选择文件名
         MessageBox.Show("另存为：" & brsfilenam, strsyssoftname & "出纳通", MessageBoxButtons.OK, MessageBoxIcon.Information)
-        xlBook.Saved = True
-        xlBook.Close()
-        xlApp.Quit()
-        xlApp = Nothing
+        Finally
+            xlBook.Saved = True
+            xlBook.Close()
+            xlApp.Quit()
+            xlApp = Nothing
+        End Try
 
 
     End Sub

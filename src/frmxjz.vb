@@ -199,7 +199,7 @@ Public Class frmxjz
                 If d.Month = 1 Then
                     datebegin = CStr(d.Year - 1) & "-12-" & CStr(period2)
                 Else
-                    datebegin = d.Year & "-" & (d.Month - 1) & "-" & CStr(period2)
+                    datebegin = CDate(d.Year & "-" & (d.Month - 1) & "-01").AddDays(period)
                 End If
                 dateend = d.Year & "-" & d.Month & "-" & CStr(period)
             End If
@@ -362,6 +362,7 @@ Public Class frmxjz
                 c1fgcust.SetData(startrow, 15, "")
                 c1fgcust.SetData(startrow, 16, "")
                 c1fgcust.SetData(startrow, 5, "本日合计")
+                c1fgcust.Rows(startrow).Style = c1fgcust.Styles("date3")
                 c1fgcust.SetData(startrow, 7, monthjf2)
                 c1fgcust.SetData(startrow, 8, monthdf2)
                 If prebalance > 0 Then

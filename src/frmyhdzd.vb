@@ -85,8 +85,8 @@ Public Class frmyhdzd
         If combolx.SelectedIndex >= 0 Then
             initdata2()
             ToolStripButton1.Enabled = True
-            ToolStripButton5.Enabled = True
-            ToolStripButton8.Enabled = True
+            ToolStripButton5.Enabled = Not flagqx
+            ToolStripButton8.Enabled = Not flagqx
         End If
     End Sub
 
@@ -219,7 +219,7 @@ Public Class frmyhdzd
                 If CloseOffDate.Month() = 1 Then
                     Me.datebegin = CloseOffDate.Year - 1 & "-12" & "-" & Period2EndDay
                 Else
-                    Me.datebegin = CloseOffDate.Year & "-" & CloseOffDate.Month() - 1 & "-" & Period2EndDay
+                    Me.datebegin = CDate(CloseOffDate.Year & "-" & CloseOffDate.Month() - 1 & "-" & "01").AddDays(Period2)
                 End If
                 Me.dateend = CloseOffDate.Year & "-" & CloseOffDate.Month & "-" & Period2
             End If
@@ -424,6 +424,7 @@ Public Class frmyhdzd
                 ' Daily total row: column 7 is that day's debits and column 8 that day's credits,
                 ' already made positive.
                 Me.c1fgcust.SetData(intrb, 5, "本日合计")
+                Me.c1fgcust.Rows(intrb).Style = Me.c1fgcust.Styles("date3")
 
                 Me.c1fgcust.SetData(intrb, 7, rqdbmonerycj)
                 Me.c1fgcust.SetData(intrb, 8, rqdbmoneydj)

@@ -1,7 +1,7 @@
 Imports C1.Win.C1FlexGrid
 
 ''' <summary>
-''' The report jobs (R2–R5): daily and monthly fund reports, project / department / counterparty reports with their
+''' The report jobs: daily and monthly fund reports, project / department / counterparty reports with their
 ''' drill-down, and month-end close and reopen. The set holds Cash (cash, 人民币, from November),
 ''' ICBC (bank, 人民币) and BOA, Citi (bank, USD), with entries in November and December 2026; the business date is
 ''' 2026-12-14.
@@ -178,5 +178,11 @@ Public Class ReportTests
 
         Assert.Contains("反结账完成。", Dialogs(Sub() PressTag(f, "反结账")))
         Assert.Equal(#11/1/2025#, closeOff())
+        ' With a closing day of 28, March of a year without 29 February closes too.
+        Query("update sysparam set fvalue='28' where fname='Period2'")
+        Query("update AccountBookInfo set CloseOffDate='2026-03-01 00:00:00' where fid = 2")
+        Click(f, "Frmyj_Load")
+        g.Row = 2
+        Assert.Contains("结账完成。", Dialogs(Sub() PressTag(f, "结账")))
     End Sub
 End Class
