@@ -202,7 +202,7 @@ Public Class FRMYHZ
                 ' 25 gives day 26 of the previous month to day 25 of this one, and January wraps
                 ' to December of the year before.
                 If datefrom.Month = 1 Then
-                    datebegin = CDate((datefrom.Year - 1) & "-" & "12" & "-" & "01").AddDays(period2)
+                    datebegin = CDate((datefrom.Year - 1) & "-" & "12" & "-" & period1)
                 Else
                     datebegin = CDate(datefrom.Year & "-" & datefrom.Month - 1 & "-" & "01").AddDays(period2)
                 End If

@@ -24,9 +24,7 @@ Public Class FRMzzsel
         Dim dvselbook As DataView = dtzh.DefaultView
         dvselbook.RowFilter = "bookname ='" & combolx.Text.Replace("'", "''") & "'"
         ' When combolx.Text names no loaded book the view is empty and the dialog stays open.
-        If dvselbook.Count = 0 Then
-            Exit Sub
-        End If
+        If dvselbook.Count = 0 Then Exit Sub
         strreturn = dvselbook(0)("fid")
         strreturn = strreturn & "," & txtkm.Text & "," & shortperiod
 

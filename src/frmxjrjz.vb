@@ -124,7 +124,7 @@ Public Class Frmxjrjz
                     End If
                 Else
                     If ch(2) = 1 Then
-                        datebegin = New Date(opperiod.Year - 1, 12, 1).AddDays(Math.Min(day0, Date.DaysInMonth(opperiod.Year - 1, 12)))
+                        datebegin = opperiod.Year - 1 & "-12-" & dayb
                     Else
                         datebegin = New Date(opperiod.Year, CInt(ch(2)) - 1, 1).AddDays(Math.Min(day0, Date.DaysInMonth(opperiod.Year, CInt(ch(2)) - 1)))
                     End If
