@@ -907,6 +907,10 @@ Partial Public Class Formmain
     End Sub
 
     Private Sub 账套管理ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 账套管理ToolStripMenuItem.Click
+        If checkright(4) Then
+            MsgBox("没有此操作的权限，请联系管理员。", MsgBoxStyle.OkOnly, "提示")
+            Exit Sub
+        End If
         Dim sfrm As New frmztgl
         sfrm.ShowDialog()
 

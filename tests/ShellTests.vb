@@ -238,6 +238,8 @@ Public Class ShellTests
             Click(fm, p.Item1)
             Assert.True(p.Item3 = Ctl(Of Control)(fm, p.Item2).Enabled, p.Item2)
         Next
+        Assert.Equal({"没有此操作的权限，请联系管理员。"}, Modal(Sub() Click(fm, "账套管理ToolStripMenuItem_Click")))
+        Assert.Empty(opened)
         FENRELOR.main.curuserid = "1"
         Click(fm, "Button6_Click")
         Assert.True(Ctl(Of Control)(fm, "panxtsz").Enabled)
