@@ -172,10 +172,10 @@ Public Class FRMADDxjll
     End Sub
 
     Private Sub FRMADDDEPT_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load, Me.Load
-        ' The level lengths are read from sysparam only here, so adding a new item always checks
-        ' against the 2/2/2 defaults.
+        ' initdate reads the level lengths from sysparam for a new item too; with id 0 it finds no
+        ' item row and the fields stay empty.
+        initdate()
         If intdeptid <> 0 Then
-            initdate()
             ' The code is fixed once saved, since children and the leaf flags depend on it.
             txtcode.Enabled = False
         End If

@@ -282,6 +282,10 @@ Public Class CashTests
         Assert.Equal("01:item01:0:0,0101:item0101:1:1", items())
         del("0101")
         Assert.Equal("01:item01:0:1", items())
+        ' A new item is checked against the lengths set in the parameters (4, 2, 3), not the defaults.
+        Query("update sysparam set FDescription='423' where fname='XJLL'")
+        Assert.Equal({"代码长度不符合系统设置，只能为4、6、9位。"}, edit("toolbarnew", "02", "bad"))
+        Assert.Empty(edit("toolbarnew", "0201", "item0201"))
         f.Close()
     End Sub
 End Class
