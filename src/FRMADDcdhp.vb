@@ -209,7 +209,7 @@ Public Class FRMADDcdhp
     Private Sub numje_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles numje.ValueChanged
         ' Any hand edit to the capitals is replaced on the next amount change.
         txtdx.Text = Module1.NumToChinese(numje.Value)
-        numtxje.Value = numje.Value / (1 + txttxl.Text)
+        If IsNumeric(txttxl.Text) Then numtxje.Value = numje.Value / (1 + txttxl.Text)
     End Sub
 
     ''' <summary>

@@ -187,10 +187,13 @@ Public Class ChequeTests
         Books()
         Dim list = Open(New frmcdhp(""))
         Dim status = Ctl(Of ToolStripComboBox)(list, "combolx")
-        Assert.Empty(Bill(list, "ToolStripButton1_Click", Sub(f)
-                                                             Ctl(Of TextBox)(f, "txtnum").Text = "HP1"
-                                                             Ctl(Of NumericUpDown)(f, "numje").Value = 50000
-                                                         End Sub))
+        ' The amount is typed while the rate box is empty, then the rate is given again.
+        Assert.Equal({"请输入数值型数据。"}, Bill(list, "ToolStripButton1_Click", Sub(f)
+                                                                                 Ctl(Of TextBox)(f, "txtnum").Text = "HP1"
+                                                                                 Ctl(Of TextBox)(f, "txttxl").Text = ""
+                                                                                 Ctl(Of NumericUpDown)(f, "numje").Value = 50000
+                                                                                 Ctl(Of TextBox)(f, "txttxl").Text = "0"
+                                                                             End Sub))
         Assert.Equal("可用", Query("select zt from CDHPGL").Rows(0)(0))
         status.SelectedIndex = status.FindStringExact("可用")
         Assert.Equal({"HP1", ""}, Col(list, 2))
