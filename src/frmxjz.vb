@@ -11,9 +11,9 @@ Public Class frmxjz
             ' Only entry rows carry a nonzero numeric id in column 14. The opening and total rows
             ' are skipped.
             If IsNumeric(c1fgcust(c1fgcust.Row, 14)) AndAlso Not c1fgcust(c1fgcust.Row, 14) = 0 Then
-                ' Unposted entries open with mode 0 and the grid reloads afterwards. Posted
-                ' entries open with mode 1 and no reload follows.
-                If c1fgcust(c1fgcust.Row, 15) = 0 Then
+                ' Unposted entries without a check-off flag open with mode 0 and the grid reloads
+                ' afterwards. Any other entry opens with mode 1 and no reload follows.
+                If c1fgcust(c1fgcust.Row, 15) = 0 And Not CBool(c1fgcust(c1fgcust.Row, 16)) Then
                     Dim tmp As New FRMADDxjz(c1fgcust(c1fgcust.Row, 14), intzh, 0, datebegin, dateend)
                     tmp.ShowDialog()
                     ' This restores the row position, not the entry. If the reload adds or removes
