@@ -175,7 +175,8 @@ Public Class Frmmainbillprintp
                 Me.Close()
             End If
         Catch ex As Exception
-
+            MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "提示")
+            If Flagisprint = False Then Me.Close()
         End Try
     End Sub
     ''' <summary>
@@ -274,7 +275,7 @@ Public Class Frmmainbillprintp
         Next
         ' The bank reconciliation layout needs at least 6 rows and 8 columns. In rows 0–4, the
         ' column pairs 0–1, 2–3, 4–5 and 6–7 are merged. In row 5, columns 0–3 and 4–7 are merged.
-        ' A smaller grid throws, and the error is swallowed in writedata2.
+        ' A smaller grid throws, and writedata2 reports the error.
         For iNti = 0 To 4
             For iNtj = 0 To 3
                 table.Body.Cell(iNti, iNtj * 2).SpanColumns = 2
