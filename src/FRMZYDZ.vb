@@ -379,6 +379,10 @@ Public Class FRMZYDZ
                 dbconn.Close()
                 initdatagx()
             Catch ex As Exception
+                ' Nothing was stored: the grids are reloaded to drop the rows marked in this run.
+                mytrans.Rollback()
+                MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
+                initdatagx()
             End Try
         Catch ex As Exception
         Finally
@@ -447,6 +451,10 @@ Public Class FRMZYDZ
                 dbconn.Close()
                 initdatagx()
             Catch ex As Exception
+                ' Nothing was stored: the grids are reloaded to drop the rows marked in this run.
+                mytrans.Rollback()
+                MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
+                initdatagx()
             End Try
         Catch ex As Exception
         Finally
@@ -570,6 +578,8 @@ Public Class FRMZYDZ
                         dbconn.Close()
                         initdatagx()
                     Catch ex As Exception
+                        mytrans.Rollback()
+                        MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
                     End Try
                 Catch ex As Exception
                 Finally

@@ -354,7 +354,8 @@ Public Class FRMZzDZ
                 fenrelor.Close()
                 Call initdatagx()
             Catch ex As Exception
-
+                tran.Rollback()
+                MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
             End Try
         Catch ex As Exception
         Finally
@@ -422,6 +423,10 @@ Public Class FRMZzDZ
                     MsgBox("自动对账完成，共找到匹配账目" & CStr(dzcount) & "条。", MsgBoxStyle.Information, "提示")
                 End If
             Catch ex As Exception
+                ' Nothing was stored: the grids are reloaded to drop the rows marked in this run.
+                tran.Rollback()
+                MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
+                Call initdatagx()
             End Try
         Catch ex As Exception
         Finally
@@ -493,6 +498,10 @@ Public Class FRMZzDZ
                     MsgBox("自动对账完成，共找到匹配账目" & CStr(dzcount) & "条。", MsgBoxStyle.Information, "提示")
                 End If
             Catch ex As Exception
+                ' Nothing was stored: the grids are reloaded to drop the rows marked in this run.
+                tran.Rollback()
+                MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
+                Call initdatagx()
             End Try
         Catch ex As Exception
         Finally
@@ -574,6 +583,10 @@ Public Class FRMZzDZ
                     MsgBox("自动对账完成，共找到匹配账目" & CStr(dzcount) & "条。", MsgBoxStyle.Information, "提示")
                 End If
             Catch ex As Exception
+                ' Nothing was stored: the grids are reloaded to drop the rows marked in this run.
+                tran.Rollback()
+                MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
+                Call initdatagx()
             End Try
         Catch ex As Exception
         Finally
@@ -644,6 +657,10 @@ Public Class FRMZzDZ
                     MsgBox("自动对账完成，共找到匹配账目" & CStr(dzcount) & "条。", MsgBoxStyle.Information, "提示")
                 End If
             Catch ex As Exception
+                ' Nothing was stored: the grids are reloaded to drop the rows marked in this run.
+                tran.Rollback()
+                MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
+                Call initdatagx()
             End Try
         Catch ex As Exception
         Finally
@@ -847,6 +864,8 @@ Public Class FRMZzDZ
                         cn.Close()
                         Call initdatagx()
                     Catch ex As Exception
+                        tran.Rollback()
+                        MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
                     End Try
                 Catch ex As Exception
                 Finally
@@ -1040,6 +1059,8 @@ Public Class FRMZzDZ
                 cn.Close()
                 Call initdatagx()
             Catch ex As Exception
+                tran.Rollback()
+                MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
             End Try
         Catch ex As Exception
 
