@@ -6,7 +6,7 @@ Public Class Frmyhrjz
     Private strsel As String = ""
 
     ''' <summary>
-    ''' parstrsel is a comma-separated list of at least 15 items. Item 0 is the account book id and
+    ''' parstrsel is a tab-separated list of at least 15 items. Item 0 is the account book id and
     ''' item 1 the mode: 0 for months, 1 for dates, 2 for no date range. Items 2 and 3 hold the
     ''' range, 4 and 5 the voucher range, and 6 to 14 the text and amount filters. Fewer items make
     ''' initdata2 end in its Catch.
@@ -64,7 +64,7 @@ Public Class Frmyhrjz
         End If
     End Sub
     Private Sub initdata2()
-        Dim ary1() As String = strsel.Split(",")
+        Dim ary1() As String = strsel.Split(vbTab)
         Dim oconn As New OleDbConnection(strsysdata), ocmd As New OleDbCommand()
         ocmd.Connection = oconn
         Dim amonery As Double = 0

@@ -1,7 +1,7 @@
 Imports System.data.OleDb
 ''' <summary>
 ''' Dialog that collects the bank journal options and returns them in strreturn as one
-''' comma-separated string of 16 fields.
+''' tab-separated string of 16 fields.
 ''' </summary>
 Public Class FRMyhrjzsel
     Public strreturn As String
@@ -31,17 +31,17 @@ Public Class FRMyhrjzsel
         If radioperiod.Checked = True Then
             ' Mode 0 stores period numbers. SelectedIndex + 1 turns the list position into the
             ' period, e.g. index 2 ("第3期") gives 3.
-            strreturn &= ",0," & (comboperiod.SelectedIndex + 1) & "," & (comboperiod2.SelectedIndex + 1) & ","
+            strreturn &= vbTab & "0" & vbTab & (comboperiod.SelectedIndex + 1) & vbTab & (comboperiod2.SelectedIndex + 1) & vbTab
         Else
             ' Mode 1 stores the two dates as text in the current culture's date format, and
             ' initdata converts them back the same way.
-            strreturn &= ",1," & daterq.Value.Date & "," & daterq2.Value.Date & ","
+            strreturn &= vbTab & "1" & vbTab & daterq.Value.Date & vbTab & daterq2.Value.Date & vbTab
         End If
-        ' The values are joined with commas and not escaped, so a comma inside any text field
-        ' shifts every later field when the string is split again.
-        strreturn &= txtbegin.Text & "," & txtend.Text & "," & combojsfs.Text & "," & txtjsh.Text & ","
-        strreturn &= numj.Value & "," & numd.Value & "," & combobm.Text & "," & combodw.Text & "," & combozy.Text & ","
-        strreturn &= combobxr.Text & "," & comboxmmc.Text & ","
+        ' The values are joined with tabs, which no text box or list entry holds, so a comma inside
+        ' a text field stays in that field when the string is split again.
+        strreturn &= txtbegin.Text & vbTab & txtend.Text & vbTab & combojsfs.Text & vbTab & txtjsh.Text & vbTab
+        strreturn &= numj.Value & vbTab & numd.Value & vbTab & combobm.Text & vbTab & combodw.Text & vbTab & combozy.Text & vbTab
+        strreturn &= combobxr.Text & vbTab & comboxmmc.Text & vbTab
         If chkprint.Checked Then
             strreturn &= ("1")
         Else
@@ -179,7 +179,7 @@ Public Class FRMyhrjzsel
                     combolx.SelectedIndex = 0
                 End If
             Else
-                Dim strselarr() As String = strsel.Split(",")
+                Dim strselarr() As String = strsel.Split(vbTab)
                 Dim dvzh As DataView = dtzh.DefaultView
                 dvzh.RowFilter = "fid =" & strselarr(0)
                 If dvzh.Count > 0 Then

@@ -52,7 +52,7 @@ Public Class FrmXMBB
     ''' filters, 7 the direction (1 receipts, 2 payments, 3 both).
     ''' </summary>
     Private Sub initdata2()
-        Dim astrsel As String() = strsel.Split(",")
+        Dim astrsel As String() = strsel.Split(vbTab)
         Dim datebegin, dateend As Date
         Dim ryb1 As Date = nowdate
         Dim CN As New OleDb.OleDbConnection(strsysdata)

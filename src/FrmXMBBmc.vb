@@ -89,7 +89,7 @@ Public Class FrmXMBBmc
     ''' </summary>
     Private Sub initdata2()
         Dim ryb1 As Date = nowdate
-        Dim astrsel As String() = strsel.Split(",") '账户id（0为全部),0为发生额汇总表 1为收支明细 2 为余额表,0:月份;1自定义日,2开始时间,3截止时间
+        Dim astrsel As String() = strsel.Split(vbTab) '账户id（0为全部),0为发生额汇总表 1为收支明细 2 为余额表,0:月份;1自定义日,2开始时间,3截止时间
 
         Dim CN As New OleDb.OleDbConnection(strsysdata)
         Dim ocomm As OleDb.OleDbCommand = New OleDb.OleDbCommand
@@ -449,7 +449,7 @@ Public Class FrmXMBBmc
         End If
         Dim fitemid As String = c1fgcust(c1fgcust.Row, 6) '项目
         Dim xmnbbh As String = c1fgcust(c1fgcust.Row, 5) '账户
-        Dim astrsel As String() = strsel.Split(",")
+        Dim astrsel As String() = strsel.Split(vbTab)
         Dim CN As New OleDb.OleDbConnection(strsysdata)
         Dim ocomm As OleDb.OleDbCommand = New OleDb.OleDbCommand
         ocomm.Connection = CN
@@ -483,22 +483,22 @@ Public Class FrmXMBBmc
         ' Builds the selection string for the journal forms, where field position matters. Field 0
         ' is the account id and fields 1-3 copy this report's period. Field 10 is the department,
         ' 11 the counterparty, 14 the item, and the last field is "0".
-        xmnbbh = iaccountid & "," & astrsel(1) & "," & astrsel(2) & "," & astrsel(3) & ",,,,,0,0,"
+        xmnbbh = iaccountid & vbTab & astrsel(1) & vbTab & astrsel(2) & vbTab & astrsel(3) & vbTab & vbTab & vbTab & vbTab & vbTab & "0" & vbTab & "0" & vbTab
         If intmkid = 19 Then '部门
-            xmnbbh &= fitemid & ","
+            xmnbbh &= fitemid & vbTab
         Else
-            xmnbbh &= ","
+            xmnbbh &= vbTab
         End If
         If intmkid = 20 Then '往来单位
-            xmnbbh &= fitemid & ","
+            xmnbbh &= fitemid & vbTab
         Else
-            xmnbbh &= ","
+            xmnbbh &= vbTab
         End If
-        xmnbbh &= ",,"
+        xmnbbh &= vbTab & vbTab
         If intmkid = 18 Then
-            xmnbbh &= fitemid & ","
+            xmnbbh &= fitemid & vbTab
         Else
-            xmnbbh &= ","
+            xmnbbh &= vbTab
         End If
         xmnbbh &= "0"
         ' Booktype 0 opens the cash journal; any other value opens the bank journal.

@@ -5,7 +5,7 @@ Public Class Frmxjrjz
     Dim intzh As Integer
     Dim strsel As String = ""
     ''' <summary>
-    ''' parstrsel is comma-separated. Field 0 is the account, 1 the mode (0 months, 1 explicit
+    ''' parstrsel is tab-separated. Field 0 is the account, 1 the mode (0 months, 1 explicit
     ''' dates, 2 all), 2 and 3 the range, 4 and 5 the voucher range, then the filters. initdata2
     ''' reads up to field 14, so a shorter string ends in its error message.
     ''' </summary>
@@ -76,7 +76,7 @@ Public Class Frmxjrjz
     ''' day-total row, then the period total and the all-time total.
     ''' </summary>
     Private Sub initdata2()
-        Dim ch() As String = strsel.Split(",")
+        Dim ch() As String = strsel.Split(vbTab)
         Dim cn As New OleDbConnection(strsysdata)
         Dim cm As New OleDbCommand
         cm.Connection = cn

@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 ''' <summary>
 ''' Selection dialog for the cash journal. The caller passes the last selection string in, and on OK
-''' reads strreturn, which uses the same 16-field comma layout.
+''' reads strreturn, which uses the same 16-field tab-separated layout.
 ''' </summary>
 Public Class FRMxjrjzsel
 
@@ -32,17 +32,17 @@ Public Class FRMxjrjzsel
         If radioperiod.Checked = True Then
             ' Fields 1–3: mode 0 for periods, then the start and end period numbers. Index 2 gives
             ' period 3. initdata subtracts 1 when it restores these.
-            strreturn = strreturn & ",0," & comboperiod.SelectedIndex + 1 & "," & comboperiod2.SelectedIndex + 1 & ","
+            strreturn = strreturn & vbTab & "0" & vbTab & comboperiod.SelectedIndex + 1 & vbTab & comboperiod2.SelectedIndex + 1 & vbTab
         Else
             ' Mode 1 writes dates as current-culture text. initdata reads them back with CDate, so
             ' both sides must run under the same culture.
-            strreturn = strreturn & ",1," & daterq.Value.Date & "," & daterq2.Value.Date & ","
+            strreturn = strreturn & vbTab & "1" & vbTab & daterq.Value.Date & vbTab & daterq2.Value.Date & vbTab
         End If
-        ' Fields 4–14 follow in a fixed order. initdata splits on "," and reads them by position,
+        ' Fields 4–14 follow in a fixed order. initdata splits on tabs and reads them by position,
         ' so any change here must change vararr indices there too.
-        strreturn = strreturn & txtbegin.Text & "," & txtend.Text & "," & combojsfs.Text & "," & txtjsh.Text & ","
-        strreturn = strreturn & numj.Value & "," & numd.Value & "," & combobm.Text & "," & combodw.Text & "," & combozy.Text & ","
-        strreturn = strreturn & combobxr.Text & "," & comboxmmc.Text & ","
+        strreturn = strreturn & txtbegin.Text & vbTab & txtend.Text & vbTab & combojsfs.Text & vbTab & txtjsh.Text & vbTab
+        strreturn = strreturn & numj.Value & vbTab & numd.Value & vbTab & combobm.Text & vbTab & combodw.Text & vbTab & combozy.Text & vbTab
+        strreturn = strreturn & combobxr.Text & vbTab & comboxmmc.Text & vbTab
         If chkprint.Checked = True Then
             strreturn = strreturn & "1"
         Else
@@ -184,7 +184,7 @@ Public Class FRMxjrjzsel
                 Exit Sub
             End If
             Dim vararr As String()
-            vararr = strsel.Split(",")
+            vararr = strsel.Split(vbTab)
 
             Dim dv As DataView = dtzh.DefaultView
             ' dtzh.DefaultView is shared with the handlers, which each set their own RowFilter

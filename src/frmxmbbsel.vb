@@ -38,30 +38,29 @@ Public Class FRMxmbbsel
         '账户,帐单标识, 标识(如果按期间=0，按日期=1,不按则=2)，年（如果按期间=期间或者无所谓，按日期=日期)，月（如果按期间=期间，按日期=日期）,年2，月2
         If radioperiod.Checked Then
             ' Period indexes are zero-based, hence +1 to store periods 1 to 12. For example, book
-            ' fid 5, periods 3 to 4, no filters and both types gives "5,0,3,4,,,,3".
-            strreturn = strreturn & ",0," & comboperiod.SelectedIndex + 1 & "," & comboperiod2.SelectedIndex + 1 & ","
+            ' fid 5, periods 3 to 4, no filters and both types gives the fields 5, 0, 3, 4, "", "", "", 3.
+            strreturn = strreturn & vbTab & "0" & vbTab & comboperiod.SelectedIndex + 1 & vbTab & comboperiod2.SelectedIndex + 1 & vbTab
 
         ElseIf radiorq.Checked Then
             ' The dates are written as text in the current culture, and initdata converts them
             ' back to dates, so the round trip relies on the same culture.
-            strreturn = strreturn & ",1," & daterq.Value.Date & "," & daterq2.Value.Date & ","
+            strreturn = strreturn & vbTab & "1" & vbTab & daterq.Value.Date & vbTab & daterq2.Value.Date & vbTab
         Else
             ' Zero placeholders keep later fields at fixed positions, since initdata reads them by
-            ' index after splitting on ",".
-            strreturn = strreturn & ",2,0,0,"
+            ' index after splitting on tabs.
+            strreturn = strreturn & vbTab & "2" & vbTab & "0" & vbTab & "0" & vbTab
         End If
-        ' These texts must not contain commas, or the fields after them shift when the string is
-        ' split again.
-        strreturn &= combobm.Text & "," & combodw.Text & "," & comboxmmc.Text
+        ' Tabs separate the fields, so a comma inside these texts stays in its field.
+        strreturn &= combobm.Text & vbTab & combodw.Text & vbTab & comboxmmc.Text
 
         If radiosr.Checked = True Then
-            strreturn &= ",1"
+            strreturn &= vbTab & "1"
         ElseIf radiozc.Checked = True Then
-            strreturn &= ",2"
+            strreturn &= vbTab & "2"
         Else
             ' 1 = income only, 2 = expense only, 3 = both. When restoring, any value other than 1
             ' or 2 selects both.
-            strreturn &= ",3"
+            strreturn &= vbTab & "3"
         End If
         DialogResult = Windows.Forms.DialogResult.OK
         Me.Close()
@@ -202,7 +201,7 @@ Public Class FRMxmbbsel
                 End If
             Else
                 Dim arr() As String
-                arr = strsel.Split(",")
+                arr = strsel.Split(vbTab)
                 Dim dvzh As DataView
                 '科目过滤
                 dvzh = dtzh.DefaultView

@@ -278,7 +278,7 @@ Public Class BankTests
     Public Sub JournalReportFiltersTheEntriesAndOpensTheBankEntryDialog()
         Dim book = NewBank(1000, 1000)
         Entry(book, 1, "2024-03-05", 500, "ZZ1", "货款", "转账")
-        Entry(book, 1, "2024-03-10", -200, "ZP1", "房租", "转账支票")
+        Entry(book, 1, "2024-03-10", -200, "ZP1", "房租,押金", "转账支票")
         Entry(book, 1, "2024-03-20", -50, "XJ1", "备用金", "现金支票")
         Entry(book, 2, "2024-03-12", -200, "ZP1", "statement", "转账支票")
         Entry(book, 1, "2024-04-02", -9, "ZP2", "April", "转账支票")
@@ -288,12 +288,23 @@ Public Class BankTests
         Ctl(Of ComboBox)(sel, "combojsfs").Text = "支票"
         Click(sel, "Button1_Click")
         Dim f = Open(New Frmyhrjz(sel.strreturn)), g = Grid(f)
-        Assert.Equal({"期初余额", "房租", "本日合计", "备用金", "本日合计", "合计", "本年合计"}, Enumerable.Range(1, g.Rows.Count - 1).Select(Function(r) g(r, 5)))
+        Assert.Equal({"期初余额", "房租,押金", "本日合计", "备用金", "本日合计", "合计", "本年合计"}, Enumerable.Range(1, g.Rows.Count - 1).Select(Function(r) g(r, 5)))
         Assert.Equal("合计|0|250|借|750", Line(g, 6, 5, 7, 8, 9, 10))
         g.Row = 2
         Modal(Sub() Click(f, "c1fgcust_DoubleClick"))
         Assert.Equal({"FRMADDYHRJZ"}, opened)
         f.Close()
+        ' A summary with a comma filters the journal and comes back when the selection is reopened.
+        sel = Open(New FRMyhrjzsel(""))
+        Ctl(Of ComboBox)(sel, "comboperiod").SelectedIndex = 2
+        Ctl(Of ComboBox)(sel, "comboperiod2").SelectedIndex = 2
+        Ctl(Of ComboBox)(sel, "combozy").Text = "房租,押金"
+        Click(sel, "Button1_Click")
+        f = Open(New Frmyhrjz(sel.strreturn)) : g = Grid(f)
+        Assert.Equal("房租,押金", g(2, 5))
+        f.Close()
+        Assert.Empty(Dialogs(Sub() sel = Open(New FRMyhrjzsel(sel.strreturn))))
+        Assert.Equal({"房租,押金", ""}, {Ctl(Of ComboBox)(sel, "combozy").Text, Ctl(Of ComboBox)(sel, "combobxr").Text})
     End Sub
 
     <Fact>

@@ -175,7 +175,7 @@ Public Class CashTests
         Entry(book, "2024-02-20", 10, "V0")
         Entry(book, "2024-03-01", 500, "V1")
         Entry(book, "2024-03-05", -200, "V2")
-        Entry(book, "2024-03-20", 50, "V3")
+        Entry(book, "2024-03-20", 50, "V3,x")
         Dim sel = Open(New FRMxjrjzsel(""))
         Ctl(Of TextBox)(sel, "txtbegin").Text = "V1"
         Ctl(Of TextBox)(sel, "txtend").Text = "V2"
@@ -191,13 +191,16 @@ Public Class CashTests
         Ctl(Of RadioButton)(sel, "radiorq").Checked = True
         Ctl(Of DateTimePicker)(sel, "daterq").Value = #3/4/2024#
         Ctl(Of DateTimePicker)(sel, "daterq2").Value = #3/31/2024#
-        Ctl(Of ComboBox)(sel, "combozy").Text = "V3"
+        Ctl(Of ComboBox)(sel, "combozy").Text = "V3,x"
         Click(sel, "Button1_Click")
         f = Open(New Frmxjrjz(sel.strreturn))
         g = Grid(f)
-        Assert.Equal({"期初余额|||借|1510", "V3|50||借|1560", "本日合计|50|0|借|1560", "合计|50|0|借|1560"},
+        Assert.Equal({"期初余额|||借|1510", "V3,x|50||借|1560", "本日合计|50|0|借|1560", "合计|50|0|借|1560"},
                      Enumerable.Range(1, 4).Select(Function(r) Line(g, r, 5, 7, 8, 9, 10)))
         f.Close()
+        ' The comma in the summary stays in its field when the selection is reopened.
+        Assert.Empty(Dialogs(Sub() sel = Open(New FRMxjrjzsel(sel.strreturn))))
+        Assert.Equal({"V3,x", ""}, {Ctl(Of ComboBox)(sel, "combozy").Text, Ctl(Of ComboBox)(sel, "combobxr").Text})
     End Sub
 
     <Fact>

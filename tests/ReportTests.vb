@@ -113,7 +113,15 @@ Public Class ReportTests
         Ctl(Of ComboBox)(sel, "comboperiod").SelectedIndex = 10
         Ctl(Of ComboBox)(sel, "comboperiod2").SelectedIndex = 11
         Click(sel, "Button1_Click")
-        Assert.Equal("0,0,11,12,,,,3", sel.strreturn)
+        Assert.Equal("0,0,11,12,,,,3".Replace(",", vbTab), sel.strreturn)
+        ' A department with a comma comes back in its own field when the selection is reopened.
+        Dim again As FRMxmbbsel = Nothing
+        Dialogs(Sub() again = Open(New FRMxmbbsel("")))
+        Ctl(Of ComboBox)(again, "combobm").Text = "A,B"
+        Click(again, "Button1_Click")
+        Assert.Empty(Dialogs(Sub() again = Open(New FRMxmbbsel(again.strreturn))))
+        Assert.Equal({"A,B", ""}, {Ctl(Of ComboBox)(again, "combobm").Text, Ctl(Of ComboBox)(again, "combodw").Text})
+        again.Close()
         ' Settlement day 31: November (30 days) closes on its last day, so months 11..12 still run 1 Nov to 31 Dec.
         Query("update sysparam set fvalue='31' where fname='Period2'")
         For Each want In {"15|P1|2,150.00||借|2,150.00|P2||680.00|贷|-680.00", "16|Admin||680.00|贷|-680.00|Sales|2,150.00||借|2,150.00",
@@ -148,7 +156,7 @@ Public Class ReportTests
                                  journal.Close()
                              End Sub))
         Assert.Equal({"Cash|P1|800.00||借|800.00", "BOA|P1|100.00||借|100.00", "ICBC|P1|1,250.00||借|1,250.00", "合计|合计|2,150.00|0.00|借|2,150.00"}, detail)
-        Assert.Equal("1,0,11,12,,,,,0,0,,,,,P1,0", Ctl(Of String)(journal, "strsel"))
+        Assert.Equal("1,0,11,12,,,,,0,0,,,,,P1,0".Replace(",", vbTab), Ctl(Of String)(journal, "strsel"))
     End Sub
 
     <Fact>
