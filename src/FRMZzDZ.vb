@@ -283,6 +283,7 @@ Public Class FRMZzDZ
             ") AND (ccode = '" & Replace(subandname(0), "'", "''") & "')"
             da.Fill(dt)
         Catch ex As Exception
+            MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
             Return ' nothing downloaded: the period's local lines and matches stay
         Finally
             cn.Dispose()
@@ -1001,7 +1002,7 @@ Public Class FRMZzDZ
                  arrselstr(2) & ") AND (ccode = '" & Replace(subandname(0), "'", "''") & "') and i_id > " & maxid
                 das.Fill(dts)
             Catch ex As Exception
-
+                MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
             Finally
                 cns.Dispose()
             End Try

@@ -282,7 +282,8 @@ Public Class UplinkTests
         Assert.Equal(1, CInt(Query("select FCheckOffAccFlag from bookofaccount where fid = 1").Rows(0)(0)))
 
         FENRELOR.main.strsysserver = ""
-        PressTag(cash, "全部下载")
+        Assert.StartsWith("程序运行出错。", Dialogs(Sub() PressTag(cash, "全部下载")).Single())
+        Assert.StartsWith("程序运行出错。", Dialogs(Sub() PressTag(cash, "增量下载")).Single())
         Assert.Equal("101,102", Lines(1))
         Assert.Equal({"101-1"}, Pairs())
         cash.Dispose()
