@@ -198,8 +198,10 @@ Partial Public Class Formmain
             ' error.
             If mdatar.Read() AndAlso (Not IsNumeric(mdatar.Item(0)) OrElse Not (mdatar.Item(0) = 0)) Then
 
-                ' With linking off, none of the UpLink connection settings are read.
+                ' With linking off, none of the UpLink connection settings are read, and the link
+                ' of a set of books logged into before is dropped.
                 flaglinksuccess = False
+                strsysserver = ""
                 ' A numeric value is kept as the server type (2 turns FRMZzDZ's downloads off).
                 If IsNumeric(mdatar.Item(0)) Then strsysservertype = mdatar.Item(0)
                 mdatar.Close()
@@ -400,12 +402,13 @@ Partial Public Class Formmain
 
 
     ''' <summary>
-    ''' Here the status bar is refreshed whatever the login dialog returned. Timer2 then re-runs the
-    ''' title and update refresh for the chosen set of books.
+    ''' Here the status bar is refreshed whatever the login dialog returned. Timer1 then reads the
+    ''' chosen set of books' server link, and Timer2 re-runs the title and update refresh.
     ''' </summary>
     Private Sub 更换帐套AToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 更换帐套AToolStripMenuItem.Click
         Dim sfrm As New LoginForm2
         sfrm.ShowDialog()
+        Timer1.Enabled = True
         Timer2.Enabled = True
         initstatusbar()
         Me.Button2_Click(Nothing, Nothing)

@@ -172,6 +172,7 @@ Public Class ShellTests
         StartupSet("902_Other_2024")
         StartupSet("901_Demo_2024")
         Dim fm = NewMain()
+        FENRELOR.main.strsysserver = "Server=ledger-of-901" ' as if 901 were linked; 902's link is off
         Dim shown = Dialogs(Sub() Click(fm, "更换帐套AToolStripMenuItem_Click"),
                             Function(f)
                                 If Not TypeOf f Is LoginForm2 Then Return False
@@ -186,6 +187,9 @@ Public Class ShellTests
         Assert.Equal("902_Other_2024", FENRELOR.main.strsyszdname)
         Assert.EndsWith(Path.Combine("902_Other_2024", "data.mdb"), FENRELOR.main.strsyszddir.Replace("\", "/"))
         Assert.Contains("902_Other_2024", Ctl(Of ToolStripStatusLabel)(fm, "ToolStripStatusLabel2").Text)
+        Assert.True(Ctl(Of Timer)(fm, "Timer1").Enabled)
+        Click(fm, "Timer1_Tick")
+        Assert.Equal("", FENRELOR.main.strsysserver)
         fm.Dispose()
     End Sub
 
