@@ -636,9 +636,12 @@ Public Class FRMZYDZ
                             c1fgysk.Row = ihide
 
                         Catch ex As Exception
+                            mytrans.Rollback()
+                            MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
                         End Try
 
                     Catch ex As Exception
+                        MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
                     Finally
                         If dbconn.State = ConnectionState.Open Then
                             dbconn.Close()
@@ -687,8 +690,11 @@ Public Class FRMZYDZ
                             dbconn.Close()
                             initdatagx()
                         Catch ex As Exception
+                            mystran.Rollback()
+                            MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
                         End Try
                     Catch ex As Exception
+                        MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
                     Finally
                         If dbconn.State = ConnectionState.Open Then
                             dbconn.Close()

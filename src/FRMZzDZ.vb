@@ -907,8 +907,11 @@ Public Class FRMZzDZ
                             Call initdatagx()
                             c1fgysk.Row = colfind
                         Catch ex As Exception
+                            tran.Rollback()
+                            MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
                         End Try
                     Catch ex As Exception
+                        MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
                     Finally
                         If cn.State = ConnectionState.Open Then cn.Close()
                         cn.Dispose()
@@ -947,8 +950,11 @@ Public Class FRMZzDZ
                             cn.Close()
                             Call initdatagx()
                         Catch ex As Exception
+                            tran.Rollback()
+                            MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
                         End Try
                     Catch ex As Exception
+                        MsgBox("程序运行出错。" & ex.Message, MsgBoxStyle.Information, "账银对账")
                     Finally
                         If cn.State = ConnectionState.Open Then cn.Close()
                         cn.Dispose()
