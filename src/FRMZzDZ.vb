@@ -797,7 +797,7 @@ Public Class FRMZzDZ
                 End If
             Case "手工对账"
                 Dim dx1, dx2 As Short
-                Dim num1, num2 As Double
+                Dim num1, num2 As Decimal
                 Dim dd1 As Boolean = True
                 Dim dd2 As Boolean = True
                 Dim colfind As Short = c1fgysk.Cols.Count - 1

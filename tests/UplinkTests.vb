@@ -261,6 +261,16 @@ Public Class UplinkTests
         top.Row = 2
         PressTag(f, "取消对账")
         Assert.Empty(Pairs())
+        ' Cents that add up exactly: 0.10 + 0.20 against 0.30.
+        Query("update accvouch set FC = 0.3 where FGLAccID = 102")
+        Query("update bookofaccount set FMoney = -0.1 where fid = 2")
+        Query("update bookofaccount set FMoney = -0.2 where fid = 3")
+        PressTag(f, "刷新")
+        top(2, lastTop) = True
+        bottom(2, lastBottom) = True
+        bottom(3, lastBottom) = True
+        Assert.Empty(Dialogs(Sub() PressTag(f, "手工对账")))
+        Assert.Equal({"102-2", "102-3"}, Pairs())
         f.Dispose()
     End Sub
 
